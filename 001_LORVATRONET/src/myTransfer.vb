@@ -1,0 +1,3 @@
+Imports System.Net.Sockets
+Public Class myTransfer
+End Class

@@ -1,0 +1,20 @@
+Partial Public Class frmLoginAdd
+    Inherits LORVATRO.UI.frmUI
+
+    Public Sub New()
+        MyBase.New()
+
+        'This call is required by the Windows Form Designer.
+        InitializeComponent()
+
+    End Sub
+
+    Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.myClick
+        If Check() Then Me.Close()
+    End Sub
+
+    Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.myClick
+        Me.Close()
+    End Sub
+
+End Class

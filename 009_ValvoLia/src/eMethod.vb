@@ -1,0 +1,13 @@
+''' <summary>
+''' Values are explicit; renumbering changes any integer cast from these.
+''' </summary>
+Public Enum eMethod
+    ePOST = 0
+    eGET = 1
+    ePUT = 2
+    eOPTIONS = 3
+    eHEAD = 4
+    eDELETE = 5
+    eTRACE = 6
+    eCONNECT = 7
+End Enum

@@ -1,0 +1,53 @@
+Partial Class frmMain
+    Inherits LORVATRO.UI.frmUImain
+
+    Friend WithEvents wordWrapToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents endOfLineToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents zoomInToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents zoomOutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents resetZoomToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem4 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents lineNumbersToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents TimerChange As System.Windows.Forms.Timer
+    Friend WithEvents ToolStripRequest As System.Windows.Forms.ToolStrip
+    Friend WithEvents btnOpenRequest As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnSaveSend As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnSaveAS As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnBlankLeft As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnFormat As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnValidateRequest As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnCloseRequest As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripResponse As System.Windows.Forms.ToolStrip
+    Friend WithEvents btnOpenResponse As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnSaveReceivedAS As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnBlankRight As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnFormatResponse As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnValidateXMLResponse As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnDeleteReceived As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnSaveAll As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnSaveAllResponse As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripMenuItemNew As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripMenuItemSave As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItemSaveAs As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItemSaveAll As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItemClose As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItemCloseAll As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem15 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripMenuItemDisplay As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents EditToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents undoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem10 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator7 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents cutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents copyToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pasteToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator8 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents selectAllToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator9 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents findToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+End Class

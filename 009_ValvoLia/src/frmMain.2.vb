@@ -1,0 +1,4 @@
+Partial Public Class frmMain
+    Inherits LORVATRO.UI.frmUImain
+
+End Class

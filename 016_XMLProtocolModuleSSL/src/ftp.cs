@@ -1,0 +1,63 @@
+using System;
+using System.Diagnostics;
+using System.Net;
+using System.IO;
+using System.Text;
+using System.Security.Cryptography.X509Certificates;
+
+namespace XMLProtocolModuleSSL
+{
+	/// <summary>
+	/// Holds the FTP server address and login used to list a directory; GETList overwrites all
+	/// three on every call.
+	/// </summary>
+	public class ftp
+	{
+		private string ftpServerIP;
+		private string ftpUserID;
+		private string ftpPassword;
+
+		public void Connect(String Server,String UserName, String Password)
+		{
+			ftpServerIP = Server;
+			ftpUserID = UserName;
+			ftpPassword = Password;
+		}
+		public string [] GETList(String Server,String UserName, String Password)
+		{
+			ftpServerIP = Server;
+			ftpUserID = UserName;
+			ftpPassword = Password;
+			string [] Lista = null;
+			try
+			{
+				System.Text.StringBuilder result = new StringBuilder();
+				FtpWebRequest ftp = (FtpWebRequest) WebRequest.Create(new Uri(ftpServerIP)); 
+				ftp.Credentials = new NetworkCredential(ftpUserID,ftpPassword);
+				ftp.Method = WebRequestMethods.Ftp.ListDirectoryDetails;
+				WebResponse response = ftp.GetResponse();
+				StreamReader reader = new StreamReader(response.GetResponseStream());
+				string line = reader.ReadLine();
+				while (line != null) 
+				{
+					result.Append(line);
+					result.Append("\n");
+					line = reader.ReadLine();
+				}
+				// Drops the newline appended after the last line so Split yields no trailing empty
+				// entry. An empty listing makes LastIndexOf return -1 and the resulting exception
+				// is caught, so the method returns null.
+				result.Remove(result.ToString().LastIndexOf("\n"), 1);
+				reader.Close();
+				response.Close();
+				return result.ToString().Split('\n');
+			}
+			catch (Exception ex)
+			{
+				// Any failure, including an empty listing, is reported only as null to the caller.
+				Debug.WriteLine(ex.Message);
+				return null;
+			}
+		}
+	}
+}
