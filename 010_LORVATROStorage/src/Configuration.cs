@@ -194,7 +194,7 @@ namespace LORVATRO.Storage
                         continue;
                     }
 
-                    e.Extract(OutputDirectory, true);
+                    e.Extract(OutputDirectory, ExtractExistingFileAction.OverwriteSilently);
 
                     aOutputFiles.Add(e.FileName);
 
