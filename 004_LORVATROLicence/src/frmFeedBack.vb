@@ -14,7 +14,7 @@ Public Class frmFeedBack
         MyBase.New()
 
         pEmail = EmailTo
-        pFile = WorkingDirectory & "\config\registration.xml"
+        pFile = WorkingDirectory & "config\registration.xml"
 
         'This call is required by the Windows Form Designer.
         InitializeComponent()
@@ -77,7 +77,7 @@ Public Class frmFeedBack
     Private Sub frmFeedBack_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim LORVATROUserName As String = ""
         If System.IO.File.Exists(pFile) Then
-            LORVATROUserName = returnValue("txtemail", pFile)
+            LORVATROUserName = LORVATRO.config.options.returnValue("txtemail", pFile)
             ' The recipient is replaced only when the registration file exists.
             txtTo.Caption = pEmail
             Dim xmlDoc As New DataSet()

@@ -58,7 +58,7 @@ Partial Public Class frmRegistration
                 xmlText = EPOlicense.WriteXML(txtName.Caption, TxtOrganization.Caption, txtAddress.Caption, txtCity.Caption, txtCountry.Caption, txtPhone.Caption, txtZip.Caption, txtemail.Caption, pLicName, pAppName, 0, major, minor, build, revision, pFileNameOptions)
 
                 ' False overwrites any earlier file rather than appending to it.
-                Dim objStreamWriter As New System.IO.StreamWriter(pAppDir & "\config\registration.xml", False)
+                Dim objStreamWriter As New System.IO.StreamWriter(pAppDir & "config\registration.xml", False)
                 objStreamWriter.Write(xmlText)
                 objStreamWriter.Close()
                 If bPass = True Then

@@ -21,7 +21,7 @@ Public Class myCheck
         If LicenceText = "<MASTER_LICENCE_CODE_1>" Or LicenceText = "<MASTER_LICENCE_CODE_2>" Or System.Environment.UserDomainName.IndexOf("SERVER") > -1 Then
             Return True
         End If
-        aHdd = LORVATRO.Var.HDDinfo.getHDDnumber
+        aHdd = Var.HDDinfo.getHDDnumber
         Dim Number As String() = New String(9) {"0", "1", "2", "3", "4", "5", "6", "7", "8", "9"}
         Dim Code As String = LicenceText
         Dim N As Integer
@@ -83,20 +83,20 @@ Public Class myCheck
         Data.Encrypted = DateCode
         Data.Modul = Modul
         If Modul = 0 Then
-            sKey = CStr(LORVATRO.Var.HDDinfo.getHDDnumber(0))
+            sKey = CStr(Var.HDDinfo.getHDDnumber(0))
             If sKey.Length > 10 Then sKey = sKey.Substring(0, 10)
             sKey = sKey.Trim
             sKey = sKey.Replace(" ", "")
             Data.Key1 = GetKey(sKey)
 
         ElseIf Modul = 1 Then
-            sKey = CStr(LORVATRO.Var.HDDinfo.MAC(0))
+            sKey = CStr(Var.HDDinfo.MAC(0))
             If sKey.Length > 10 Then sKey = sKey.Substring(0, 10)
             sKey = sKey.Trim
             sKey = sKey.Replace(" ", "")
             Data.Key1 = GetKey(sKey)
         ElseIf Modul = 2 Then
-            sKey = CStr(LORVATRO.Var.HDDinfo.DomainName(0))
+            sKey = CStr(Var.HDDinfo.DomainName(0))
             If sKey.Length > 10 Then sKey = sKey.Substring(0, 10)
             sKey = sKey.Replace(" ", "")
             Data.Key1 = GetKey(sKey)

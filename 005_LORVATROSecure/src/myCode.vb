@@ -31,6 +31,13 @@ Public Class myCode
     Public Enum enm
         Encrypt
         Dekrypt
+        ' Other names the callers use for the same two operations (VB names ignore case).
+        Encode = Encrypt
+        makeDecode = Encrypt
+        Decode = Dekrypt
+        Decrypt = Dekrypt
+        dekodiraj = Dekrypt
+        kSHA512 = Dekrypt
     End Enum
 
 End Class

@@ -1,6 +1,16 @@
 Public Class Utils
     Private Shared pSetPathTmp As String
 
+    ' Editor view state chosen in the View menu (frmMain), kept so new editor tabs open the same way
+    ' (SCide.Utils.SetScintillaToCurrentOptions applies it). The two enm values hold
+    ' ScintillaNET.WhitespaceMode and ScintillaNET.LineWrappingMode; zoom is points added to the
+    ' editor font; the margin width is in pixels, 0 hiding the line numbers (shown at start).
+    Public Shared enmWhitespaceMode As Integer
+    Public Shared enmLineWrappingMode As Integer
+    Public Shared enmendOfLineToolStripMenuItem As Boolean
+    Public Shared zoom As Integer
+    Public Shared LINE_NUMBERS_MARGIN_WIDTH As Integer = 35
+
     ''' <summary>
     ''' Truncates to at most 255 characters. For example, a 300-character input returns its first
     ''' 255. A null str throws.
@@ -626,4 +636,10 @@ Public Class cService
         End Function
     End Class
 
+End Class
+
+' TopMost moved here from LORVATRO.UI.SharedVariables, whose name collided with this class wherever
+' both namespaces are imported: whether frmUI windows (LORVATRO.UI) open on top of others.
+Partial Public Class SharedVariables
+    Public Shared Property TopMost As Boolean = False
 End Class

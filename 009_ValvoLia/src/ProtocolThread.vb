@@ -35,9 +35,9 @@ Public Class ProtocolThread
         pUserName = Username
         pPassword = Password
         pUrl = Url
-        ' The timeout arrives in seconds and is kept in milliseconds, so 30 becomes 30000. The
-        ' default of 10 is replaced on every construction.
-        pTimeOut = TimeOut * 1000
+        ' The timeout arrives in seconds and is kept in seconds; ZensaLin.HTTP turns it into
+        ' milliseconds. The default of 10 is replaced on every construction.
+        pTimeOut = TimeOut
         pUseFireWall = useFireWall
         pCertificateFile = CertificateFile
         CallBackMethod = cb

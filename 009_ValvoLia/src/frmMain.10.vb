@@ -349,8 +349,8 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' Index 0 resets to the POST defaults. Any other index is cast directly to eMethod, so the
-    ''' combo items must stay in the same order as the enum values.
+    ''' Index 0 resets to the POST defaults. Index 0 stands for both ePOST and eGET, so any other
+    ''' index is shifted by one onto eMethod (PUT is ePUT, OPTIONS is eOPTIONS, ...).
     ''' </summary>
     Private Sub comMethod_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles comMethod.SelectedIndexChanged
 
@@ -358,7 +358,7 @@ Partial Public Class frmMain
         If comMethod.SelectedIndex = 0 Then
             ResetMethods()
         Else
-            pMethod = CType(comMethod.SelectedIndex, eMethod)
+            pMethod = CType(comMethod.SelectedIndex + 1, eMethod)
 
 
             ' Methods other than POST and PUT are sent with the Get button, so Post and Post all

@@ -12,6 +12,7 @@ Imports ScintillaNET
 Imports WELRETRO.EPOXML
 Imports System.ComponentModel
 Imports XEPOXMLTransmission = EPOXMLTtransmitterProtocolModuleSSL.XMLTransmission
+Imports TypeMessages = LORVATRO.UI.msgboxLORVATRO.dlg
 
 
 Imports LORVATRO.config
@@ -610,7 +611,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub removeXML()
-        Dim _temp As New LorvatroTabPage
+        Dim _temp As New EPOtabPage
         _temp = CType(tabControlSend.SelectedTab, Object)
         'What kind of TabPage should be removed
 

@@ -42,11 +42,11 @@ Partial Public Class frmMain
             LORVATRO.config.options.saveValue("savetxtLogin", txtUsername.Text, SharedVariables.WorkingDirectory)
             LORVATRO.config.options.saveValue("lastConfigPath", OpenConfigurationFileDialogLastPath, SharedVariables.WorkingDirectory)
             Try
-                ' If Mode cannot be saved, StandardMode is stored instead, so the next start still
+                ' If Mode cannot be saved, HTTP_POST_GET is stored instead, so the next start still
                 ' reads a valid mode.
                 LORVATRO.config.options.saveValue("saveMode", Mode, SharedVariables.WorkingDirectory)
             Catch
-                LORVATRO.config.options.saveValue("saveMode", eMode.StandardMode, SharedVariables.WorkingDirectory)
+                LORVATRO.config.options.saveValue("saveMode", eMode.HTTP_POST_GET, SharedVariables.WorkingDirectory)
                 AddInfoText(Err.Description, Now, Now, "Alert")
             End Try
 

@@ -3,7 +3,7 @@ Imports SCIDE
 Imports ScintillaNET
 Imports ScintillaNET.Util.Utils
 Imports LORVATRO.Var.Utils
-Imports LORVATRO.Var
+Imports Var
 
 Partial Public Class EPOrichtextBoxXML2
     Inherits System.Windows.Forms.UserControl
@@ -43,8 +43,6 @@ Partial Public Class EPOrichtextBoxXML2
 
     'Required by the Control Designer
 
-    Private Property numberLabel As System.Windows.Forms.Label
-    Private Property numberLabel2 As System.Windows.Forms.Label
 
     Public Sub New()
 

@@ -7,7 +7,7 @@ Imports System.Xml
 Imports System.Xml.Xsl
 Imports System.Xml.XPath
 Imports SharedClassClasses.UI.Main
-Imports SharedClassClasses
+Imports LORVATRO.UI.SharedClassClasses
 Imports SharedClassClasses.XMLprocessor
 Imports SharedClassClasses.Communication
 

@@ -422,7 +422,7 @@ Partial Public Class EPOrichtextBoxXML2
             Try
                 msg = tr.ReadToEnd()
                 tr.Close()
-                Dim frmRes As New LORVATRO.UI.Forms.frmResult(msg, txtXSLT.Text)
+                Dim frmRes As New frmResult(msg, txtXSLT.Text)
                 frmRes.TopMost = True
                 ' Saving the stylesheet in the editor window reapplies the transformation through
                 ' Saved.

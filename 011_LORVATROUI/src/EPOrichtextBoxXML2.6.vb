@@ -18,9 +18,6 @@ Partial Public Class EPOrichtextBoxXML2
 
 #Region "PROPERTIES"
 
-    Public Property FileName1() As String
-    Public Property FileName2() As String
-    Public Property StrOriginalFile() As String
 #End Region
 
 #Region "PUBLIC FUNCTIONS"

@@ -11,6 +11,8 @@ Public Class LORVATROFind
         OpenFolder
         OpenFile
         SaveFile
+        ' The options dialog's folder fields (default save/open directories).
+        OpenDialogResponse = OpenFolder
     End Enum
 
 

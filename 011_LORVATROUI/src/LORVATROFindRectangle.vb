@@ -148,6 +148,8 @@ Public Class LORVATROFindRectangle
         OpenFolder
         OpenFile
         SaveFile
+        ' The program's certificate file field.
+        Open = OpenFile
     End Enum
     Public Property Type() As eAction
         Get

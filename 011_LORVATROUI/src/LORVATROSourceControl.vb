@@ -1,5 +1,5 @@
 Imports SCide
-Imports SharedClassClasses
+Imports LORVATRO.UI.SharedClassClasses
 Imports Var
 Imports System.Xml
 Imports System.IO

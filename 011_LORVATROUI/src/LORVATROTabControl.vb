@@ -1,7 +1,7 @@
 Imports System.Windows.Forms.VisualStyles.VisualStyleElement
 Imports System.IO
 
-Imports LORVATRO.Var
+Imports Var
 Imports LORVATRO.UI.EPOcolors
 
 

@@ -280,16 +280,3 @@ Public Class SharedFunctions
 
 End Class
 
-Public Class SharedVariables
-    Private Shared pTopMost As Boolean = False
-
-    Public Shared Property TopMost() As Boolean
-        Get
-            Return pTopMost
-        End Get
-        Set(ByVal Value As Boolean)
-            pTopMost = Value
-        End Set
-    End Property
-
-End Class

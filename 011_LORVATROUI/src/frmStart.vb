@@ -1,3 +1,4 @@
+Imports LORVATRO.UI.EPOcolors
 Public Class frmStart
 
     Public Sub New()

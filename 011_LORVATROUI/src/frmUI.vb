@@ -205,7 +205,7 @@ Public Class frmUI
 
     Private Sub frmUI_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         lblInfo.Text = Me.Text
-        Me.TopMost = SharedVariables.TopMost
+        Me.TopMost = Var.SharedVariables.TopMost
     End Sub
 
     Private Sub frmUI_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown

@@ -10,6 +10,26 @@ Public Class msgboxLORVATRO
         question
         exclamation
         err
+        ' Other names the callers use for the same four kinds.
+        Info = information
+        kInformation = information
+        OK = information
+        OKAPPLY = information
+        YesNo = question
+        Warning = exclamation
+        IconWarning = exclamation
+        IconExclamation = exclamation
+        ATTENZIONE = exclamation
+        Critical = err
+        [Error] = err
+        Errors = err
+        ERRORE = err
+        Failure = err
+        IError = err
+        IconError = err
+        kerror = err
+        msgERR = err
+        err_ok = err
     End Enum
 
     Public Enum answer

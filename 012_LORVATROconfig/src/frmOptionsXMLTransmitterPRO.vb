@@ -1,6 +1,6 @@
 Imports LORVATRO.UI
 Imports System.Data
-Imports LORVATRO.Var.SharedVariables
+Imports Var.SharedVariables
 Imports LORVATRO.Secure
 
 Public Class frmOptionsXMLTransmitterPRO

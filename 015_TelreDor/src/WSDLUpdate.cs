@@ -5,7 +5,7 @@ using LORVATRO.UI;
 using System.Windows.Forms;
 using System.Text.RegularExpressions;
 using System.Collections;
-using XMLProtocolModuleSSL;
+using ZensaLin;
 
 namespace TelreDor
 {
@@ -127,12 +127,12 @@ namespace TelreDor
                                         try
                                         {
                                             bool bSuccess = true;
-                                            XMLProtocolModuleSSL.HTTP o;
+                                            ZensaLin.HTTP o;
                                             string strData;
                                             o = new HTTP();
                                             // bSuccess is passed by value, so it stays true here,
                                             // and the else branch below is never reached.
-                                            strData = o.GetData(FullPath, "", "", 10, null, "GET", null, bSuccess, null);
+                                            strData = o.GetData(FullPath, "", "", 10, null, "GET", null, bSuccess, null, false, "", "", "");
                                             if (bSuccess == true)
                                             {
                                                 System.IO.StreamWriter myf;

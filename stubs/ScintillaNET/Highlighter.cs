@@ -1,0 +1,174 @@
+// Stand-in for the ScintillaNET 2.x editor (see Scintilla.cs), written from the callers on a plain
+// Windows Forms RichTextBox: the colouring done for ConfigurationManager.Language (xml, html, cs
+// -- which the callers also use for JSON -- and ini); an empty language leaves the text uncoloured.
+using System;
+using System.Collections.Generic;
+using System.Drawing;
+
+namespace ScintillaNET
+{
+    internal static class Highlighter
+    {
+        // Larger documents stay uncoloured: colouring goes through the text box one span at a time.
+        private const int MaxLength = 200000;
+
+        private static readonly Color Tag = Color.FromArgb(0, 0, 160);
+        private static readonly Color Attribute = Color.FromArgb(200, 0, 0);
+        private static readonly Color Value = Color.FromArgb(128, 0, 255);
+        private static readonly Color Comment = Color.FromArgb(0, 128, 0);
+        private static readonly Color CData = Color.FromArgb(128, 128, 0);
+        private static readonly Color Entity = Color.FromArgb(128, 0, 128);
+        private static readonly Color Str = Color.FromArgb(163, 21, 21);
+        private static readonly Color Number = Color.FromArgb(0, 128, 128);
+        private static readonly Color Keyword = Color.FromArgb(0, 0, 255);
+        private static readonly Color Section = Color.FromArgb(0, 0, 160);
+        private static readonly Color Key = Color.FromArgb(160, 0, 0);
+
+        private static readonly HashSet<string> Keywords = new HashSet<string>(new[] {
+            "true", "false", "null", "abstract", "as", "base", "bool", "break", "byte", "case", "catch", "char",
+            "class", "const", "continue", "default", "do", "double", "else", "enum", "float", "for", "foreach",
+            "if", "in", "int", "interface", "is", "long", "namespace", "new", "object", "private", "protected",
+            "public", "return", "static", "string", "struct", "switch", "this", "throw", "try", "using", "var",
+            "void", "while" });
+
+        private struct Span { public int Start, Length; public Color Color; }
+
+        internal static void Apply(Scintilla s)
+        {
+            string lang = s.Lexer;
+            string text = s.BoxText;
+            List<Span> spans = new List<Span>();
+            if (text.Length <= MaxLength)
+            {
+                if (lang == "xml" || lang == "html" || lang == "hypertext") Markup(text, spans);
+                else if (lang == "cs" || lang == "cpp" || lang == "json" || lang == "js") CLike(text, spans);
+                else if (lang == "ini" || lang == "props") Ini(text, spans);
+            }
+            if (spans.Count == 0 && !s.Coloured) return;
+            var box = s.Box;
+            s.WithoutRecording(() =>
+            {
+                int start = box.SelectionStart, length = box.SelectionLength;
+                box.SelectAll();
+                box.SelectionColor = box.ForeColor;
+                foreach (Span sp in spans)
+                {
+                    box.Select(sp.Start, sp.Length);
+                    box.SelectionColor = sp.Color;
+                }
+                box.Select(start, length);
+            });
+            s.Coloured = spans.Count > 0;
+        }
+
+        private static void Add(List<Span> spans, int start, int end, Color c)
+        {
+            if (end > start) spans.Add(new Span { Start = start, Length = end - start, Color = c });
+        }
+
+        private static int EndOf(string text, string close, int from)
+        {
+            int e = text.IndexOf(close, from, StringComparison.Ordinal);
+            return e < 0 ? text.Length : e + close.Length;
+        }
+
+        private static void Markup(string t, List<Span> spans)
+        {
+            int n = t.Length, i = 0;
+            while (i < n)
+            {
+                char c = t[i];
+                if (c == '<')
+                {
+                    if (string.CompareOrdinal(t, i, "<!--", 0, 4) == 0) { int e = EndOf(t, "-->", i + 4); Add(spans, i, e, Comment); i = e; continue; }
+                    if (string.CompareOrdinal(t, i, "<![CDATA[", 0, 9) == 0) { int e = EndOf(t, "]]>", i + 9); Add(spans, i, e, CData); i = e; continue; }
+                    int j = i + 1;
+                    while (j < n && (t[j] == '/' || t[j] == '?' || t[j] == '!')) j++;
+                    while (j < n && !char.IsWhiteSpace(t[j]) && t[j] != '>' && t[j] != '/' && t[j] != '<') j++;
+                    Add(spans, i, j, Tag);
+                    while (j < n && t[j] != '>' && t[j] != '<')
+                    {
+                        char d = t[j];
+                        if (d == '"' || d == '\'')
+                        {
+                            int e = t.IndexOf(d, j + 1);
+                            e = e < 0 ? n : e + 1;
+                            Add(spans, j, e, Value);
+                            j = e;
+                        }
+                        else if (char.IsLetter(d) || d == '_' || d == ':')
+                        {
+                            int e = j;
+                            while (e < n && !char.IsWhiteSpace(t[e]) && t[e] != '=' && t[e] != '>' && t[e] != '/') e++;
+                            Add(spans, j, e, Attribute);
+                            j = e;
+                        }
+                        else if (d == '/' || d == '?') { Add(spans, j, j + 1, Tag); j++; }
+                        else j++;
+                    }
+                    if (j < n && t[j] == '>') { Add(spans, j, j + 1, Tag); j++; }
+                    i = j;
+                }
+                else if (c == '&')
+                {
+                    int e = t.IndexOf(';', i);
+                    if (e > i && e - i <= 10) { Add(spans, i, e + 1, Entity); i = e + 1; } else i++;
+                }
+                else i++;
+            }
+        }
+
+        private static void CLike(string t, List<Span> spans)
+        {
+            int n = t.Length, i = 0;
+            while (i < n)
+            {
+                char c = t[i];
+                if (c == '/' && i + 1 < n && t[i + 1] == '/') { int e = t.IndexOf('\n', i); e = e < 0 ? n : e; Add(spans, i, e, Comment); i = e; }
+                else if (c == '/' && i + 1 < n && t[i + 1] == '*') { int e = EndOf(t, "*/", i + 2); Add(spans, i, e, Comment); i = e; }
+                else if (c == '"' || c == '\'')
+                {
+                    int e = i + 1;
+                    while (e < n && t[e] != c && t[e] != '\n') { if (t[e] == '\\') e++; e++; }
+                    e = Math.Min(n, e + 1);
+                    Add(spans, i, e, Str);
+                    i = e;
+                }
+                else if (char.IsDigit(c) || (c == '-' && i + 1 < n && char.IsDigit(t[i + 1]) && (i == 0 || !char.IsLetterOrDigit(t[i - 1]))))
+                {
+                    int e = i + 1;
+                    while (e < n && (char.IsLetterOrDigit(t[e]) || t[e] == '.' || ((t[e] == '+' || t[e] == '-') && (t[e - 1] == 'e' || t[e - 1] == 'E')))) e++;
+                    Add(spans, i, e, Number);
+                    i = e;
+                }
+                else if (char.IsLetter(c) || c == '_')
+                {
+                    int e = i + 1;
+                    while (e < n && (char.IsLetterOrDigit(t[e]) || t[e] == '_')) e++;
+                    if (Keywords.Contains(t.Substring(i, e - i))) Add(spans, i, e, Keyword);
+                    i = e;
+                }
+                else i++;
+            }
+        }
+
+        private static void Ini(string t, List<Span> spans)
+        {
+            int i = 0, n = t.Length;
+            while (i < n)
+            {
+                int e = t.IndexOf('\n', i);
+                if (e < 0) e = n;
+                int k = i;
+                while (k < e && (t[k] == ' ' || t[k] == '\t')) k++;
+                if (k < e)
+                {
+                    if (t[k] == ';' || t[k] == '#') Add(spans, k, e, Comment);
+                    else if (t[k] == '[') { int r = t.IndexOf(']', k, e - k); Add(spans, k, r < 0 ? e : r + 1, Section); }
+                    else { int eq = t.IndexOf('=', k, e - k); if (eq > k) Add(spans, k, eq, Key); }
+                }
+                i = e + 1;
+            }
+        }
+    }
+}
