@@ -82,7 +82,7 @@ Public Class frmFeedBack
             txtTo.Caption = pEmail
             Dim xmlDoc As New DataSet()
             'Read the xml schema and xml document into the new dataset.
-            xmlDoc.ReadXml(pFile)
+            xmlDoc.ReadXml(New StringReader(File.ReadAllText(pFile)))
             Dim XmlTable As DataTable = xmlDoc.Tables(1)
             Dim XmlView As DataRow = xmlDoc.Tables(1).Rows(0)
             ' A missing txtemail column leaves the sender empty, which keeps the From field

@@ -82,7 +82,7 @@ Partial Public Class frmRegistration
 
             If IO.File.Exists(pAppDir & "config\registration.xml") Then
 
-                XMLds.ReadXml(pAppDir & "config\registration.xml")
+                XMLds.ReadXml(New IO.StringReader(IO.File.ReadAllText(pAppDir & "config\registration.xml")))
                 Dim XMLdt As DataTable = XMLds.Tables(1)
                 ' Only the first Registration row is used. A missing table or row throws and
                 ' is swallowed by the outer Catch, so the form just opens empty.

@@ -869,7 +869,7 @@ namespace ZensaLin
                 wclient.Headers = rheaders;
 
                 wclient.Credentials = ns;
-                byte[] bytes = wclient.UploadFile(Url,"POST", FileName);
+                byte[] bytes = wclient.UploadFile(Url, Method, FileName);
                 headers = wclient.ResponseHeaders;
                 HTTPheaders aHTTPheader;
 

@@ -360,7 +360,7 @@ Public Class SharedVariables
                 sw.Close()
             End If
 
-            dsPreset.ReadXml(filename)
+            dsPreset.ReadXml(New IO.StringReader(IO.File.ReadAllText(filename)))
         Catch
 
         End Try

@@ -257,7 +257,7 @@ Partial Public Class frmMain
             ' WorkingDirectory as config_<name>.xml. The Replace keeps the prefix from being
             ' doubled: "config_test" would otherwise become "config_config_test.xml" and is
             ' reduced to "config_test.xml".
-            sConfig = SharedVariables.WorkingDirectory & "Config\" & "config_" & System.IO.Path.GetFileNameWithoutExtension(fFileName) & ".xml"
+            sConfig = SharedVariables.WorkingDirectory & "config\" & "config_" & System.IO.Path.GetFileNameWithoutExtension(fFileName) & ".xml"
             sConfig = sConfig.Replace("config_config_", "config_")
         Else
             sConfig = fFileName

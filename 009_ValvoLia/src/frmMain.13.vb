@@ -54,7 +54,7 @@ Partial Public Class frmMain
                     ' Format runs before the type check, so it also runs when the request turns
                     ' out not to be XML.
                     rtx1.Format()
-                    If rtx1.eXMLType = LORVATRO.UI.enmContentType.xContentTypeXML Then
+                    If rtx1.eXMLType = LORVATRO.UI.enmContentType.xml Then
                         ' An empty ValidateXMLMessage sends the editor text on; any non-empty
                         ' value is passed on in its place. The same rule applies to the response
                         ' below.
@@ -80,7 +80,7 @@ Partial Public Class frmMain
                     Source1 = tabControlReceived.SelectedTab
                     Dim rtx1 As LORVATRO.UI.LORVATROSourceControl = CType(Source1.Controls(0), LORVATRO.UI.LORVATROSourceControl)
                     ' Unlike the request, the response is not formatted before its type is read.
-                    If rtx1.eXMLType = LORVATRO.UI.enmContentType.xContentTypeXML Then
+                    If rtx1.eXMLType = LORVATRO.UI.enmContentType.xml Then
                         if rtx1.ValidateXMLMessage.length = 0 then
                             sResponse = rtx1.rtx.Scintilla.Text
                         else
@@ -348,9 +348,9 @@ Partial Public Class frmMain
                 SaveConfiguration(tct.FileNameConfig, False)
             Else
                 Dim sFileNameConfig As String
-                ' The name comes from the tab's file: "orders.xml" gives Config\config_orders.xml,
-                ' and an empty FileName gives Config\config_.xml.
-                sFileNameConfig = Var.SharedVariables.WorkingDirectory & "Config\config_" & System.IO.Path.GetFileNameWithoutExtension(tct.FileName) & ".xml"
+                ' The name comes from the tab's file: "orders.xml" gives config\config_orders.xml,
+                ' and an empty FileName gives config\config_.xml.
+                sFileNameConfig = Var.SharedVariables.WorkingDirectory & "config\config_" & System.IO.Path.GetFileNameWithoutExtension(tct.FileName) & ".xml"
                 SaveConfiguration(sFileNameConfig, False)
                 tct.FileNameConfig = sFileNameConfig
                 ' The name is stored on the tab tag. Because it contains "config_", later saves
@@ -544,9 +544,9 @@ Partial Public Class frmMain
         Me.Cursor = Cursors.WaitCursor
         Me.ActiveSourceControlDetectSource()
         Source1 = CType(tabControlSend.TabPages(tabControlSend.SelectedIndex).Controls(0), LORVATRO.UI.LORVATROSourceControl)
-        If Source1.eXMLType = LORVATRO.UI.enmContentType.xContentTypeXML Or Source1.eXMLType = LORVATRO.UI.enmContentType.xContentTypeEXC Or Source1.eXMLType = LORVATRO.UI.enmContentType.xContentTypeWEBservice Then
+        If Source1.eXMLType = LORVATRO.UI.enmContentType.xml Or Source1.eXMLType = LORVATRO.UI.enmContentType.xsd Or Source1.eXMLType = LORVATRO.UI.enmContentType.wsdl Then
             Source1.ValidateXML()
-        ElseIf Source1.eXMLType = LORVATRO.UI.enmContentType.xContentTypeJSON Then
+        ElseIf Source1.eXMLType = LORVATRO.UI.enmContentType.json Then
             Source1.ValidateJSON(Source1.rtx.Scintilla.Text)
         End If
         Me.Cursor = Cursors.Arrow
@@ -557,9 +557,9 @@ Partial Public Class frmMain
         Me.Cursor = Cursors.WaitCursor
         Me.ActiveSourceControlDetectSource()
         Source1 = CType(tabControlReceived.TabPages(tabControlReceived.SelectedIndex).Controls(0), LORVATRO.UI.LORVATROSourceControl)
-        If Source1.eXMLType = LORVATRO.UI.enmContentType.xContentTypeXML Or Source1.eXMLType = LORVATRO.UI.enmContentType.xContentTypeEXC Or Source1.eXMLType = LORVATRO.UI.enmContentType.xContentTypeWEBservice Then
+        If Source1.eXMLType = LORVATRO.UI.enmContentType.xml Or Source1.eXMLType = LORVATRO.UI.enmContentType.xsd Or Source1.eXMLType = LORVATRO.UI.enmContentType.wsdl Then
             Source1.ValidateXML()
-        ElseIf Source1.eXMLType = LORVATRO.UI.enmContentType.xContentTypeJSON Then
+        ElseIf Source1.eXMLType = LORVATRO.UI.enmContentType.json Then
             Source1.ValidateJSON(Source1.rtx.Scintilla.Text)
         End If
         Me.Cursor = Cursors.Arrow
@@ -607,10 +607,10 @@ Partial Public Class frmMain
         Me.Cursor = Cursors.WaitCursor
         Me.ActiveSourceControlDetectSource()
         Source1 = CType(tabControlSend.TabPages(tabControlSend.SelectedIndex).Controls(0), LORVATRO.UI.LORVATROSourceControl)
-        If Source1.eXMLType = LORVATRO.UI.enmContentType.xContentTypeXML Or Source1.eXMLType = LORVATRO.UI.enmContentType.xContentTypeEXC Or Source1.eXMLType = LORVATRO.UI.enmContentType.xContentTypeWEBservice Then
+        If Source1.eXMLType = LORVATRO.UI.enmContentType.xml Or Source1.eXMLType = LORVATRO.UI.enmContentType.xsd Or Source1.eXMLType = LORVATRO.UI.enmContentType.wsdl Then
             Source1.FormatXML1(True)
 
-        ElseIf Source1.eXMLType = LORVATRO.UI.enmContentType.xContentTypeJSON Then
+        ElseIf Source1.eXMLType = LORVATRO.UI.enmContentType.json Then
             Source1.FormatJSON()
 
         End If
@@ -634,9 +634,9 @@ Partial Public Class frmMain
         Me.Cursor = Cursors.WaitCursor
         Me.ActiveSourceControlDetectSource()
         Source1 = CType(tabControlReceived.TabPages(tabControlReceived.SelectedIndex).Controls(0), LORVATRO.UI.LORVATROSourceControl)
-        If Source1.eXMLType = LORVATRO.UI.enmContentType.xContentTypeXML Or Source1.eXMLType = LORVATRO.UI.enmContentType.xContentTypeEXC Or Source1.eXMLType = LORVATRO.UI.enmContentType.xContentTypeWEBservice Then
+        If Source1.eXMLType = LORVATRO.UI.enmContentType.xml Or Source1.eXMLType = LORVATRO.UI.enmContentType.xsd Or Source1.eXMLType = LORVATRO.UI.enmContentType.wsdl Then
             Source1.FormatXML1(True)
-        ElseIf Source1.eXMLType = LORVATRO.UI.enmContentType.xContentTypeJSON Then
+        ElseIf Source1.eXMLType = LORVATRO.UI.enmContentType.json Then
             Source1.FormatJSON()
         End If
         Me.Cursor = Cursors.Arrow
@@ -649,9 +649,9 @@ Partial Public Class frmMain
         Dim Source1 As LORVATRO.UI.LORVATROSourceControl
         Me.Cursor = Cursors.WaitCursor
         Source1 = CType(tabControlReceived.TabPages(tabControlReceived.SelectedIndex).Controls(0), LORVATRO.UI.LORVATROSourceControl)
-        If Source1.eXMLType = LORVATRO.UI.enmContentType.xContentTypeXML Or Source1.eXMLType = LORVATRO.UI.enmContentType.xContentTypeEXC Or Source1.eXMLType = LORVATRO.UI.enmContentType.xContentTypeWEBservice Then
+        If Source1.eXMLType = LORVATRO.UI.enmContentType.xml Or Source1.eXMLType = LORVATRO.UI.enmContentType.xsd Or Source1.eXMLType = LORVATRO.UI.enmContentType.wsdl Then
             Source1.FormatXML1(True)
-        ElseIf Source1.eXMLType = LORVATRO.UI.enmContentType.xContentTypeJSON Then
+        ElseIf Source1.eXMLType = LORVATRO.UI.enmContentType.json Then
             Source1.FormatJSON()
         End If
         Me.Cursor = Cursors.Arrow

@@ -302,7 +302,7 @@ Partial Public Class frmMain
                     ' response is put into a page before generation runs.
                     createBlankPage(False, "", dexc.EXCResponse, False, False, "", False)
 
-                    If dexc.responseType = VELVAFEN.frmEXC.EnmResponseType.XML Then
+                    If dexc.responseType = VELVAFEN.frmEXC.EnmResponseType.WSDL Then
                         CreateWSDLfromEXCNew(False, dexc.UseXSD)
 
                     ElseIf dexc.responseType = VELVAFEN.frmEXC.EnmResponseType.JSON Then

@@ -14,7 +14,7 @@ Imports LORVATRO.Security
 Imports LORVATRO.Secure
 Imports System.IO
 Imports System.Activator
-Imports LORVATRO.Var
+Imports Var
 
 #End Region
 

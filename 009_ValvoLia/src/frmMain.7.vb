@@ -82,8 +82,8 @@ Partial Public Class frmMain
             Dim tPage As XMLEPOTab
 
             ' NewGuid is shared and only reached through the empty guGuid variable. fileName is
-            ' ByRef, so the caller gets back the generated "Config\config_<guid>.xml" path.
-            If fileName = "" Then fileName = Var.SharedVariables.WorkingDirectory & "Config\config_" & guGuid.NewGuid().ToString & ".xml"
+            ' ByRef, so the caller gets back the generated "config\config_<guid>.xml" path.
+            If fileName = "" Then fileName = Var.SharedVariables.WorkingDirectory & "config\config_" & guGuid.NewGuid().ToString & ".xml"
 
             table.TableName = "Configuration"
             dataSet.DataSetName = "Store"

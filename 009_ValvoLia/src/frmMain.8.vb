@@ -109,12 +109,12 @@ Partial Public Class frmMain
             ' The content type is refreshed first so the dialog offers the matching extension; a
             ' type matched by none of the lines below leaves dlgKind at the enum's default.
             dr.DetectSourceInfo()
-            If dr.eXMLType = enmContentType.eXML Then dlgKind = dlgType.xml
-            If dr.eXMLType = enmContentType.eHTML Then dlgKind = dlgType.html
-            If dr.eXMLType = enmContentType.eJSON Then dlgKind = dlgType.json
-            If dr.eXMLType = enmContentType.eTEXT Then dlgKind = dlgType.txt
-            If dr.eXMLType = enmContentType.eWSDL Then dlgKind = dlgType.wsdl
-            If dr.eXMLType = enmContentType.eXSD Then dlgKind = dlgType.xsd
+            If dr.eXMLType = enmContentType.xml Then dlgKind = dlgType.xml
+            If dr.eXMLType = enmContentType.html Then dlgKind = dlgType.html
+            If dr.eXMLType = enmContentType.json Then dlgKind = dlgType.json
+            If dr.eXMLType = enmContentType.txt Then dlgKind = dlgType.txt
+            If dr.eXMLType = enmContentType.wsdl Then dlgKind = dlgType.wsdl
+            If dr.eXMLType = enmContentType.xsd Then dlgKind = dlgType.xsd
             newFileName = DLGsave(dlgKind, initialPath, dr.FileNameCaption)
             If Not newFileName Is Nothing AndAlso newFileName.Length > 0 Then
                 ' Only a non-empty chosen name updates the remembered folder.

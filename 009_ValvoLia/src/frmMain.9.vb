@@ -13,6 +13,7 @@ Imports System.Text
 Imports LORVATRO.DEBUG
 Imports LORVATRO.Licence
 Imports Var
+Imports Var.SharedVariables
 
 Partial Public Class frmMain
     Inherits LORVATRO.UI.frmUImain
@@ -131,9 +132,9 @@ Partial Public Class frmMain
     Private Sub SaveConfigurationWithFileAtachment(ByVal fFileName As String)
         Try
             ' The file name is appended directly to WorkingDirectory, so it must end with a
-            ' separator. "report.txt" maps to "Config\config_report.xml". An existing file is
+            ' separator. "report.txt" maps to "config\config_report.xml". An existing file is
             ' deleted first so the configuration is written fresh.
-            Dim myConfigName As String = SharedVariables.WorkingDirectory & "Config\config_" & GetFileNameWithoutExtension(fFileName) & ".xml"
+            Dim myConfigName As String = SharedVariables.WorkingDirectory & "config\config_" & GetFileNameWithoutExtension(fFileName) & ".xml"
             If File.Exists(myConfigName) Then File.Delete(myConfigName)
             SaveConfiguration(myConfigName, False)
         Catch
@@ -372,7 +373,7 @@ Partial Public Class frmMain
 
         If tabControlSend.SelectedTab.Controls(0).GetType.Name = "LORVATROSourceControl" Then
             Dim x As LORVATROSourceControl = CType(tabControlSend.SelectedTab.Controls(0), LORVATROSourceControl)
-            If x.rtx.Scintilla.Text.Length > 0 And x.eXMLType = enmContentType.jsn Then
+            If x.rtx.Scintilla.Text.Length > 0 And x.eXMLType = enmContentType.json Then
                 QueryString = UriSelf.Query
                 If UriSelf.Query.IndexOf("callback") > -1 Then
                     Dim i As Integer = QueryString.IndexOf("callback")
@@ -762,7 +763,7 @@ Partial Public Class frmMain
             ' A content type not listed here leaves DialogType at its enum default.
             If myTab.eXMLType = enmContentType.xml Then DialogType = frmMain.dlgType.xml
             If myTab.eXMLType = enmContentType.html Then DialogType = frmMain.dlgType.html
-            If myTab.eXMLType = enmContentType.jsn Then DialogType = frmMain.dlgType.json
+            If myTab.eXMLType = enmContentType.json Then DialogType = frmMain.dlgType.json
             If myTab.eXMLType = enmContentType.txt Then DialogType = frmMain.dlgType.txt
             If myTab.eXMLType = enmContentType.wsdl Then DialogType = frmMain.dlgType.wsdl
             If myTab.eXMLType = enmContentType.xsd Then DialogType = frmMain.dlgType.xsd

@@ -87,17 +87,10 @@ Namespace Global.EPOJSON
             reader.DateParseHandling = DateParseHandling.None
             reader.FloatParseHandling = FloatParseHandling.Decimal
             Dim token As JToken = JToken.ReadFrom(reader)
-            ' Anything after the first value is an error, as for any JSON parser.
+            ' Reading on to the end makes the reader throw on any text after the first value.
             While reader.Read()
-                If reader.TokenType <> JsonToken.Comment Then
-                    Throw JsonReaderExceptionAt(reader, "Additional text encountered after finished reading JSON content")
-                End If
             End While
             Return token
-        End Function
-
-        Private Shared Function JsonReaderExceptionAt(ByVal reader As JsonTextReader, ByVal message As String) As JsonReaderException
-            Return New JsonReaderException(message & ". Path '" & reader.Path & "', line " & reader.LineNumber & ", position " & reader.LinePosition & ".", reader.Path, reader.LineNumber, reader.LinePosition, Nothing)
         End Function
 
         Friend Shared Function Write(ByVal token As JToken, ByVal formatting As Formatting) As String

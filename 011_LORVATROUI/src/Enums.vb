@@ -1,9 +1,10 @@
-' Enums of LORVATRO.UI that the editor controls and their callers share. Written from the callers:
-' each value stands once, and the other spellings the callers use are aliases of it.
+' Enums of LORVATRO.UI that the editor controls and their callers share, written from the callers.
+' In enmTabType and enmContentCustomFormat the other spellings the callers use are aliases.
 
 ''' <summary>
-''' Kind of text in an editor tab, set by DetectSourceInfo. The canonical names come first and are
-''' the file extensions (Save1 uses ToString as the extension).
+''' Kind of text in an editor tab, set by DetectSourceInfo. The names are the file extensions
+''' (Save1 and the save dialogs use ToString as the extension), so this enum has no aliases: with
+''' two names for one value ToString may give either.
 ''' </summary>
 Public Enum enmContentType
     xml
@@ -12,17 +13,6 @@ Public Enum enmContentType
     html
     wsdl
     xsd
-    jsn = json
-    eXML = xml
-    eJSON = json
-    eTEXT = txt
-    eHTML = html
-    eWSDL = wsdl
-    eXSD = xsd
-    xContentTypeXML = xml
-    xContentTypeJSON = json
-    xContentTypeWEBservice = wsdl
-    xContentTypeEXC = xsd
 End Enum
 
 ''' <summary>

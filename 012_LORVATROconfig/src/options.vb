@@ -24,7 +24,7 @@ Public Class options
         If IsOptionsFile(file) Then Return Var.SharedVariables.GetTable(OptionsFile(file))
         Dim ds As New DataSet
         Try
-            ds.ReadXml(OptionsFile(file))
+            ds.ReadXml(New IO.StringReader(IO.File.ReadAllText(OptionsFile(file))))
         Catch
         End Try
         Return ds
@@ -40,7 +40,7 @@ Public Class options
     Public Shared Function returnValue(ByVal nSave As String, ByVal file As String) As String
         If IsOptionsFile(file) Then Return Var.SharedVariables.returnValue(nSave, OptionsFile(file))
         For Each tb As DataTable In GetTable(file).Tables
-            If tb.Columns.Contains(nSave) AndAlso tb.Rows.Count > 0 Then Return CStr(tb.Rows(0).Item(nSave))
+            If tb.Columns.Contains(nSave) AndAlso tb.Rows.Count > 0 Then Return tb.Rows(0).Item(nSave).ToString
         Next
         Return ""
     End Function

@@ -151,7 +151,7 @@ namespace TelreDor
 						
 							myXSD = (XSDschema)al[k];
 
-							XmlElement impElem = xOutputWSDL.CreateElement ("import");
+							XmlElement impElem = xOutputWSDL.CreateElement (myXSD.Node.Prefix, "import", myXSD.Node.NamespaceURI);
 							XmlAttribute nameAttr = xOutputWSDL.CreateAttribute ("","schemaLocation","");
 							
 							nameAttr.Value = myXSD.FileNameXSD;

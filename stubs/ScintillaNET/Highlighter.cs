@@ -4,12 +4,13 @@
 using System;
 using System.Collections.Generic;
 using System.Drawing;
+using System.Text;
 
 namespace ScintillaNET
 {
     internal static class Highlighter
     {
-        // Larger documents stay uncoloured: colouring goes through the text box one span at a time.
+        // Larger documents stay uncoloured (colouring rewrites the whole text box).
         private const int MaxLength = 200000;
 
         private static readonly Color Tag = Color.FromArgb(0, 0, 160);
@@ -33,10 +34,18 @@ namespace ScintillaNET
 
         private struct Span { public int Start, Length; public Color Color; }
 
+        /// <summary>Colours again only when the text or language changed since the last colouring.</summary>
+        internal static void Refresh(Scintilla s)
+        {
+            if (s.Lexer != s.LexedLanguage || !string.Equals(s.BoxText, s.LexedText, StringComparison.Ordinal)) Apply(s);
+        }
+
         internal static void Apply(Scintilla s)
         {
             string lang = s.Lexer;
             string text = s.BoxText;
+            s.LexedLanguage = lang;
+            s.LexedText = text;
             List<Span> spans = new List<Span>();
             if (text.Length <= MaxLength)
             {
@@ -49,16 +58,78 @@ namespace ScintillaNET
             s.WithoutRecording(() =>
             {
                 int start = box.SelectionStart, length = box.SelectionLength;
-                box.SelectAll();
-                box.SelectionColor = box.ForeColor;
-                foreach (Span sp in spans)
+                int firstVisible = box.IsHandleCreated ? box.GetCharIndexFromPosition(new Point(1, 1)) : 0;
+                bool coloured = false;
+                if (spans.Count > 0)
                 {
-                    box.Select(sp.Start, sp.Length);
-                    box.SelectionColor = sp.Color;
+                    // The whole text goes in once as RTF, which is far quicker than colouring span by
+                    // span; if the box does not give back the same text, it is set back uncoloured.
+                    box.Rtf = ToRtf(text, spans, box.Font);
+                    coloured = box.Text == text;
+                    if (!coloured) box.Text = text;
+                }
+                else
+                {
+                    box.SelectAll();
+                    box.SelectionColor = box.ForeColor;
+                }
+                if (box.IsHandleCreated && firstVisible > 0)
+                {
+                    box.Select(box.TextLength, 0);
+                    box.ScrollToCaret();
+                    box.Select(firstVisible, 0);
+                    box.ScrollToCaret();
                 }
                 box.Select(start, length);
+                s.Coloured = coloured;
             });
-            s.Coloured = spans.Count > 0;
+            s.GutterPanel.Invalidate();
+        }
+
+        private static string ToRtf(string text, List<Span> spans, Font font)
+        {
+            var colours = new List<Color>();
+            var sb = new StringBuilder(text.Length * 2);
+            var body = new StringBuilder(text.Length + spans.Count * 10);
+            int pos = 0;
+            foreach (Span sp in spans)
+            {
+                if (sp.Start < pos) continue;
+                Escape(text, pos, sp.Start, body);
+                int c = colours.IndexOf(sp.Color);
+                if (c < 0) { colours.Add(sp.Color); c = colours.Count - 1; }
+                body.Append("\\cf").Append(c + 1).Append(' ');
+                Escape(text, sp.Start, sp.Start + sp.Length, body);
+                body.Append("\\cf0 ");
+                pos = sp.Start + sp.Length;
+            }
+            Escape(text, pos, text.Length, body);
+            sb.Append("{\\rtf1\\ansi\\deff0{\\fonttbl{\\f0\\fmodern ").Append(font.Name).Append(";}}{\\colortbl ;");
+            foreach (Color c in colours)
+                sb.Append("\\red").Append(c.R).Append("\\green").Append(c.G).Append("\\blue").Append(c.B).Append(';');
+            sb.Append("}\\f0\\fs").Append((int)Math.Round(font.SizeInPoints * 2)).Append(' ');
+            sb.Append(body).Append('}');
+            return sb.ToString();
+        }
+
+        private static void Escape(string t, int from, int to, StringBuilder sb)
+        {
+            for (int i = from; i < to; i++)
+            {
+                char c = t[i];
+                switch (c)
+                {
+                    case '\\': sb.Append("\\\\"); break;
+                    case '{': sb.Append("\\{"); break;
+                    case '}': sb.Append("\\}"); break;
+                    case '\n': sb.Append("\\par\n"); break;
+                    case '\t': sb.Append("\\tab "); break;
+                    default:
+                        if (c > 127) sb.Append("\\u").Append((int)(short)c).Append('?');
+                        else sb.Append(c);
+                        break;
+                }
+            }
         }
 
         private static void Add(List<Span> spans, int start, int end, Color c)

@@ -379,7 +379,9 @@ namespace ScintillaNET
             using (PrintDocument doc = CreateDocument())
             using (var d = new PrintDialog { Document = doc, UseEXDialog = true })
             {
-                if (d.ShowDialog(s.FindForm()) == DialogResult.OK) doc.Print();
+                if (d.ShowDialog(s.FindForm()) != DialogResult.OK) return;
+                try { doc.Print(); }
+                catch (InvalidPrinterException ex) { MessageBox.Show(s.FindForm(), ex.Message, "Print", MessageBoxButtons.OK, MessageBoxIcon.Error); }
             }
         }
 
@@ -387,9 +389,39 @@ namespace ScintillaNET
         public void PrintPreview()
         {
             using (PrintDocument doc = CreateDocument())
-            using (var d = new PrintPreviewDialog { Document = doc, Width = 800, Height = 600 })
             {
-                d.ShowDialog(s.FindForm());
+                if (PrinterSettings.InstalledPrinters.Count > 0)
+                {
+                    using (var d = new PrintPreviewDialog { Document = doc, Width = 800, Height = 600 })
+                        d.ShowDialog(s.FindForm());
+                    return;
+                }
+                // With no printer installed the framework's preview cannot start a print job, so the
+                // same pages are drawn on A4-sized images (100 pixels an inch) and shown one below another.
+                using (var preview = new Form { Text = "Print preview", Width = 900, Height = 700, StartPosition = FormStartPosition.CenterParent })
+                {
+                    var panel = new FlowLayoutPanel { Dock = DockStyle.Fill, AutoScroll = true, FlowDirection = FlowDirection.TopDown, WrapContents = false, BackColor = Color.Gray };
+                    preview.Controls.Add(panel);
+                    var page = new Rectangle(0, 0, 827, 1169);
+                    var margins = new Rectangle(100, 100, 627, 969);
+                    printLines = s.BoxText.Split('\n');
+                    nextLine = 0;
+                    bool more = true;
+                    while (more)
+                    {
+                        var bmp = new Bitmap(page.Width, page.Height);
+                        using (Graphics g = Graphics.FromImage(bmp))
+                        {
+                            g.Clear(Color.White);
+                            var e = new PrintPageEventArgs(g, margins, page, null);
+                            PrintPage(doc, e);
+                            more = e.HasMorePages;
+                        }
+                        panel.Controls.Add(new PictureBox { Image = bmp, Size = bmp.Size, Margin = new Padding(20) });
+                    }
+                    preview.FormClosed += (o, e) => { foreach (Control c in panel.Controls) ((PictureBox)c).Image.Dispose(); };
+                    preview.ShowDialog(s.FindForm());
+                }
             }
         }
     }

@@ -30,6 +30,7 @@ namespace ScintillaNET
         internal bool SingleLine;
         internal string Lexer = "";
         internal bool Coloured;
+        internal string LexedText, LexedLanguage;
 
         private bool modified;
         private int zoom;
@@ -97,7 +98,7 @@ namespace ScintillaNET
 
             relexTimer = new Timer();
             relexTimer.Interval = 500;
-            relexTimer.Tick += (s, e) => { relexTimer.Stop(); Highlighter.Apply(this); };
+            relexTimer.Tick += (s, e) => { relexTimer.Stop(); Highlighter.Refresh(this); };
 
             Box.TextChanged += BoxTextChanged;
             Box.SelectionChanged += (s, e) =>
@@ -177,6 +178,12 @@ namespace ScintillaNET
         public GoTo GoTo { get { return goTo; } }
         public Printing Printing { get { return printing; } }
 
+        protected override void Dispose(bool disposing)
+        {
+            if (disposing) relexTimer.Dispose();
+            base.Dispose(disposing);
+        }
+
         // ---- internals ----
 
         internal string ToDoc(string boxText)
@@ -220,7 +227,9 @@ namespace ScintillaNET
         /// <summary>Replaces the whole text as one undoable step and puts the caret at caret.</summary>
         internal void ReplaceAllText(string newBoxText, int caret)
         {
-            Box.Text = newBoxText;
+            Box.Text = newBoxText; // drops the colours
+            Coloured = false;
+            LexedText = null;
             if (Box.Text != BoxText) BoxTextChanged(Box, EventArgs.Empty);
             Box.Select(Math.Min(caret, Box.TextLength), 0);
         }
@@ -327,6 +336,7 @@ namespace ScintillaNET
             try
             {
                 Box.Text = s.Text;
+                Coloured = false;
                 if (Box.Text != BoxText) BoxTextChanged(Box, EventArgs.Empty);
             }
             finally { restoring = false; }
@@ -408,7 +418,9 @@ namespace ScintillaNET
         protected override void WndProc(ref Message m)
         {
             base.WndProc(ref m);
-            if (m.Msg == 0x000F && (owner.Whitespace.Mode != WhitespaceMode.Invisible || owner.EndOfLine.IsVisible))
+            if (m.Msg != 0x000F) return; // WM_PAINT: the margin follows every scroll of the text
+            owner.GutterPanel.Invalidate();
+            if (owner.Whitespace.Mode != WhitespaceMode.Invisible || owner.EndOfLine.IsVisible)
             {
                 using (Graphics g = CreateGraphics()) Decorations.Draw(owner, g);
             }
@@ -423,6 +435,8 @@ namespace ScintillaNET
         {
             this.owner = owner;
             SetStyle(ControlStyles.AllPaintingInWmPaint | ControlStyles.OptimizedDoubleBuffer | ControlStyles.UserPaint | ControlStyles.ResizeRedraw, true);
+            SetStyle(ControlStyles.Selectable, false);
+            TabStop = false;
             BackColor = Color.FromArgb(240, 240, 240);
         }
 

@@ -1,0 +1,191 @@
+Imports System.IO
+Imports System.Reflection
+Imports LORVATRO.UI
+Imports Newtonsoft.Json.Linq
+Imports ScintillaNET
+Imports Xunit
+
+' 011 LORVATRO.UI: the required-field check of its forms, the message box kinds, and the editor of
+' every tab (LORVATROSourceControl): job 8 (format and validate XML and JSON) and job 13 (editor
+' functions). Modal dialogs are read and closed by a timer while they show.
+Public Class UITests
+
+    Private Shared Sub FreshUserFolder()
+        Dim dir As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
+        Directory.CreateDirectory(dir)
+        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", dir)
+    End Sub
+
+    Private Shared Function Lines(ByVal text As String) As String()
+        Return text.Replace(vbCrLf, vbLf).Split(ControlChars.Lf)
+    End Function
+
+    ' Runs action; when a form of type T opens meanwhile, hands it to onShown (which must close it).
+    Private Shared Sub WhileDialog(Of T As Form)(ByVal action As Action, ByVal onShown As Action(Of T))
+        Dim seen As Boolean = False
+        Dim timer As New Timer With {.Interval = 50}
+        AddHandler timer.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms
+                                       If TypeOf f Is T Then
+                                           timer.Stop()
+                                           seen = True
+                                           onShown(CType(f, T))
+                                           Exit For
+                                       End If
+                                   Next
+                               End Sub
+        timer.Start()
+        action()
+        timer.Stop()
+        Assert.True(seen, GetType(T).Name & " was not shown")
+    End Sub
+
+    ' The caption and text of the message box that action shows, closed through its OK button.
+    Private Shared Function MessageShown(ByVal action As Action) As String()
+        Dim result As String() = Nothing
+        WhileDialog(Of msgboxLORVATRO)(action,
+            Sub(m)
+                result = {m.Caption, m.Controls("txtMessage").Text}
+                m.GetType().GetMethod("btnOK_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(m, {Nothing, Nothing})
+            End Sub)
+        Return result
+    End Function
+
+    Private Shared Function NewEditor() As LORVATROSourceControl
+        FreshUserFolder()
+        Dim host As New Form
+        Dim sc As New LORVATROSourceControl
+        host.Controls.Add(sc)
+        host.Show()
+        Return sc
+    End Function
+
+    <Fact>
+    Public Sub Check_marks_every_blank_required_field_and_passes_once_they_are_filled()
+        Dim f As New frmUI
+        Dim required1 As New EPOtextbox With {.CanBeBlank = False}
+        Dim required2 As New EPOtextbox With {.CanBeBlank = False}
+        Dim optional1 As New EPOtextbox With {.CanBeBlank = True}
+        f.Controls.AddRange(New Control() {required1, required2, optional1})
+        required2.Caption = "filled"
+        Dim before As Color = optional1.Color
+
+        Assert.False(f.Check())
+        Assert.Equal(EPOcolors.colorERROR, required1.Color)
+        Assert.NotEqual(EPOcolors.colorERROR, required2.Color)
+        Assert.Equal(before, optional1.Color)
+
+        required1.Caption = "x"
+        Assert.True(f.Check())
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub Every_dialog_name_the_callers_use_reaches_its_kind_of_message_box()
+        Dim kinds = New Dictionary(Of String, msgboxLORVATRO.dlg()) From {
+            {"Error", {msgboxLORVATRO.dlg.err, msgboxLORVATRO.dlg.Critical, msgboxLORVATRO.dlg.Error, msgboxLORVATRO.dlg.Errors,
+                       msgboxLORVATRO.dlg.ERRORE, msgboxLORVATRO.dlg.Failure, msgboxLORVATRO.dlg.IError, msgboxLORVATRO.dlg.IconError,
+                       msgboxLORVATRO.dlg.kerror, msgboxLORVATRO.dlg.msgERR, msgboxLORVATRO.dlg.err_ok}},
+            {"Exclamation", {msgboxLORVATRO.dlg.exclamation, msgboxLORVATRO.dlg.Warning, msgboxLORVATRO.dlg.IconWarning,
+                             msgboxLORVATRO.dlg.IconExclamation, msgboxLORVATRO.dlg.ATTENZIONE}},
+            {"Info", {msgboxLORVATRO.dlg.information, msgboxLORVATRO.dlg.Info, msgboxLORVATRO.dlg.kInformation,
+                      msgboxLORVATRO.dlg.OK, msgboxLORVATRO.dlg.OKAPPLY}},
+            {"Question", {msgboxLORVATRO.dlg.question, msgboxLORVATRO.dlg.YesNo}}}
+        For Each kind In kinds
+            For Each d In kind.Value
+                Dim m As New msgboxLORVATRO(d, "text")
+                Assert.Equal(kind.Key, m.Caption)
+                ' A question answers Yes / No; the others have OK alone.
+                Assert.Equal(If(kind.Key = "Question", "Yes", "OK"), CType(m.Controls("btnOK"), EPObutton).Caption)
+                m.Dispose()
+            Next
+        Next
+        ' Through the program's MessageBox: a question answered by its first button gives Yes.
+        Dim answer As DialogResult
+        Dim shown = MessageShown(Sub() answer = LORVATRO.UI.MessageBox.Show("Save changes?", msgboxLORVATRO.dlg.YesNo))
+        Assert.Equal("Question", shown(0))
+        Assert.Equal(DialogResult.Yes, answer)
+    End Sub
+
+    <Fact>
+    Public Sub Job8_xml_is_indented_and_broken_xml_reports_the_parser_error_with_its_place()
+        Dim sc = NewEditor()
+        sc.Text = "<order id=""7""><item>pen</item><qty>2</qty></order>"
+        Assert.Equal(enmContentType.xml, sc.eXMLType)
+        sc.Format()
+        Assert.Equal({"<order id=""7"">", "  <item>pen</item>", "  <qty>2</qty>", "</order>"}, Lines(sc.Text.Trim()))
+
+        WhileDialog(Of msgboxLORVATRO)(AddressOf sc.ValidateXML,
+            Sub(m)
+                Assert.Equal("Info", m.Caption)
+                m.Close()
+            End Sub)
+
+        Dim broken As String = "<order><item>pen</order>"
+        sc.Text = broken
+        sc.Format()
+        Assert.Equal(broken, sc.Text)
+        Dim report As String = Nothing
+        WhileDialog(Of frmResult2)(AddressOf sc.ValidateXML,
+            Sub(r)
+                report = r.Message
+                r.Close()
+            End Sub)
+        Assert.Contains("'item' start tag on line 1 position 9 does not match the end tag of 'order'", report)
+        Assert.Contains("Line 1, position", report)
+    End Sub
+
+    <Fact>
+    Public Sub Job8_json_is_indented_and_broken_json_reports_the_reader_error_with_its_place()
+        Dim sc = NewEditor()
+        sc.Text = "{""name"":""pen"",""sizes"":[1,2],""price"":1.50}"
+        Assert.Equal(enmContentType.json, sc.eXMLType)
+        Assert.Equal("json", sc.eXMLType.ToString())   ' Save1's file extension
+        sc.Format()
+        Assert.Equal({"{", "  ""name"": ""pen"",", "  ""sizes"": [", "    1,", "    2", "  ],", "  ""price"": 1.50", "}"}, Lines(sc.Text.Trim()))
+
+        ' A top-level array goes through the {dummy:...} wrapper and comes back as the array alone.
+        sc.Text = "[{""a"":1},{""a"":2}]"
+        sc.Format()
+        Assert.StartsWith("[", sc.Text.Trim())
+        Assert.True(JToken.DeepEquals(JToken.Parse("[{""a"":1},{""a"":2}]"), JToken.Parse(sc.Text)))
+
+        Dim shown = MessageShown(Sub() sc.ValidateLORVATRO())
+        Assert.Equal({"Info", "Valid JSON"}, {shown(0), shown(1).Trim()})
+
+        Dim broken As String = "{""name"":""pen"",""sizes"":}"
+        sc.Text = broken
+        sc.Format()
+        Assert.Equal(broken, sc.Text)
+        shown = MessageShown(Sub() sc.ValidateLORVATRO())
+        Assert.Equal("Error", shown(0))
+        Assert.Contains("Unexpected character encountered while parsing value: }", shown(1))
+        Assert.Contains("line 1, position 22", shown(1))
+    End Sub
+
+    <Fact>
+    Public Sub Job13_loaded_text_reads_back_and_case_and_replace_work_on_it()
+        Dim sc = NewEditor()
+        Dim file As String = Path.GetTempFileName()
+        IO.File.WriteAllText(file, "first line" & vbCrLf & "second Line")
+        Assert.True(sc.LoadSTREAM1(file))
+        Assert.Equal("first line" & vbCrLf & "second Line", sc.Text)
+        Assert.False(sc.rtx.Scintilla.Modified)
+
+        sc.rtx.Scintilla.Selection.SelectAll()
+        sc.rtx.Scintilla.Commands.Execute(BindableCommand.UpperCase)
+        Assert.Equal("FIRST LINE" & vbCrLf & "SECOND LINE", sc.Text)
+        sc.rtx.Scintilla.Selection.SelectAll()
+        sc.rtx.Scintilla.Commands.Execute(BindableCommand.LowerCase)
+        Assert.Equal("first line" & vbCrLf & "second line", sc.Text)
+
+        sc.rtx.Scintilla.FindReplace.ShowReplace()
+        Dim dialog As Form = Application.OpenForms.Cast(Of Form)().First(Function(f) f.Text = "Replace")
+        dialog.Controls("txtFind").Text = "line"
+        dialog.Controls("txtReplace").Text = "row"
+        CType(dialog.Controls("btnReplaceAll"), Button).PerformClick()
+        Assert.Equal("first row" & vbCrLf & "second row", sc.Text)
+        dialog.Dispose()
+    End Sub
+
+End Class
