@@ -387,8 +387,8 @@ namespace WELRETRO
         }
 
         /// <summary>
-        /// Empties the content of any node whose first child is an element. Nodes with a text first
-        /// child are recursed into, which leaves their text unchanged.
+        /// Empties the text of any node whose first child is text (a leaf value). Nodes with an
+        /// element first child are recursed into, so the structure stays.
         /// </summary>
         public XmlNode CLEARVALUES(XmlNode input)
         {
@@ -403,7 +403,7 @@ namespace WELRETRO
                 {
                     if (input.ChildNodes[i].NodeType.ToString() != "XmlDeclaration")
                     {
-                        if (input.ChildNodes[i].HasChildNodes == true && input.ChildNodes[i].ChildNodes[0].Name != "#text")
+                        if (input.ChildNodes[i].HasChildNodes == true && input.ChildNodes[i].ChildNodes[0].Name == "#text")
                         {
                             input.ChildNodes[i].InnerText = d;
                         }

@@ -136,7 +136,9 @@ Partial Public Class frmMain
             Next
             storage.Close()
 
-            Application.Exit()
+            ' Application.Exit raises Closing again; Mono has no guard against that, so it runs once.
+            Static bExiting As Boolean
+            If Not bExiting Then bExiting = True : Application.Exit()
 
         End Try
 

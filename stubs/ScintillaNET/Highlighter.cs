@@ -12,6 +12,7 @@ namespace ScintillaNET
     {
         // Larger documents stay uncoloured (colouring rewrites the whole text box).
         private const int MaxLength = 200000;
+        private const int MaxSingleFixes = 1500;
 
         private static readonly Color Tag = Color.FromArgb(0, 0, 160);
         private static readonly Color Attribute = Color.FromArgb(200, 0, 0);
@@ -64,9 +65,20 @@ namespace ScintillaNET
                 {
                     // The whole text goes in once as RTF, which is far quicker than colouring span by
                     // span; if the box does not give back the same text, it is set back uncoloured.
-                    box.Rtf = ToRtf(text, spans, box.Font);
+                    List<Span> runs = Runs(text, spans);
+                    box.Rtf = ToRtf(text, runs, box.Font);
                     coloured = box.Text == text;
                     if (!coloured) box.Text = text;
+                    // Mono's RTF reader gives a one-character run the colour of the run before it, so
+                    // those are coloured again one by one (slow, hence the limit).
+                    int fixes = 0;
+                    for (int i = 1; coloured && i < runs.Count && fixes < MaxSingleFixes; i++)
+                    {
+                        if (runs[i].Length != 1) continue;
+                        box.Select(runs[i].Start, 1);
+                        box.SelectionColor = runs[i].Color.IsEmpty ? box.ForeColor : runs[i].Color;
+                        fixes++;
+                    }
                 }
                 else
                 {
@@ -86,24 +98,56 @@ namespace ScintillaNET
             s.GutterPanel.Invalidate();
         }
 
-        private static string ToRtf(string text, List<Span> spans, Font font)
+        // Runs cover the whole text (Color.Empty for uncoloured text); blank gaps join the run before.
+        private static List<Span> Runs(string text, List<Span> spans)
         {
-            var colours = new List<Color>();
-            var sb = new StringBuilder(text.Length * 2);
-            var body = new StringBuilder(text.Length + spans.Count * 10);
+            var runs = new List<Span>();
             int pos = 0;
             foreach (Span sp in spans)
             {
                 if (sp.Start < pos) continue;
-                Escape(text, pos, sp.Start, body);
-                int c = colours.IndexOf(sp.Color);
-                if (c < 0) { colours.Add(sp.Color); c = colours.Count - 1; }
-                body.Append("\\cf").Append(c + 1).Append(' ');
-                Escape(text, sp.Start, sp.Start + sp.Length, body);
-                body.Append("\\cf0 ");
+                AddRun(runs, text, pos, sp.Start, Color.Empty);
+                AddRun(runs, text, sp.Start, sp.Start + sp.Length, sp.Color);
                 pos = sp.Start + sp.Length;
             }
-            Escape(text, pos, text.Length, body);
+            AddRun(runs, text, pos, text.Length, Color.Empty);
+            return runs;
+        }
+
+        private static void AddRun(List<Span> runs, string text, int start, int end, Color c)
+        {
+            if (end <= start) return;
+            if (runs.Count > 0)
+            {
+                Span last = runs[runs.Count - 1];
+                bool blank = true;
+                for (int i = start; i < end && blank; i++) blank = char.IsWhiteSpace(text[i]);
+                if (last.Color == c || blank)
+                {
+                    last.Length += end - start;
+                    runs[runs.Count - 1] = last;
+                    return;
+                }
+            }
+            runs.Add(new Span { Start = start, Length = end - start, Color = c });
+        }
+
+        private static string ToRtf(string text, List<Span> runs, Font font)
+        {
+            var colours = new List<Color>();
+            var sb = new StringBuilder(text.Length * 2);
+            var body = new StringBuilder(text.Length + runs.Count * 6);
+            foreach (Span run in runs)
+            {
+                int c = 0;
+                if (!run.Color.IsEmpty)
+                {
+                    c = colours.IndexOf(run.Color) + 1;
+                    if (c == 0) { colours.Add(run.Color); c = colours.Count; }
+                }
+                body.Append("\\cf").Append(c).Append(' ');
+                Escape(text, run.Start, run.Start + run.Length, body);
+            }
             sb.Append("{\\rtf1\\ansi\\deff0{\\fonttbl{\\f0\\fmodern ").Append(font.Name).Append(";}}{\\colortbl ;");
             foreach (Color c in colours)
                 sb.Append("\\red").Append(c.R).Append("\\green").Append(c.G).Append("\\blue").Append(c.B).Append(';');

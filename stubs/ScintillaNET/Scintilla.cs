@@ -41,6 +41,7 @@ namespace ScintillaNET
         private readonly List<Snapshot> undoStack = new List<Snapshot>();
         private readonly List<Snapshot> redoStack = new List<Snapshot>();
         private const int UndoLimit = 200;
+        private const int RelexMaxLength = 60000;
         private bool restoring, painting, typedKey, lastWasTyping;
         private DateTime lastTypingTime;
         private int caretBeforeChange;
@@ -276,7 +277,8 @@ namespace ScintillaNET
             RebuildLineStarts();
             modified = true;
             caretBeforeChange = Box.SelectionStart;
-            if (Lexer.Length > 0) { relexTimer.Stop(); relexTimer.Start(); }
+            // Re-colouring after edits rewrites the whole box, so it is left out for long texts.
+            if (Lexer.Length > 0 && now.Length <= RelexMaxLength) { relexTimer.Stop(); relexTimer.Start(); }
             GutterPanel.Invalidate();
             OnTextChanged(EventArgs.Empty);
         }

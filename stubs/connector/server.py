@@ -11,7 +11,8 @@ Serves on 127.0.0.1 what 014 VELVAFEN (EXC, frmEXC) and 009's LORVATRO Connector
         "RESPONSE"; sample values give each field's type, e.g. "CHAR(12)"), wrapped as C(...) when
         a callback is given (JSONP). The operation falls back to the soapAction header;
         json_format/json_strip are accepted and not used.
-Other calls get a SOAP fault (POST) or 404/400 (GET). No login is checked.
+A sap-client header naming a client that functions.json doesn't list gets a logon fault; other
+calls get a SOAP fault (POST) or 404/400 (GET). User and password are not checked.
 Start: python3 stubs/connector/server.py [--port 8787] [--data stubs/connector/functions.json]
 """
 import argparse, json, os, re, sys
@@ -26,9 +27,13 @@ LIST_FM = "/LORVATRO1/GFMC_FUNCTION_LIST"
 DATA = os.path.join(os.path.dirname(os.path.abspath(__file__)), "functions.json")
 
 
-def functions():
+def data():
     with open(DATA, encoding="utf-8") as f:
-        return json.load(f)["functions"]
+        return json.load(f)
+
+
+def functions():
+    return data()["functions"]
 
 
 def xml_name(fm):           # SAP writes "/" in names as "_-" in XML
@@ -97,7 +102,16 @@ class Handler(BaseHTTPRequestHandler):
         self.end_headers()
         self.wfile.write(data)
 
+    def bad_client(self):      # SAP refuses a logon to a client it doesn't have; empty = default client
+        client = (self.headers.get("sap-client") or "").strip()
+        if client and client not in data().get("clients", [client]):
+            self.answer(500, "text/xml; charset=utf-8", fault("Client", "Logon failed: client %s is not available in this system" % client))
+            return True
+        return False
+
     def do_POST(self):
+        if self.bad_client():
+            return
         body = self.rfile.read(int(self.headers.get("Content-Length") or 0))
         try:
             call = list(ET.fromstring(body).find("{%s}Body" % SOAP_NS))[0]
@@ -119,6 +133,8 @@ class Handler(BaseHTTPRequestHandler):
                     "</soap-env:Body></soap-env:Envelope>" % (SOAP_NS, e, NS_BASE, e, rows, e))
 
     def do_GET(self):
+        if self.bad_client():
+            return
         url = urlsplit(self.path)
         query = dict(parse_qsl(url.query, keep_blank_values=True))
         op = (query.get("operation") or self.headers.get("soapAction") or "").strip().strip('"')
