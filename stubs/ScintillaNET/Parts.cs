@@ -144,7 +144,7 @@ namespace ScintillaNET
     {
         private readonly Scintilla s;
         internal Line(Scintilla s, int number) { this.s = s; Number = number; }
-        public int Number { get; private set; }
+        internal int Number { get; private set; }
 
         public void AddMarker(int marker)
         {

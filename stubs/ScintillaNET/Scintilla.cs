@@ -323,7 +323,6 @@ namespace ScintillaNET
             return n;
         }
 
-        internal bool CanUndo { get { return undoStack.Count > 0; } }
 
         internal void Undo() { Restore(undoStack, redoStack); }
         internal void Redo() { Restore(redoStack, undoStack); }
