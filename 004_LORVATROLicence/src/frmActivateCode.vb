@@ -127,7 +127,7 @@ Public Class frmActivateCode
         If System.IO.File.Exists(pAppDir & "config\registration.xml") Then
             ' file exits -> try deserialize
             Dim readOK As Boolean = False
-            DsCustomer.ReadXml(New StringReader(File.ReadAllText(pAppDir & "config\registration.xml")))
+            DsCustomer.ReadXml(pAppDir & "config\registration.xml")
             Dim dt As DataTable = DsCustomer.Tables(0)
             Dim row As DataRow = DsCustomer.Tables(0).Rows(0)
             Try

@@ -14,7 +14,7 @@ Public Class frmFeedBack
         MyBase.New()
 
         pEmail = EmailTo
-        pFile = WorkingDirectory & "config\registration.xml"
+        pFile = WorkingDirectory & "\config\registration.xml"
 
         'This call is required by the Windows Form Designer.
         InitializeComponent()
@@ -82,7 +82,7 @@ Public Class frmFeedBack
             txtTo.Caption = pEmail
             Dim xmlDoc As New DataSet()
             'Read the xml schema and xml document into the new dataset.
-            xmlDoc.ReadXml(New StringReader(File.ReadAllText(pFile)))
+            xmlDoc.ReadXml(pFile)
             Dim XmlTable As DataTable = xmlDoc.Tables(1)
             Dim XmlView As DataRow = xmlDoc.Tables(1).Rows(0)
             ' A missing txtemail column leaves the sender empty, which keeps the From field

@@ -58,7 +58,7 @@ Partial Public Class frmRegistration
                 xmlText = EPOlicense.WriteXML(txtName.Caption, TxtOrganization.Caption, txtAddress.Caption, txtCity.Caption, txtCountry.Caption, txtPhone.Caption, txtZip.Caption, txtemail.Caption, pLicName, pAppName, 0, major, minor, build, revision, pFileNameOptions)
 
                 ' False overwrites any earlier file rather than appending to it.
-                Dim objStreamWriter As New System.IO.StreamWriter(pAppDir & "config\registration.xml", False)
+                Dim objStreamWriter As New System.IO.StreamWriter(pAppDir & "\config\registration.xml", False)
                 objStreamWriter.Write(xmlText)
                 objStreamWriter.Close()
                 If bPass = True Then
@@ -82,7 +82,7 @@ Partial Public Class frmRegistration
 
             If IO.File.Exists(pAppDir & "config\registration.xml") Then
 
-                XMLds.ReadXml(New IO.StringReader(IO.File.ReadAllText(pAppDir & "config\registration.xml")))
+                XMLds.ReadXml(pAppDir & "config\registration.xml")
                 Dim XMLdt As DataTable = XMLds.Tables(1)
                 ' Only the first Registration row is used. A missing table or row throws and
                 ' is swallowed by the outer Catch, so the form just opens empty.

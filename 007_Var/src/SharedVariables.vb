@@ -360,7 +360,7 @@ Public Class SharedVariables
                 sw.Close()
             End If
 
-            dsPreset.ReadXml(New IO.StringReader(IO.File.ReadAllText(filename)))
+            dsPreset.ReadXml(filename)
         Catch
 
         End Try
@@ -585,7 +585,7 @@ Public Class SharedVariables
             If Not System.IO.Directory.Exists(mainDIR) Then
                 System.IO.Directory.CreateDirectory(mainDIR)
             End If
-            mainDIR = roaming & "Config"
+            mainDIR = roaming & "config"
             If Not System.IO.Directory.Exists(mainDIR) Then
                 System.IO.Directory.CreateDirectory(mainDIR)
             End If

@@ -9,8 +9,6 @@ Imports System.Data
 Public Class options
 
     Private Shared Function OptionsFile(ByVal file As String) As String
-        ' Callers join a folder ending in "\" with "\config\...": "\\" and "\" name the same path.
-        file = file.Replace("\\", "\")
         If file.EndsWith(".xml", StringComparison.OrdinalIgnoreCase) Then Return file
         Return file & "config\options.xml"
     End Function
@@ -24,7 +22,7 @@ Public Class options
         If IsOptionsFile(file) Then Return Var.SharedVariables.GetTable(OptionsFile(file))
         Dim ds As New DataSet
         Try
-            ds.ReadXml(New IO.StringReader(IO.File.ReadAllText(OptionsFile(file))))
+            ds.ReadXml(OptionsFile(file))
         Catch
         End Try
         Return ds
