@@ -136,7 +136,9 @@ Partial Class frmHeaders
         Me.EpOgrid1.RowHeaderWidth = 0
         Me.EpOgrid1.Size = New System.Drawing.Size(624, 331)
         Me.EpOgrid1.TabIndex = 17
-        Me.EpOgrid1.TableStyles.AddRange(New System.Windows.Forms.DataGridTableStyle() {Me.DataGridTableStyle4, Me.DataGridTableStyle3, Me.DataGridTableStyle2, Me.DataGridTableStyle1})
+        ' Mono refuses a second style with the same (here empty) mapping name, so only one of the four
+        ' blank styles is added; FillHeaders clears them at Load in any case.
+        Me.EpOgrid1.TableStyles.AddRange(New System.Windows.Forms.DataGridTableStyle() {Me.DataGridTableStyle1})
         '
         'DataGridTableStyle4
         '

@@ -410,7 +410,7 @@ Partial Public Class frmMain
         CreateWSDLfromEXCNew(True, False)
     End Sub
 
-    Private Sub CreateTMIWSDLresponseTabToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CreateTMIWSDLresponseTabToolStripMenuItem.Click
+    Private Sub CreateTMIWSDLresponseTabToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CreateTMIWSDLresponseTabToolStripMenuItem.Click, CreateTMIWSDLGETToolStripMenuItem.Click
 
         Dim sRes As String = ""
         Dim iCountResponse As Integer = 0
@@ -706,11 +706,11 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub CreateWSDLFromLORVATROConnectorresponseTabToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CreateWSDLFromLORVATROConnectorresponseTabToolStripMenuItem.Click
-        CreateWSDLfromEXCNew_General(False)
+        CreateWSDlfromEXCNew_Local(False)
     End Sub
 
     Private Sub CreateWSDLFromLORVATROConnectorresponseTabXSDToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CreateWSDLFromLORVATROConnectorresponseTabXSDToolStripMenuItem.Click
-        CreateWSDLfromEXCNew_General(True)
+        CreateWSDlfromEXCNew_Local(True)
     End Sub
 
     Private Sub CreateJSONFromLORVATROConnectorresponseTabIfjsonToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CreateJSONFromLORVATROConnectorresponseTabIfjsonToolStripMenuItem1.Click

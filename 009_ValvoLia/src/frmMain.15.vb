@@ -418,13 +418,13 @@ Partial Public Class frmMain
         OpenFile(Nothing, False)
     End Sub
 
-    Private Sub btnSaveSend_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSaveSend.Click
+    Private Sub btnSaveSend_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSaveSend.Click, ToolStripMenuItemSave.Click
         ' Nothing as file name leaves the target to SaveRequest; True matches the default
         ' NeedStart used by the save-all calls.
         SaveRequest(Nothing, True)
     End Sub
 
-    Private Sub ToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSaveAS.Click
+    Private Sub ToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSaveAS.Click, ToolStripMenuItemSaveAs.Click
         SaveRequestAS()
     End Sub
 

@@ -299,7 +299,7 @@ nextTest:
     End Sub
 
     Private Sub txtURL_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtURL.KeyDown
-        If e.KeyCode = Keys.Enter Then GetRequest()
+        If e.KeyCode = Keys.Enter AndAlso e.Modifiers = Keys.None Then GetRequest()
         If e.KeyCode = Keys.Enter AndAlso e.Modifiers = Keys.Shift Then PostRequest()
         If e.Control AndAlso e.KeyCode = Keys.V Then ImproveURI()
     End Sub

@@ -28,6 +28,8 @@ Partial Public Class frmMain
 #Region "Components Main"
 
     Private Sub frmMain_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+        Static bExiting As Boolean
+        If bExiting Then Exit Sub
 
         Dim LocalLogDirectory As String
         Dim fileArray As String()
@@ -136,8 +138,9 @@ Partial Public Class frmMain
             Next
             storage.Close()
 
-            ' Application.Exit raises Closing again; Mono has no guard against that, so it runs once.
-            Static bExiting As Boolean
+            ' Application.Exit raises Closing again; Mono has no guard against that, so the second
+            ' Closing returns at the top (a second save would store config_last without its tabs,
+            ' whose files were deleted above).
             If Not bExiting Then bExiting = True : Application.Exit()
 
         End Try

@@ -237,7 +237,7 @@ Public Class frmOptionXMLTransmitter
                 End If
 
                 '/Add Rows colums if doesn't exsit else change old value
-                If Not value Is Nothing Then
+                If Not value Is Nothing AndAlso ctrl.Name <> "" Then ' Mono's ErrorProvider puts a nameless ErrorWindow on the page
                     If tb.Columns.Contains(ctrl.name) = False Then
                         tb.Columns.Add(ctrl.name)
                         tb.Rows(0).Item(ctrl.name) = value

@@ -113,6 +113,8 @@ class Handler(BaseHTTPRequestHandler):
         if self.bad_client():
             return
         body = self.rfile.read(int(self.headers.get("Content-Length") or 0))
+        if "ifwsdl" in self.path or "ifjson" in self.path:   # an interface query sent with the program's current method (009 "BRAVIBEX WSDL (GET)" uses POST in GET-POST mode)
+            return self.do_GET()
         try:
             call = list(ET.fromstring(body).find("{%s}Body" % SOAP_NS))[0]
         except Exception:

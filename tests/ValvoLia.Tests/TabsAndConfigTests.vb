@@ -3,9 +3,10 @@ Imports System.Reflection
 Imports Xunit
 Imports ValvoLia
 
-' Jobs 7-12: request/response tabs, format and validate, configurations, clear, program log, panes.
-' Each test starts the program's main window on its own empty user folder (Mono reads ApplicationData
-' from XDG_CONFIG_HOME), set up as Sub Main does before Application.Run(New frmMain).
+' Jobs 7-12 through the main window's own handlers: request/response tabs, format and validate,
+' configurations, clear, the program log and the panes. Each test starts the window on its own empty
+' user folder (Mono reads ApplicationData from XDG_CONFIG_HOME), as Sub Main opens it. The modal
+' windows a click opens (file dialogs, messages) are answered by a window timer, as a user would.
 Public Class TabsAndConfigTests
 
     Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
@@ -18,13 +19,15 @@ Public Class TabsAndConfigTests
         End If
         Var.SharedVariables.ApplicationName = "LORVATRO Transmitter"
         LORVATRO.config.options.Check()
+        ' Windows of earlier tests still hang on frmView's Shared event.
+        GetType(frmView).GetField("UpdateViewEvent", BindingFlags.Static Or BindingFlags.NonPublic).SetValue(Nothing, Nothing)
         Dim f As New frmMain
         f.Show()
         Application.DoEvents()
         Return f
     End Function
 
-    ' Designer controls are Friend properties, the form's own values private fields.
+    ' Designer controls are Friend properties, the window's own values private fields.
     Private Shared Function M(ByVal o As Object, ByVal name As String) As Object
         Dim p As PropertyInfo = o.GetType().GetProperty(name, Flags)
         If p IsNot Nothing Then Return p.GetValue(o, Nothing)
@@ -38,45 +41,151 @@ Public Class TabsAndConfigTests
         Throw New MissingMethodException(method)
     End Function
 
-    Private Shared Sub Click(ByVal f As Object, ByVal handler As String)
-        Run(f, handler, Nothing, EventArgs.Empty)
+    Private Shared Sub Click(ByVal o As Object, ByVal handler As String)
+        Run(o, handler, Nothing, EventArgs.Empty)
         Application.DoEvents()
+    End Sub
+
+    Private Shared Sub Pump(ByVal ms As Integer)
+        Dim until As DateTime = Now.AddMilliseconds(ms)
+        While Now < until
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
     End Sub
 
     Private Shared Function Editor(ByVal page As TabPage) As LORVATRO.UI.LORVATROSourceControl
         Return CType(page.Controls(0), LORVATRO.UI.LORVATROSourceControl)
     End Function
 
+    Private Shared Function FileOf(ByVal page As TabPage) As String
+        Return CType(page.Tag, LORVATRO.UI.TagControlClass).FileName
+    End Function
+
+    Private Shared Function NewFile(ByVal name As String) As String
+        Dim dir As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
+        Directory.CreateDirectory(dir)
+        Return Path.Combine(dir, name)
+    End Function
+
+    ''' <summary>
+    ''' Answers the modal windows opened while it runs: a file dialog gets fileName typed into its
+    ''' name box and is confirmed; any other window (message, validation result) is closed. The
+    ''' texts of every window seen are kept in Seen.
+    ''' </summary>
+    Private Class Answer
+        Implements IDisposable
+        Public ReadOnly Seen As New List(Of String)
+        Private WithEvents T As New Timer With {.Interval = 200}
+        Private ReadOnly FileName As String
+
+        Public Sub New(Optional ByVal fileName As String = Nothing)
+            Me.FileName = fileName
+            T.Start()
+        End Sub
+
+        Private Shared Sub Walk(ByVal c As Control, ByVal all As List(Of Control))
+            all.Add(c)
+            For Each k As Control In c.Controls
+                Walk(k, all)
+            Next
+        End Sub
+
+        Private Sub T_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles T.Tick
+            For Each w As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                If Not w.Visible OrElse Not w.Modal Then Continue For
+                Dim all As New List(Of Control)
+                Walk(w, all)
+                Seen.Add(String.Join(" | ", all.Select(Function(c) c.Text)))
+                Dim ok As Button = all.OfType(Of Button)().FirstOrDefault(Function(b) b.Text = "Save" OrElse b.Text = "Open")
+                Dim name As ComboBox = all.OfType(Of ComboBox)().FirstOrDefault(Function(c) c.GetType() Is GetType(ComboBox) AndAlso
+                                           Not c.Items.Cast(Of Object)().Any(Function(i) i.ToString().Contains("(*.")))
+                If FileName IsNot Nothing AndAlso ok IsNot Nothing AndAlso name IsNot Nothing Then
+                    name.Text = FileName
+                    ok.PerformClick()
+                Else
+                    w.Close()
+                End If
+            Next
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            T.Dispose()
+        End Sub
+    End Class
+
+    ' Job 7: File›New makes a request tab with its own file under XML\<date>\; a file dropped on the
+    ' request tabs opens; an edit marks the caption and Save writes it back; a response tab is saved
+    ' and deleted with its file; Close All leaves only the first tab.
     <Fact>
-    Public Sub Explore()
+    Public Sub Request_and_response_tabs_open_save_close_and_delete()
         Dim f As frmMain = StartMain()
         Dim send As TabControl = M(f, "tabControlSend")
         Dim rec As TabControl = M(f, "tabControlReceived")
-        Console.WriteLine("WD=" & Var.SharedVariables.WorkingDirectory & " send=" & send.TabPages.Count & " rec=" & rec.TabPages.Count)
-        Console.WriteLine("options exists=" & File.Exists(Var.SharedVariables.WorkingDirectory & "config\options.xml"))
+
         Click(f, "ToolStripMenuItemNew_Click")
-        Console.WriteLine("after new send=" & send.TabPages.Count & " sel=" & send.SelectedTab.Text)
-        Dim tcc As LORVATRO.UI.TagControlClass = send.SelectedTab.Tag
-        Console.WriteLine("file=" & tcc.FileName & " exists=" & File.Exists(tcc.FileName))
-        Editor(send.SelectedTab).Text = "<a><b>1</b></a>"
-        Click(f, "btnFormat_Click")
-        Console.WriteLine("formatted=[" & Editor(send.SelectedTab).Text & "]")
+        Assert.Equal(2, send.TabPages.Count)
+        Assert.True(File.Exists(FileOf(send.SelectedTab)))
+        Assert.StartsWith(Var.SharedVariables.WorkingDirectory & "XML\" & CStr(M(f, "LogDirectory")) & "\Request_", FileOf(send.SelectedTab))
+
+        Dim order As String = NewFile("order.xml")
+        File.WriteAllText(order, "<order><id>7</id></order>")
+        Dim drop As New DataObject(DataFormats.FileDrop, New String() {order})
+        Run(f, "tabControlSend_DragDrop", send, New DragEventArgs(drop, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
+        Assert.Equal(3, send.TabPages.Count)
+        Assert.Equal("<order><id>7</id></order>", Editor(send.SelectedTab).Text)
+        Editor(send.SelectedTab).Text = "<order><id>8</id></order>"
+        Pump(1600)
+        Assert.EndsWith("*", send.SelectedTab.Text)
+        Click(f, "btnSaveSend_Click_1")
+        Assert.Equal("<order><id>8</id></order>", File.ReadAllText(order))
+        Assert.False(send.SelectedTab.Text.EndsWith("*"))
+
         Click(f, "btnBlankRight_Click")
-        Console.WriteLine("after blank right rec=" & rec.TabPages.Count & " sel=" & rec.SelectedTab.Text)
-        Dim lst As ListView = M(f, "lstInfo")
-        Console.WriteLine("log rows=" & lst.Items.Count)
-        For Each it As ListViewItem In lst.Items
-            Console.WriteLine("  log: " & it.SubItems(4).Text & " / " & it.SubItems(5).Text)
-        Next
+        Editor(rec.SelectedTab).Text = "<answer/>"
+        Click(f, "btnSaveResponse_Click_1")
+        Dim answerFile As String = FileOf(rec.SelectedTab)
+        Assert.Equal("<answer/>", File.ReadAllText(answerFile))
+        Click(f, "btnDeleteReceived_Click")
+        Assert.Equal(1, rec.TabPages.Count)
+        Assert.False(File.Exists(answerFile))
+
+        Click(f, "ToolStripMenuItemCloseAll_Click")
+        Assert.Equal(1, send.TabPages.Count)
         f.Close()
-        Application.DoEvents()
-        For Each fn As String In Directory.GetFileSystemEntries(Var.SharedVariables.WorkingDirectory, "*", SearchOption.AllDirectories)
-            Console.WriteLine("  " & fn)
-        Next
     End Sub
 
+    ' Job 8: well-formed XML and JSON are indented; a broken document stays as typed, and Validate
+    ' shows the reader's error with its line and position.
     <Fact>
-    Public Sub Explore9()
+    Public Sub Format_indents_and_validate_reports_a_broken_document_with_its_place()
+        Dim f As frmMain = StartMain()
+        Dim send As TabControl = M(f, "tabControlSend")
+        Dim rec As TabControl = M(f, "tabControlReceived")
+        Click(f, "ToolStripMenuItemNew_Click")
+        Editor(send.SelectedTab).Text = "<a><b>1</b></a>"
+        Click(f, "btnFormat_Click")
+        Assert.Equal("<a>" & vbLf & "  <b>1</b>" & vbLf & "</a>", Editor(send.SelectedTab).Text.Replace(vbCr, ""))
+        Click(f, "btnBlankRight_Click")
+        Editor(rec.SelectedTab).Text = "{""a"":[1,2]}"
+        Click(f, "btnFormatResponse_Click")
+        Assert.Contains(vbLf & "  ""a"": [", Editor(rec.SelectedTab).Text.Replace(vbCr, ""))
+
+        Editor(send.SelectedTab).Text = "<a><b>1</b>"
+        Click(f, "btnFormat_Click")
+        Assert.Equal("<a><b>1</b>", Editor(send.SelectedTab).Text)
+        Using answer As New Answer()
+            Click(f, "ToolStripButton3_Click")
+            Assert.Contains(answer.Seen, Function(s) s.Contains("The following elements are not closed: a. Line 1, position 12."))
+        End Using
+        f.Close()
+    End Sub
+
+    ' Job 9: File›Save Configuration stores two tabs, the URL and a header into a .zip
+    ' (LORVATRO.Storage.Configuration); File›Open Configuration brings them back on a fresh start,
+    ' and so does the file dropped on the request tabs.
+    <Fact>
+    Public Sub Configuration_saved_to_a_zip_opens_again_on_a_fresh_start()
         Dim f As frmMain = StartMain()
         Dim send As TabControl = M(f, "tabControlSend")
         Click(f, "ToolStripMenuItemNew_Click")
@@ -85,25 +194,94 @@ Public Class TabsAndConfigTests
         Editor(send.SelectedTab).Text = "{""second"":2}"
         CType(M(f, "txtURL"), ComboBox).Text = "http://127.0.0.1:8787/svc"
         Run(f, "AddHeader", "SOAPAction", "urn:op")
+        Dim zip As String = NewFile("config_session.zip")
+        Using New Answer(zip)
+            Click(f, "SaveConfigurationToolStripMenuItem_Click")
+        End Using
+        Assert.True(File.Exists(zip))
         f.Close()
-        Application.DoEvents()
-        Dim wd As String = Var.SharedVariables.WorkingDirectory
-        Console.WriteLine(File.ReadAllText(wd & "config\config_last.xml"))
-        Dim g As frmMain = StartMain(False)
+
+        Dim g As frmMain = StartMain()
+        Using New Answer(zip)
+            Click(g, "OpenConfigurationToolStripMenuItem_Click")
+        End Using
         send = M(g, "tabControlSend")
-        Console.WriteLine("restart send=" & send.TabPages.Count & " url=" & CType(M(g, "txtURL"), ComboBox).Text)
-        For Each p As TabPage In send.TabPages
-            Dim t As String = ""
-            If p.Controls.Count > 0 Then t = Editor(p).Text
-            Console.WriteLine("  tab " & p.Name & " [" & p.Text & "] = " & t)
-        Next
-        For Each h As ZensaLin.HTTPheaders In CType(M(g, "aLORVATRO_H"), ArrayList)
-            Console.WriteLine("  header " & h.Name & "=" & h.Value)
-        Next
-        Dim lst As ListView = M(g, "lstInfo")
-        For Each it As ListViewItem In lst.Items
-            Console.WriteLine("  log: " & it.SubItems(4).Text & " / " & it.SubItems(5).Text)
-        Next
+        Assert.Equal(3, send.TabPages.Count)
+        Assert.Equal("<first>1</first>", Editor(send.TabPages(1)).Text)
+        Assert.Equal("{""second"":2}", Editor(send.TabPages(2)).Text)
+        Assert.Equal("http://127.0.0.1:8787/svc", CType(M(g, "txtURL"), ComboBox).Text)
+        Assert.Contains(CType(M(g, "aLORVATRO_H"), ArrayList).Cast(Of ZensaLin.HTTPheaders)(), Function(h) h.Name = "SOAPAction" AndAlso h.Value = "urn:op")
+
+        ' A dropped file named config_… opens as a configuration.
+        Click(g, "ToolStripMenuItemCloseAll_Click")
+        Dim drop As New DataObject(DataFormats.FileDrop, New String() {zip})
+        Run(g, "tabControlSend_DragDrop", send, New DragEventArgs(drop, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
+        Assert.Equal(3, send.TabPages.Count)
+        Assert.Equal("{""second"":2}", Editor(send.TabPages(2)).Text)
+        g.Close()
+    End Sub
+
+    ' Job 10: Clear›URL history empties the address list; Clear›All closes every added tab on both
+    ' sides, empties the log and the send headers.
+    <Fact>
+    Public Sub Clear_all_empties_tabs_log_and_headers_and_the_url_history()
+        Dim f As frmMain = StartMain()
+        Dim send As TabControl = M(f, "tabControlSend")
+        Dim rec As TabControl = M(f, "tabControlReceived")
+        Dim lstInfo As ListView = M(f, "lstInfo")
+        Dim txtURL As ComboBox = M(f, "txtURL")
+        txtURL.Items.Add("http://127.0.0.1:8787/a")
+        CType(M(f, "urlList"), AutoCompleteStringCollection).Add("http://127.0.0.1:8787/a")
+        Click(f, "URLHistoryToolStripMenuItem_Click")
+        Assert.Empty(txtURL.Items)
+        Assert.Equal(0, CType(M(f, "urlList"), AutoCompleteStringCollection).Count)
+
+        Click(f, "ToolStripMenuItemNew_Click")
+        Click(f, "btnBlankRight_Click")
+        Run(f, "AddInfoText", "row", Now, Now, "true")
+        Click(f, "AllToolStripMenuItem_Click")
+        Assert.Equal(1, send.TabPages.Count)
+        Assert.Equal(1, rec.TabPages.Count)
+        Assert.Empty(lstInfo.Items)
+        Assert.Equal(0, CType(M(f, "aLORVATRO_H"), ArrayList).Count)
+        f.Close()
+    End Sub
+
+    ' Job 11: File›Save Program Log writes each log row to the .txt file chosen.
+    <Fact>
+    Public Sub Program_log_is_written_to_the_chosen_txt_file()
+        Dim f As frmMain = StartMain()
+        Run(f, "AddInfoText", "first row", Now, Now, "true")
+        Run(f, "AddInfoText", "second row", Now, Now, "Alert")
+        Dim log As String = NewFile("log.txt")
+        Using New Answer(log)
+            Click(f, "SaveProgramLogToolStripMenuItem_Click")
+        End Using
+        Dim lines() As String = File.ReadAllLines(log).Where(Function(l) l.Length > 0).ToArray()
+        Assert.Equal(CType(M(f, "lstInfo"), ListView).Items.Count, lines.Length)
+        Assert.Contains(lines, Function(l) l.EndsWith(";first row;true"))
+        Assert.Contains(lines, Function(l) l.EndsWith(";second row;Alert"))
+        f.Close()
+    End Sub
+
+    ' Job 12: View›Display opens frmView; the HTTP headers pane unticked there is hidden and the
+    ' program log (hidden at a first start) ticked is shown, and both stay so at the next start.
+    <Fact>
+    Public Sub Panes_chosen_in_frmView_stay_so_after_a_restart()
+        Dim f As frmMain = StartMain()
+        Assert.True(CType(M(f, "SplitContainer1"), SplitContainer).Panel2Collapsed)
+        Click(f, "ToolStripMenuItemDisplay_Click")
+        Dim v As frmView = Application.OpenForms.OfType(Of frmView)().Single()
+        CType(M(v, "chHeaders"), LORVATRO.UI.EPOcheckbox).Checked = False
+        CType(M(v, "chLog"), LORVATRO.UI.EPOcheckbox).Checked = True
+        Assert.True(CType(M(f, "SplitContainer2"), SplitContainer).Panel2Collapsed)
+        Assert.False(CType(M(f, "SplitContainer1"), SplitContainer).Panel2Collapsed)
+        Click(v, "btnClose_Click")
+        f.Close()
+
+        Dim g As frmMain = StartMain(False)
+        Assert.True(CType(M(g, "SplitContainer2"), SplitContainer).Panel2Collapsed)
+        Assert.False(CType(M(g, "SplitContainer1"), SplitContainer).Panel2Collapsed)
         g.Close()
     End Sub
 
