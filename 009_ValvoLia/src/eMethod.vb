@@ -10,4 +10,5 @@ Public Enum eMethod
     eDELETE = 5
     eTRACE = 6
     eCONNECT = 7
+    ePATCH = 8
 End Enum

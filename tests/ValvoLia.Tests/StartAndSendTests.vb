@@ -46,6 +46,7 @@ Public Class StartAndSendTests
                     Dim ctx As HttpListenerContext = listener.GetContext()
                     Dim s As New Seen With {.Method = ctx.Request.HttpMethod, .Query = ctx.Request.Url.Query,
                         .Body = New StreamReader(ctx.Request.InputStream).ReadToEnd(), .Headers = ctx.Request.Headers}
+                    If ctx.Request.Url.AbsolutePath.EndsWith("slow") Then Threading.Thread.Sleep(4000)
                     SyncLock Requests
                         Requests.Add(s)
                     End SyncLock
@@ -174,8 +175,13 @@ Public Class StartAndSendTests
         Dim mainMethod As MethodInfo = GetType(frmMain).Assembly.GetType("ValvoLia.main").GetMethod("Main")
         Dim titles As New List(Of String), boxes As New List(Of String), reopened As String = Nothing
         Dim runNo As Integer = 0, handledRun As Integer = -1
-        DropOldWindowHandlers()
-        Dim t As System.Windows.Forms.Timer = OnTick(Sub()
+        Dim failure As Exception = Nothing
+        ' Sub Main runs on a thread of its own: Mono keeps the ended Application.Run's main window as
+        ' the owner of later drop-down menus on that thread, which would break the other tests.
+        Dim ui As New Threading.Thread(
+            Sub()
+                DropOldWindowHandlers()
+                Dim t As System.Windows.Forms.Timer = OnTick(Sub()
                                     Dim box As LORVATRO.UI.msgboxLORVATRO = OpenForm(Of LORVATRO.UI.msgboxLORVATRO)()
                                     If box IsNot Nothing Then boxes.Add(box.Text) : box.Close() : Return
                                     Dim f As frmMain = OpenForm(Of frmMain)()
@@ -191,20 +197,27 @@ Public Class StartAndSendTests
                                     End If
                                     f.Close()
                                 End Sub)
-        Try
-            mainMethod.Invoke(Nothing, New Object() {New String() {}})
-            Dim wd As String = Var.SharedVariables.WorkingDirectory
-            Assert.True(File.Exists(wd & "config\options.xml"))
-            Assert.Contains("<saveChboxUseFireWall>False</saveChboxUseFireWall>", File.ReadAllText(wd & "config\options.xml"))
-            Assert.True(Directory.Exists(wd & "XML") AndAlso Directory.Exists(wd & "Log"))
-            Assert.True(File.Exists(Var.SharedVariables.WorkingDirectoryLicence & "XML.dat"))
-            Assert.True(File.Exists(wd & "config\config_last.zip"))
-            runNo = 1
-            DropOldWindowHandlers()
-            mainMethod.Invoke(Nothing, New Object() {New String() {}})
-        Finally
-            t.Dispose()
-        End Try
+                Try
+                    mainMethod.Invoke(Nothing, New Object() {New String() {}})
+                    runNo = 1
+                    DropOldWindowHandlers()
+                    mainMethod.Invoke(Nothing, New Object() {New String() {}})
+                Catch ex As Exception
+                    failure = ex
+                Finally
+                    t.Dispose()
+                End Try
+            End Sub)
+        ui.SetApartmentState(Threading.ApartmentState.STA)
+        ui.Start()
+        Assert.True(ui.Join(60000))
+        Assert.Null(failure)
+        Dim wd As String = Var.SharedVariables.WorkingDirectory
+        Assert.True(File.Exists(wd & "config\options.xml"))
+        Assert.Contains("<saveChboxUseFireWall>False</saveChboxUseFireWall>", File.ReadAllText(wd & "config\options.xml"))
+        Assert.True(Directory.Exists(wd & "XML") AndAlso Directory.Exists(wd & "Log"))
+        Assert.True(File.Exists(Var.SharedVariables.WorkingDirectoryLicence & "XML.dat"))
+        Assert.True(File.Exists(wd & "config\config_last.zip"))
         Assert.Equal(2, titles.Count)
         Assert.StartsWith("LORVATRO Transmitter ", titles(0))
         Assert.EndsWith(" - Freeware", titles(0))
@@ -253,8 +266,8 @@ Public Class StartAndSendTests
         End Using
     End Sub
 
-    ' Job 3: GET (Get button), OPTIONS through the method list (Actions›Get), and a JSONP URL by Enter in
-    ' the URL box, which gets the callback parameter.
+    ' Job 3: GET (Get button), OPTIONS and PATCH through the method list (Actions›Get), a JSONP URL by Enter
+    ' in the URL box, which gets the callback parameter, and the timeout in seconds.
     <Fact>
     Public Sub Get_options_and_jsonp_reach_the_server()
         Using srv As New Server
@@ -272,14 +285,27 @@ Public Class StartAndSendTests
             Click(f, "GETToolStripMenuItem_Click")
             WaitFor(Function() rec.TabPages.Count > tabs + 1)
             Assert.Equal("OPTIONS", srv.Requests(1).Method)
+            CType(M(f, "comMethod"), ComboBox).SelectedIndex = 7 ' PATCH
+            Click(f, "GETToolStripMenuItem_Click")
+            WaitFor(Function() rec.TabPages.Count > tabs + 2)
+            Assert.Equal("PATCH", srv.Requests(2).Method)
 
             CType(M(f, "comMethod"), ComboBox).SelectedIndex = 0
             txtURL.Text = srv.Url & "jsonp?x=1"
             Assert.Equal(" Get JSONP", CType(M(f, "btnGet"), LORVATRO.UI.EPObutton).Caption)
             Run(f, "txtURL_KeyDown", txtURL, New KeyEventArgs(Keys.Enter))
-            WaitFor(Function() rec.TabPages.Count > tabs + 2)
-            Assert.Equal("GET", srv.Requests(2).Method)
-            Assert.Contains("callback=callback", srv.Requests(2).Query)
+            WaitFor(Function() rec.TabPages.Count > tabs + 3)
+            Assert.Equal("GET", srv.Requests(3).Method)
+            Assert.Contains("callback=callback", srv.Requests(3).Query)
+
+            ' The Timeout(s) box is in seconds: 1 s ends the wait for an answer that takes 4 s.
+            CType(M(f, "numTimeout"), Control).Text = "1"
+            txtURL.Text = srv.Url & "slow"
+            Dim started As DateTime = Now
+            Click(f, "btnGEt_Click")
+            WaitFor(Function() rec.TabPages.Count > tabs + 4, 8000)
+            Assert.True((Now - started).TotalSeconds < 3.5)
+            Assert.DoesNotContain("<ok>", Editor(rec.SelectedTab).Text)
             f.Close()
         End Using
     End Sub
