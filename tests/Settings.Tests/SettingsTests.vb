@@ -69,6 +69,14 @@ Public Class SettingsTests
         Next
     End Sub
 
+    ' Enter Activation Code: the check reads this machine's disk through 007 HDDinfo (WMI stand-in).
+    <Fact>
+    Public Sub The_activation_code_check_refuses_a_made_up_code()
+        Dim msg As String = ""
+        Assert.False(myCheck.CheckCode("ABCDE-00QWERTY123", msg, 2, 1))
+        Assert.Equal("No valid code for this program version", msg)
+    End Sub
+
     <Fact>
     Public Sub A_new_licence_folder_gives_the_trial_and_one_older_than_FreeMonth_is_expired()
         FreshUserFolder()
