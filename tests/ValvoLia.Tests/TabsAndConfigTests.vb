@@ -156,7 +156,7 @@ Public Class TabsAndConfigTests
     End Sub
 
     ' Job 8: well-formed XML and JSON are indented; a broken document stays as typed, and Validate
-    ' shows the reader's error with its line and position.
+    ' shows the reader's error with its line and position (XML in a request, JSON in a response).
     <Fact>
     Public Sub Format_indents_and_validate_reports_a_broken_document_with_its_place()
         Dim f As frmMain = StartMain()
@@ -177,6 +177,9 @@ Public Class TabsAndConfigTests
         Using answer As New Answer()
             Click(f, "ToolStripButton3_Click")
             Assert.Contains(answer.Seen, Function(s) s.Contains("The following elements are not closed: a. Line 1, position 12."))
+            Editor(rec.SelectedTab).Text = "{""a"": }"
+            Click(f, "btnValidateXMLResponse_Click")
+            Assert.Contains(answer.Seen, Function(s) s.Contains("Unexpected character encountered while parsing value: }. Path 'a', line 1, position 6."))
         End Using
         f.Close()
     End Sub
