@@ -490,8 +490,8 @@ Partial Public Class frmMain
             Dim contPestaña As String
             Dim objectTagControl As TagControlClass
             For i = 0 To tabControlReceived.TabPages.Count - 1
-                ' tab__0 is matched by name and never saved.
-                If tabControlReceived.TabPages(i).Name <> tab__0.Name Then
+                ' The first response tab (received_tab__0) is matched by name and never saved.
+                If tabControlReceived.TabPages(i).Name <> received_tab__0.Name Then
                     Try
                         re = False
                         contPestaña = tabControlReceived.TabPages(i).Text

@@ -28,7 +28,7 @@ Partial Public Class frmMain
         Dim myTag As New TagControlClass
         Try
             For i = 0 To tabControlReceived.TabPages.Count - 1
-                If tabControlReceived.TabPages(i).Name <> tab__0.Name Then
+                If tabControlReceived.TabPages(i).Name <> received_tab__0.Name Then
                     Try
                         bRemoveFileAfterOpen = False
                         tString = tabControlReceived.TabPages(i).Text

@@ -146,6 +146,11 @@ Public Class TabsAndConfigTests
         Click(f, "btnSaveResponse_Click_1")
         Dim answerFile As String = FileOf(rec.SelectedTab)
         Assert.Equal("<answer/>", File.ReadAllText(answerFile))
+        Using answer As New Answer()
+            Click(f, "btnSaveAllResponse_Click")   ' the saved tab is written again, the empty first tab asks nothing
+            Pump(600)
+            Assert.Empty(answer.Seen)
+        End Using
         Click(f, "btnDeleteReceived_Click")
         Assert.Equal(1, rec.TabPages.Count)
         Assert.False(File.Exists(answerFile))
