@@ -12,46 +12,10 @@ Imports ValvoLia
 ' (Mono reads ApplicationData from XDG_CONFIG_HOME).
 Public Class ConnectorAndWsdlTests
 
-    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
-
     ' What the Connector answers for STFC_CONNECTION (GET ?ifwsdl, and ?ifjson).
     Private Const Uri As String = "http://127.0.0.1:8787/lorvatro1soa/xmlhandler/EPOFM"
     Private Const IfXml As String = "<?xml version='1.0' encoding='utf-8'?><soap-env:Envelope xmlns:soap-env='http://schemas.xmlsoap.org/soap/envelope/'><soap-env:Body><STFC_CONNECTIONResponse xmlns='http://www.sapvendor.example/gfmc/STFC_CONNECTION'><EPOFMIF_OPERATION>STFC_CONNECTION</EPOFMIF_OPERATION><EPOFMIF_URI>" & Uri & "</EPOFMIF_URI><EPOFMIF_REQUEST><IMPORT><REQUTEXT LENGTH='255' MAXOCCURS='1' MINOCCURS='1' TYPE='CHAR'></REQUTEXT></IMPORT><CHANGING></CHANGING><TABLES></TABLES></EPOFMIF_REQUEST><EPOFMIF_RESPONSE><EXPORT><ECHOTEXT LENGTH='255' MAXOCCURS='1' MINOCCURS='1' TYPE='CHAR'></ECHOTEXT><RESPTEXT LENGTH='255' MAXOCCURS='1' MINOCCURS='1' TYPE='CHAR'></RESPTEXT></EXPORT><CHANGING></CHANGING><TABLES></TABLES></EPOFMIF_RESPONSE></STFC_CONNECTIONResponse></soap-env:Body></soap-env:Envelope>"
     Private Const IfJson As String = "{""OPERATION"":""STFC_CONNECTION"",""URI"":""http://127.0.0.1:8787/lorvatro1soa/jsonhandler/EPOFMJSON"",""REQUEST"":{""IMPORT"":{""REQUTEXT"":""CHAR(255)""},""CHANGING"":{},""TABLES"":{}},""RESPONSE"":{""EXPORT"":{""ECHOTEXT"":""CHAR(255)"",""RESPTEXT"":""CHAR(255)""},""CHANGING"":{},""TABLES"":{}}}"
-
-    Private Shared Sub NewHome()
-        Dim dir As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
-        Directory.CreateDirectory(dir)
-        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", dir)
-    End Sub
-
-    ''' <summary>The main window as Sub Main opens it on a fresh user folder.</summary>
-    Private Shared Function StartMain() As frmMain
-        NewHome()
-        Var.SharedVariables.ApplicationName = "LORVATRO Transmitter"
-        LORVATRO.config.options.Check()
-        For Each ev As FieldInfo In {GetType(frmHeaders).GetField("UpdateSendHeadersEvent", BindingFlags.Static Or BindingFlags.NonPublic),
-                                     GetType(frmView).GetField("UpdateViewEvent", BindingFlags.Static Or BindingFlags.NonPublic)}
-            If ev IsNot Nothing Then ev.SetValue(Nothing, Nothing)   ' windows of earlier tests
-        Next
-        Dim f As New frmMain
-        f.Show()
-        Application.DoEvents()
-        Return f
-    End Function
-
-    Private Shared Function M(ByVal o As Object, ByVal name As String) As Object
-        Dim p As PropertyInfo = o.GetType().GetProperty(name, Flags)
-        If p IsNot Nothing Then Return p.GetValue(o, Nothing)
-        Return o.GetType().GetField(name, Flags).GetValue(o)
-    End Function
-
-    Private Shared Function Run(ByVal o As Object, ByVal method As String, ByVal ParamArray args() As Object) As Object
-        For Each mi As MethodInfo In o.GetType().GetMethods(Flags)
-            If mi.Name = method AndAlso mi.GetParameters().Length = args.Length Then Return mi.Invoke(o, args)
-        Next
-        Throw New MissingMethodException(method)
-    End Function
 
     ''' <summary>Text of the selected tab of tabControlSend or tabControlReceived.</summary>
     Private Shared Function Shown(ByVal f As frmMain, ByVal tabs As String) As String

@@ -12,8 +12,6 @@ Imports ValvoLia
 Public Class StartAndSendTests
     Implements IDisposable
 
-    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
-
     ''' <summary>What the loopback server saw of one request.</summary>
     Private Class Seen
         Public Method, Query, Body As String
@@ -71,23 +69,6 @@ Public Class StartAndSendTests
         End Sub
     End Class
 
-    ''' <summary>
-    ''' The program has one main window; windows of earlier tests in this process still hang on the
-    ''' Shared events of frmHeaders and frmView, so they are dropped before a new one is made.
-    ''' </summary>
-    Private Shared Sub DropOldWindowHandlers()
-        For Each ev As FieldInfo In {GetType(frmHeaders).GetField("UpdateSendHeadersEvent", BindingFlags.Static Or BindingFlags.NonPublic),
-                                     GetType(frmView).GetField("UpdateViewEvent", BindingFlags.Static Or BindingFlags.NonPublic)}
-            If ev IsNot Nothing Then ev.SetValue(Nothing, Nothing)
-        Next
-    End Sub
-
-    Private Shared Sub NewHome()
-        Dim dir As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
-        Directory.CreateDirectory(dir)
-        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", dir)
-    End Sub
-
     ''' <summary>The main window as Sub Main opens it (after the options check).</summary>
     Private ReadOnly opened As New List(Of Form)
 
@@ -101,46 +82,9 @@ Public Class StartAndSendTests
     End Sub
 
     Private Function StartMain(Optional ByVal freshHome As Boolean = True) As frmMain
-        If freshHome Then NewHome()
-        Var.SharedVariables.ApplicationName = "LORVATRO Transmitter"
-        LORVATRO.config.options.Check()
-        DropOldWindowHandlers()
-        Dim f As New frmMain
+        Dim f As frmMain = MainWindow.StartMain(freshHome)
         opened.Add(f)
-        f.Show()
-        Application.DoEvents()
         Return f
-    End Function
-
-    Private Shared Function M(ByVal o As Object, ByVal name As String) As Object
-        Dim p As PropertyInfo = o.GetType().GetProperty(name, Flags)
-        If p IsNot Nothing Then Return p.GetValue(o, Nothing)
-        Return o.GetType().GetField(name, Flags).GetValue(o)
-    End Function
-
-    Private Shared Function Run(ByVal o As Object, ByVal method As String, ByVal ParamArray args() As Object) As Object
-        For Each mi As MethodInfo In o.GetType().GetMethods(Flags Or BindingFlags.Static)
-            If mi.Name = method AndAlso mi.GetParameters().Length = args.Length Then Return mi.Invoke(o, args)
-        Next
-        Throw New MissingMethodException(method)
-    End Function
-
-    Private Shared Sub Click(ByVal o As Object, ByVal handler As String)
-        Run(o, handler, Nothing, EventArgs.Empty)
-    End Sub
-
-    ''' <summary>Pumps the window's messages until the condition holds (the answers come back by BeginInvoke).</summary>
-    Private Shared Sub WaitFor(ByVal cond As Func(Of Boolean), Optional ByVal ms As Integer = 15000)
-        Dim until As DateTime = Now.AddMilliseconds(ms)
-        While Not cond() AndAlso Now < until
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        End While
-        Application.DoEvents()
-    End Sub
-
-    Private Shared Function Editor(ByVal page As TabPage) As LORVATRO.UI.LORVATROSourceControl
-        Return CType(page.Controls(0), LORVATRO.UI.LORVATROSourceControl)
     End Function
 
     ''' <summary>A new request tab (File›New) holding text; it has its own file under XML\&lt;date&gt;\.</summary>

@@ -9,55 +9,6 @@ Imports ValvoLia
 ' windows a click opens (file dialogs, messages) are answered by a window timer, as a user would.
 Public Class TabsAndConfigTests
 
-    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
-
-    Private Shared Function StartMain(Optional ByVal freshHome As Boolean = True) As frmMain
-        If freshHome Then
-            Dim dir As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
-            Directory.CreateDirectory(dir)
-            Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", dir)
-        End If
-        Var.SharedVariables.ApplicationName = "LORVATRO Transmitter"
-        LORVATRO.config.options.Check()
-        ' Windows of earlier tests still hang on frmView's Shared event.
-        GetType(frmView).GetField("UpdateViewEvent", BindingFlags.Static Or BindingFlags.NonPublic).SetValue(Nothing, Nothing)
-        Dim f As New frmMain
-        f.Show()
-        Application.DoEvents()
-        Return f
-    End Function
-
-    ' Designer controls are Friend properties, the window's own values private fields.
-    Private Shared Function M(ByVal o As Object, ByVal name As String) As Object
-        Dim p As PropertyInfo = o.GetType().GetProperty(name, Flags)
-        If p IsNot Nothing Then Return p.GetValue(o, Nothing)
-        Return o.GetType().GetField(name, Flags).GetValue(o)
-    End Function
-
-    Private Shared Function Run(ByVal o As Object, ByVal method As String, ByVal ParamArray args() As Object) As Object
-        For Each mi As MethodInfo In o.GetType().GetMethods(Flags)
-            If mi.Name = method AndAlso mi.GetParameters().Length = args.Length Then Return mi.Invoke(o, args)
-        Next
-        Throw New MissingMethodException(method)
-    End Function
-
-    Private Shared Sub Click(ByVal o As Object, ByVal handler As String)
-        Run(o, handler, Nothing, EventArgs.Empty)
-        Application.DoEvents()
-    End Sub
-
-    Private Shared Sub Pump(ByVal ms As Integer)
-        Dim until As DateTime = Now.AddMilliseconds(ms)
-        While Now < until
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        End While
-    End Sub
-
-    Private Shared Function Editor(ByVal page As TabPage) As LORVATRO.UI.LORVATROSourceControl
-        Return CType(page.Controls(0), LORVATRO.UI.LORVATROSourceControl)
-    End Function
-
     Private Shared Function FileOf(ByVal page As TabPage) As String
         Return CType(page.Tag, LORVATRO.UI.TagControlClass).FileName
     End Function
@@ -135,7 +86,7 @@ Public Class TabsAndConfigTests
         Assert.Equal(3, send.TabPages.Count)
         Assert.Equal("<order><id>7</id></order>", Editor(send.SelectedTab).Text)
         Editor(send.SelectedTab).Text = "<order><id>8</id></order>"
-        Pump(1600)
+        WaitFor(Function() False, 1600)
         Assert.EndsWith("*", send.SelectedTab.Text)
         Click(f, "btnSaveSend_Click_1")
         Assert.Equal("<order><id>8</id></order>", File.ReadAllText(order))
@@ -148,7 +99,7 @@ Public Class TabsAndConfigTests
         Assert.Equal("<answer/>", File.ReadAllText(answerFile))
         Using answer As New Answer()
             Click(f, "btnSaveAllResponse_Click")   ' the saved tab is written again, the empty first tab asks nothing
-            Pump(600)
+            WaitFor(Function() False, 600)
             Assert.Empty(answer.Seen)
         End Using
         Click(f, "btnDeleteReceived_Click")
