@@ -141,7 +141,8 @@ Partial Public Class frmMain
             ' Application.Exit raises Closing again; Mono has no guard against that, so the second
             ' Closing returns at the top (a second save would store config_last without its tabs,
             ' whose files were deleted above).
-            If Not bExiting Then bExiting = True : Application.Exit()
+            bExiting = True
+            Application.Exit()
 
         End Try
 
