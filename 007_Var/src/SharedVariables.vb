@@ -2,6 +2,10 @@ Imports System.Management
 Imports System.Data
 Public Class SharedVariables
 
+    ' Whether frmUI windows (LORVATRO.UI) open on top of others; moved here from
+    ' LORVATRO.UI.SharedVariables, whose name collided with this class wherever both are imported.
+    Public Shared Property TopMost As Boolean = False
+
 #Region "Open application status"
     ''' <summary>
     ''' Each True set on OpenStatus adds an entry and each False removes one, so the status stays

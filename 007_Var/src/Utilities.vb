@@ -637,9 +637,3 @@ Public Class cService
     End Class
 
 End Class
-
-' TopMost moved here from LORVATRO.UI.SharedVariables, whose name collided with this class wherever
-' both namespaces are imported: whether frmUI windows (LORVATRO.UI) open on top of others.
-Partial Public Class SharedVariables
-    Public Shared Property TopMost As Boolean = False
-End Class
