@@ -859,6 +859,9 @@ namespace ZensaLin
                     string name = enHTTPheader.Name;
                     string value = enHTTPheader.Value;
                     aHeaderResponse.Add(enHTTPheader);
+                    // As in SendData: METHOD is not sent, ContentType is the Content-Type header.
+                    if (name.Trim() == "" | name.Trim().ToUpper() == "METHOD") continue;
+                    if (name.Trim().ToUpper() == "CONTENTTYPE") name = "Content-Type";
                     rheaders.Add(name,value);
                 }
 

@@ -357,6 +357,10 @@ Public Class SharedVariables
                 optxml = optxml + "     <savechboxAsk>False</savechboxAsk>"
                 optxml = optxml + "     <savechboxStorePassword>True</savechboxStorePassword>"
                 optxml = optxml + "     <GroupBoxProxyServer>False</GroupBoxProxyServer>"
+                optxml = optxml + "     <saveChboxServerSide>True</saveChboxServerSide>"
+                optxml = optxml + "     <saveChboxClientSide>True</saveChboxClientSide>"
+                optxml = optxml + "     <saveChboxHttpHeaders>True</saveChboxHttpHeaders>"
+                optxml = optxml + "     <saveChboxLogProgram>False</saveChboxLogProgram>"
                 optxml = optxml + "</OPTIONS>"
 
                 sw = New IO.StreamWriter(filename)

@@ -428,7 +428,8 @@ namespace WELRETRO
 
 
         /// <summary>
-        /// Does the same as CLEARVALUES.
+        /// Empties every element below input whose first child is an element, so its structure
+        /// goes; leaf values stay.
         /// </summary>
         public XmlNode REMOVECR(XmlNode input)
         {

@@ -800,7 +800,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub tabControlReceived_DragDrop(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles tabControlReceived.DragDrop
+    Private Sub tabControlReceived_DragDrop(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles tabControlReceived.DragEnter
         If (e.Data.GetDataPresent(DataFormats.FileDrop)) Then
             e.Effect = DragDropEffects.Copy
         Else

@@ -24,7 +24,7 @@ Partial Public Class frmMain
     ''' case-sensitive. A drag with no file list fails and is logged as an alert. Activate brings
     ''' the window to the front after a drop from another application.
     ''' </summary>
-    Private Sub tabControlReceived_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles tabControlReceived.DragEnter
+    Private Sub tabControlReceived_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles tabControlReceived.DragDrop
         Try
             Dim arr As System.Array = e.Data.GetData(DataFormats.FileDrop)
             Dim item As String
@@ -98,7 +98,7 @@ Partial Public Class frmMain
             If Repeat() Then
                 For i = 0 To Convert.ToInt16(Me.numRepeat.Text) - 1
                     current = Now()
-                    Send(True, True, False)
+                    Send(True, True, i = 0)
                 Next
 
             Else

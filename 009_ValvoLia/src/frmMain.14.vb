@@ -396,7 +396,15 @@ Partial Public Class frmMain
 
         If dr = Windows.Forms.DialogResult.OK Then
             createBlankPage(False, "", dexc.EXCResponse, False, False, "", False)
-            CreateWSDLfromEXCNew(False, dexc.UseXSD)
+            If dexc.responseType = VELVAFEN.frmEXC.EnmResponseType.WSDL Then
+                CreateWSDLfromEXCNew(False, dexc.UseXSD)
+            ElseIf dexc.responseType = VELVAFEN.frmEXC.EnmResponseType.JSON Then
+                CreateJSONInterfaceFromIFJSON(False, dexc.URL)
+            ElseIf dexc.responseType = VELVAFEN.frmEXC.EnmResponseType.JSONP Then
+                CreateJSONInterfaceFromIFJSON(True, dexc.URL)
+            End If
+            txtURL.Text = txtURL.Text.Replace("?ifjson&", "?")
+            txtURL.Text = txtURL.Text.Replace("?ifwsdl&", "?")
         End If
 
     End Sub

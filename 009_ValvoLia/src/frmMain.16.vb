@@ -171,11 +171,11 @@ Partial Public Class frmMain
         Me.CloseRequest()
     End Sub
 
-    Private Sub CloseAllRequestButThis()
+    Private Sub CloseAllRequestButThis() Handles ToolStripMenuItem15.Click
         Dim TabCurrent As New TabPage
         Dim TabToCheck As New TabPage
         TabToCheck = Me.tabControlSend.SelectedTab
-        For Each TabCurrent In Me.tabControlSend.TabPages
+        For Each TabCurrent In Me.tabControlSend.TabPages.Cast(Of TabPage)().ToArray()
             If TabCurrent.Name <> TabToCheck.Name Then
                 Me.tabControlSend.TabPages.Remove(TabCurrent)
             End If

@@ -81,8 +81,8 @@ Partial Public Class frmMain
         End Get
         Set(ByVal Value As eMethod)
             pMethod = Value
-            ' The enum value is used as the list index, so comMethod's items must stay in eMethod
-            ' order.
+            ' Callers set ePOST, list index 0; after index 0 the list stands one place before the
+            ' eMethod values (see comMethod_SelectedIndexChanged).
             comMethod.SelectedIndex = pMethod
 
         End Set

@@ -50,7 +50,7 @@ Partial Public Class frmMain
 
 
             'action of closing tabs
-            For Each tp In tabControlSend.TabPages
+            For Each tp In tabControlSend.TabPages.Cast(Of TabPage)().ToArray()
 
                 Try
                     If Not tp.Name = tab__0.Name Then

@@ -275,11 +275,11 @@ Partial Public Class frmMain
     End Function
 
     Private Sub StoreUri()
-        ' Duplicates are skipped using the exact, case-sensitive text. aArrayListURL mirrors the
+        ' Duplicates are skipped using the exact, case-sensitive text. urlList mirrors the
         ' combo box items.
-        If aArrayListURL.IndexOf(txtURL.Text) = -1 Then
+        If Not urlList.Contains(txtURL.Text) Then
             txtURL.Items.Add(txtURL.Text)
-            aArrayListURL.Add(txtURL.Text)
+            urlList.Add(txtURL.Text)
         End If
 
     End Sub
@@ -387,7 +387,7 @@ Partial Public Class frmMain
                     If QueryString.EndsWith("?") Then
                         QueryString = QueryString & "callback=" & JSONPcallback
                     Else
-                        QueryString = QueryString & "&callback=" & JSONPcallback
+                        QueryString = QueryString & If(QueryString = "", "?", "&") & "callback=" & JSONPcallback
                     End If
                 End If
                 SaveRequestAll(Nothing, True)
@@ -444,7 +444,7 @@ Partial Public Class frmMain
             If QueryString.EndsWith("?") Then
                 QueryString = "callback=" & JSONPcallback
             Else
-                QueryString = "&callback=" & JSONPcallback
+                QueryString = If(QueryString = "", "?", "&") & "callback=" & JSONPcallback
             End If
             txtURL.Text = txtURL.Text & QueryString
         End If

@@ -107,6 +107,8 @@ Public Class EPObutton
     Private Sub DrawElipse(ByVal myColor As Color, Optional ByVal ratio As Byte = 90, Optional ByVal depression As Byte = 0)
         Dim myBrush As New SolidBrush(myColor)
         Dim myHandle As IntPtr = Nothing
+        ' Drawing before the window exists would create it too early (under Mono, outside its form).
+        If Not Me.IsHandleCreated Then Exit Sub
         'Diameter of the corner circles.
         Dim myCirc As Double = CInt((Me.Height * ratio) / 100)
         'Width of the control minus the diameter of the circles.

@@ -1,7 +1,7 @@
 ''' <summary>
-''' Folder and file browser panel of the program's Directory tab. Written from its caller
-''' (frmMain.ControlTabDirectory): the mode, the drive and the application folder it starts from,
-''' and whether the tree is shown.
+''' Stand-in for the folder and file browser panel of the program's Directory tab, written from its
+''' caller (frmMain.ControlTabDirectory): it keeps the mode, the drive, the application folder and
+''' whether the tree is shown, but its TreeView is never filled, so nothing can be browsed in it.
 ''' </summary>
 Public Class LORVATROBrowser
     Inherits UserControl

@@ -30,9 +30,9 @@ Public Class frmOptionXMLTransmitter
             saveChboxUseRegister_CheckedChanged(Nothing, Nothing)
             LoadOptions()
             '/Set default path
-            If savetxtConfig.Text = "" Then savetxtConfig.Text = "XML\"
+            If savetxtConfig.FileName = "" Then savetxtConfig.FileName = "XML\"
             '/Change default path for XML messages
-            If savetxtXML.Text = "" Then savetxtXML.Text = "XML\"
+            If savetxtXML.FileName = "" Then savetxtXML.FileName = "XML\"
 
             ' An empty timeout becomes "0" and a zero becomes 10. Text that CDbl cannot read, such
             ' as "abc", also ends up as 10.

@@ -148,7 +148,7 @@ namespace TelreDor
 
         /// <summary>
         /// Schema text ("s:" prefix, "tns:" type references) for a sample: a top-level element for
-        /// its root and a named complex type for every inner element with children that
+        /// its root and a named complex type for every inner element with children whose structure
         /// ComplexMembers does not hold yet. With IsRequest the sample is the operation's content
         /// and its root is an element named OperationName. Elements named in IgnoreList are left
         /// out. UseBasic builds the types with CreateComplexTypeBasic; StringTypes makes every leaf
@@ -170,14 +170,7 @@ namespace TelreDor
             }
 
             StringBuilder types = new StringBuilder();
-            foreach (XmlNode child in source.ChildNodes)
-            {
-                if (HasElementChildren(child)) CollectTypes((XmlElement)child, ref ComplexMembers, UseBasic, types);
-            }
-
-            myWSDLComplexType rootType = new myWSDLComplexType();
-            if (UseBasic) rootType.CreateComplexTypeBasic(source, ref ComplexMembers);
-            else rootType.CreateComplexType(source, ref ComplexMembers);
+            myWSDLComplexType rootType = BuildType(source, ref ComplexMembers, UseBasic, types);
             string element = rootType.Body.Replace("<s:complexType name=\"" + source.LocalName + "\">", "<s:complexType>");
             return "<s:element name=\"" + source.LocalName + "\">" + element + "</s:element>" + types.ToString();
         }
@@ -407,29 +400,57 @@ namespace TelreDor
             foreach (XmlNode n in source.ChildNodes)
             {
                 if (!(n is XmlElement) || (ignoreList != null && ignoreList.Contains(n.LocalName))) continue;
+                // A repeated element is one element that may occur any number of times.
+                if (target[n.LocalName] != null)
+                {
+                    target[n.LocalName].SetAttribute("MAXOCCURS", "unbounded");
+                    continue;
+                }
                 XmlElement child = target.OwnerDocument.CreateElement(n.LocalName);
                 target.AppendChild(child);
                 CopyNormalized((XmlElement)n, child, ignoreList, stringTypes);
             }
         }
 
-        // Builds the complex types of node and of its inner elements, innermost first, so that
-        // each type finds the types of its children in members.
-        private static void CollectTypes(XmlElement node, ref ArrayList members, bool useBasic, StringBuilder types)
+        // The complex type of node (not yet in members), built after the types of its inner
+        // elements, which it finds first, ahead of other types of the same name in members.
+        private static myWSDLComplexType BuildType(XmlElement node, ref ArrayList members, bool useBasic, StringBuilder types)
         {
+            ArrayList found = new ArrayList();
             foreach (XmlNode child in node.ChildNodes)
             {
-                if (HasElementChildren(child)) CollectTypes((XmlElement)child, ref members, useBasic, types);
+                if (HasElementChildren(child)) found.Add(CollectTypes((XmlElement)child, ref members, useBasic, types));
             }
-            foreach (myWSDLComplexType m in members)
-                if (m.Name == node.LocalName) return;
-
+            found.AddRange(members);
             myWSDLComplexType t = new myWSDLComplexType();
-            if (useBasic) t.CreateComplexTypeBasic(node, ref members);
-            else t.CreateComplexType(node, ref members);
+            if (useBasic) t.CreateComplexTypeBasic(node, ref found);
+            else t.CreateComplexType(node, ref found);
+            return t;
+        }
+
+        // The complex type of node, innermost types first. A type of the same name and structure
+        // is reused; one of the same name and another structure is numbered (item, item2, ...).
+        private static myWSDLComplexType CollectTypes(XmlElement node, ref ArrayList members, bool useBasic, StringBuilder types)
+        {
+            myWSDLComplexType t = BuildType(node, ref members, useBasic, types);
+            string declaration = "<s:complexType name=\"" + node.LocalName + "\">";
+            int sameName = 0;
+            foreach (myWSDLComplexType m in members)
+            {
+                if (m.Name != node.LocalName) continue;
+                sameName++;
+                if (m.Body.Replace("<s:complexType name=\"" + m.ClassName + "\">", declaration) == t.Body
+                    && m.minOccurs == t.minOccurs && m.maxOccurs == t.maxOccurs) return m;
+            }
+            if (sameName > 0)
+            {
+                t.ClassName = node.LocalName + (sameName + 1);
+                t.Body = t.Body.Replace(declaration, "<s:complexType name=\"" + t.ClassName + "\">");
+            }
             members.Add(t);
             types.Append(t.Body);
             t.Created = true;
+            return t;
         }
 
         #endregion

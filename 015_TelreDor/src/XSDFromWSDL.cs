@@ -71,7 +71,7 @@ namespace TelreDor
 									myXSD.XSDContext = 
 										"<" + xInputWSDL.LastChild.ChildNodes[i].ChildNodes[j].Name + " xmlns:" + 
 										xInputWSDL.LastChild.ChildNodes[i].ChildNodes[j].Prefix  + 
-										"=\"http://www.w3.org/2001/XMLSchema\">" + 
+										"=\"http://www.w3.org/2001/XMLSchema\" xmlns:tns=\"" + System.Security.SecurityElement.Escape(operationNamespace) + "\">" + 
 										xInputWSDL.LastChild.ChildNodes[i].ChildNodes[j].InnerXml + 
 										"</" +
 										xInputWSDL.LastChild.ChildNodes[i].ChildNodes[j].Name + ">";
@@ -151,7 +151,11 @@ namespace TelreDor
 						
 							myXSD = (XSDschema)al[k];
 
-							XmlElement impElem = xOutputWSDL.CreateElement (myXSD.Node.Prefix, "import", myXSD.Node.NamespaceURI);
+							// A schema of the XSD's own namespace takes it in by include (XSD allows no
+							// import of the importing schema's own namespace).
+							XmlAttribute tnsAttr = myXSD.Node.Attributes["targetNamespace"];
+							bool sameNamespace = tnsAttr != null && tnsAttr.Value == myXSD.OperationNamespace;
+							XmlElement impElem = xOutputWSDL.CreateElement (myXSD.Node.Prefix, sameNamespace ? "include" : "import", myXSD.Node.NamespaceURI);
 							XmlAttribute nameAttr = xOutputWSDL.CreateAttribute ("","schemaLocation","");
 							
 							nameAttr.Value = myXSD.FileNameXSD;
@@ -162,7 +166,7 @@ namespace TelreDor
 							XmlAttribute nsAttr = xOutputWSDL.CreateAttribute ("","namespace","");
 
 							nsAttr.Value = myXSD.OperationNamespace;
-							impElem.Attributes.Append (nsAttr);
+							if (!sameNamespace) impElem.Attributes.Append (nsAttr);
 						
 							impElem.Attributes.Append (nameAttr);
 

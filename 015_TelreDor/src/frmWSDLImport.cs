@@ -310,7 +310,7 @@ namespace TelreDor
 		/// node with the header parts); in rpc style the parts are wrapped in an element named
 		/// wrapperName in namespace ns.
 		/// </summary>
-		public static string SoapTemplate(TreeNode message, bool rpc, string wrapperName, string ns)
+		private static string SoapTemplate(TreeNode message, bool rpc, string wrapperName, string ns)
 		{
 			if (message == null) return "";
 			string body = "";

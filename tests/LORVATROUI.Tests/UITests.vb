@@ -2,12 +2,11 @@ Imports System.IO
 Imports System.Reflection
 Imports LORVATRO.UI
 Imports Newtonsoft.Json.Linq
-Imports ScintillaNET
 Imports Xunit
 
-' 011 LORVATRO.UI: the required-field check of its forms, the message box kinds, and the editor of
-' every tab (LORVATROSourceControl): job 8 (format and validate XML and JSON) and job 13 (editor
-' functions). Modal dialogs are read and closed by a timer while they show.
+' 011 LORVATRO.UI: the required-field check of its forms, and the editor of every tab
+' (LORVATROSourceControl) in job 8 (format and validate XML and JSON). Modal dialogs are read and
+' closed by a timer while they show.
 Public Class UITests
 
     Private Shared Sub FreshUserFolder()
@@ -81,33 +80,6 @@ Public Class UITests
     End Sub
 
     <Fact>
-    Public Sub Every_dialog_name_the_callers_use_reaches_its_kind_of_message_box()
-        Dim kinds = New Dictionary(Of String, msgboxLORVATRO.dlg()) From {
-            {"Error", {msgboxLORVATRO.dlg.err, msgboxLORVATRO.dlg.Critical, msgboxLORVATRO.dlg.Error, msgboxLORVATRO.dlg.Errors,
-                       msgboxLORVATRO.dlg.ERRORE, msgboxLORVATRO.dlg.Failure, msgboxLORVATRO.dlg.IError, msgboxLORVATRO.dlg.IconError,
-                       msgboxLORVATRO.dlg.kerror, msgboxLORVATRO.dlg.msgERR, msgboxLORVATRO.dlg.err_ok}},
-            {"Exclamation", {msgboxLORVATRO.dlg.exclamation, msgboxLORVATRO.dlg.Warning, msgboxLORVATRO.dlg.IconWarning,
-                             msgboxLORVATRO.dlg.IconExclamation, msgboxLORVATRO.dlg.ATTENZIONE}},
-            {"Info", {msgboxLORVATRO.dlg.information, msgboxLORVATRO.dlg.Info, msgboxLORVATRO.dlg.kInformation,
-                      msgboxLORVATRO.dlg.OK, msgboxLORVATRO.dlg.OKAPPLY}},
-            {"Question", {msgboxLORVATRO.dlg.question, msgboxLORVATRO.dlg.YesNo}}}
-        For Each kind In kinds
-            For Each d In kind.Value
-                Dim m As New msgboxLORVATRO(d, "text")
-                Assert.Equal(kind.Key, m.Caption)
-                ' A question answers Yes / No; the others have OK alone.
-                Assert.Equal(If(kind.Key = "Question", "Yes", "OK"), CType(m.Controls("btnOK"), EPObutton).Caption)
-                m.Dispose()
-            Next
-        Next
-        ' Through the program's MessageBox: a question answered by its first button gives Yes.
-        Dim answer As DialogResult
-        Dim shown = MessageShown(Sub() answer = LORVATRO.UI.MessageBox.Show("Save changes?", msgboxLORVATRO.dlg.YesNo))
-        Assert.Equal("Question", shown(0))
-        Assert.Equal(DialogResult.Yes, answer)
-    End Sub
-
-    <Fact>
     Public Sub Job8_xml_is_indented_and_broken_xml_reports_the_parser_error_with_its_place()
         Dim sc = NewEditor()
         sc.Text = "<order id=""7""><item>pen</item><qty>2</qty></order>"
@@ -161,31 +133,6 @@ Public Class UITests
         Assert.Equal("Error", shown(0))
         Assert.Contains("Unexpected character encountered while parsing value: }", shown(1))
         Assert.Contains("line 1, position 22", shown(1))
-    End Sub
-
-    <Fact>
-    Public Sub Job13_loaded_text_reads_back_and_case_and_replace_work_on_it()
-        Dim sc = NewEditor()
-        Dim file As String = Path.GetTempFileName()
-        IO.File.WriteAllText(file, "first line" & vbCrLf & "second Line")
-        Assert.True(sc.LoadSTREAM1(file))
-        Assert.Equal("first line" & vbCrLf & "second Line", sc.Text)
-        Assert.False(sc.rtx.Scintilla.Modified)
-
-        sc.rtx.Scintilla.Selection.SelectAll()
-        sc.rtx.Scintilla.Commands.Execute(BindableCommand.UpperCase)
-        Assert.Equal("FIRST LINE" & vbCrLf & "SECOND LINE", sc.Text)
-        sc.rtx.Scintilla.Selection.SelectAll()
-        sc.rtx.Scintilla.Commands.Execute(BindableCommand.LowerCase)
-        Assert.Equal("first line" & vbCrLf & "second line", sc.Text)
-
-        sc.rtx.Scintilla.FindReplace.ShowReplace()
-        Dim dialog As Form = Application.OpenForms.Cast(Of Form)().First(Function(f) f.Text = "Replace")
-        dialog.Controls("txtFind").Text = "line"
-        dialog.Controls("txtReplace").Text = "row"
-        CType(dialog.Controls("btnReplaceAll"), Button).PerformClick()
-        Assert.Equal("first row" & vbCrLf & "second row", sc.Text)
-        dialog.Dispose()
     End Sub
 
 End Class

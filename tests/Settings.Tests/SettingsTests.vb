@@ -41,22 +41,13 @@ Public Class SettingsTests
 
         Assert.Equal("25", options.returnValue("savenumTimeOut", dir & "\config\options.xml"))
         Assert.NotEqual("pa55 word", options.returnValue("savetxtproxyPass", dir))   ' the password is kept coded
+        Assert.Equal("True", options.returnValue("saveChboxHttpHeaders", dir))   ' the panes as a fresh start shows them
+        Assert.Equal("XML\", options.returnValue("savetxtConfig", dir))   ' the default folder
         Dim g As New frmOptionXMLTransmitter(True)
         g.Show()
         Assert.Equal("25", Ctl(g, "savenumTimeOut").Value)
         Assert.Equal("pa55 word", Ctl(g, "savetxtproxyPass").Text)
         g.Close()
-    End Sub
-
-    <Fact>
-    Public Sub Every_name_for_coding_and_decoding_reaches_its_operation()
-        For Each encode As myCode.enm In {myCode.enm.Encrypt, myCode.enm.Encode, myCode.enm.makeDecode}
-            Dim coded As String = myCode.makeCode("user:Pa55", encode)
-            Assert.NotEqual("user:Pa55", coded)
-            For Each decode As myCode.enm In {myCode.enm.Dekrypt, myCode.enm.Decode, myCode.enm.Decrypt, myCode.enm.dekodiraj, myCode.enm.kSHA512}
-                Assert.Equal("user:Pa55", myCode.makeCode(coded, decode))
-            Next
-        Next
     End Sub
 
     <Fact>

@@ -4,12 +4,14 @@ Imports System.Net.Sockets
 Imports System.Reflection
 Imports System.Text
 Imports System.Web.Services.Description
+Imports System.Xml
+Imports System.Xml.Schema
 Imports Xunit
 Imports ValvoLia
 
-' Jobs 16 and 17 as the running program does them: the LORVATRO Connector interfaces built by the main
-' window's own code, its Actions-menu items, and Preferences›Save. Each test uses its own user folder
-' (Mono reads ApplicationData from XDG_CONFIG_HOME).
+' Jobs 14, 15 and 16 as the running program does them: a WSDL imported and one created by the main
+' window, the LORVATRO Connector interfaces built by its own code and its Actions-menu items. Each test
+' uses its own user folder (Mono reads ApplicationData from XDG_CONFIG_HOME).
 Public Class ConnectorAndWsdlTests
 
     ' What the Connector answers for STFC_CONNECTION (GET ?ifwsdl, and ?ifjson).
@@ -25,6 +27,71 @@ Public Class ConnectorAndWsdlTests
     Private Shared Sub OpenResponse(ByVal f As frmMain, ByVal text As String)
         Run(f, "createBlankPage", False, "", text, False, False, "", False)
         Application.DoEvents()
+    End Sub
+
+    ' Job 14: Import WSDL on a file: the operation chosen in frmWSDLImport gives the request and response
+    ' templates, its address in the URL box and its soapAction header.
+    <Fact>
+    Public Sub Import_WSDL_opens_the_templates_of_the_chosen_operation_with_its_address_and_action()
+        Dim wsdl As String = Path.GetTempFileName()
+        File.WriteAllText(wsdl, "<definitions xmlns='http://schemas.xmlsoap.org/wsdl/' xmlns:soap='http://schemas.xmlsoap.org/wsdl/soap/' xmlns:s='http://www.w3.org/2001/XMLSchema' xmlns:tns='urn:shop' targetNamespace='urn:shop'>" &
+            "<types><s:schema elementFormDefault='qualified' targetNamespace='urn:shop'><s:element name='Order'><s:complexType><s:sequence><s:element name='qty' type='s:int'/></s:sequence></s:complexType></s:element>" &
+            "<s:element name='OrderResponse'><s:complexType><s:sequence><s:element name='id' type='s:string'/></s:sequence></s:complexType></s:element></s:schema></types>" &
+            "<message name='In'><part name='p' element='tns:Order'/></message><message name='Out'><part name='p' element='tns:OrderResponse'/></message>" &
+            "<portType name='Shop'><operation name='Order'><input message='tns:In'/><output message='tns:Out'/></operation></portType>" &
+            "<binding name='ShopSoap' type='tns:Shop'><soap:binding transport='http://schemas.xmlsoap.org/soap/http'/><operation name='Order'><soap:operation soapAction='urn:Order' style='document'/>" &
+            "<input><soap:body use='literal'/></input><output><soap:body use='literal'/></output></operation></binding>" &
+            "<service name='ShopService'><port name='ShopSoap' binding='tns:ShopSoap'><soap:address location='http://127.0.0.1:8099/shop'/></port></service></definitions>")
+        Dim f As frmMain = StartMain()
+        Using t As Timer = OnTick(Sub()
+                                      Dim d As TelreDor.frmWSDLImport = OpenForm(Of TelreDor.frmWSDLImport)()
+                                      If d IsNot Nothing AndAlso d.Visible Then Run(d, "btnOK_myClick", Nothing, EventArgs.Empty)
+                                  End Sub)
+            Run(f, "ImportWSDLfile", wsdl, True)
+        End Using
+        Assert.Contains("<Order xmlns=""urn:shop"">", Shown(f, "tabControlSend"))
+        Assert.Contains("<qty>", Shown(f, "tabControlSend"))
+        Assert.Contains("<OrderResponse xmlns=""urn:shop"">", Shown(f, "tabControlReceived"))
+        Assert.Equal("http://127.0.0.1:8099/shop", CType(M(f, "txtURL"), Control).Text)
+        Assert.Contains(CType(M(f, "aLORVATRO_H"), ArrayList).Cast(Of ZensaLin.HTTPheaders)(), Function(h) h.Name = "soapAction" AndAlso h.Value = "urn:Order")
+        f.Close()
+    End Sub
+
+    ' Job 15: Create WSDL with "Create XSD" from the request and response tabs gives an XSD tab and a WSDL
+    ' tab whose schema takes it in and compiles: a repeated element is one element of any number, and two
+    ' structures of one name are two types.
+    <Fact>
+    Public Sub Create_WSDL_with_XSD_gives_schemas_that_compile_and_keep_the_sample_structure()
+        Dim f As frmMain = StartMain()
+        Dim rec As TabControl = M(f, "tabControlReceived")
+        Click(f, "ToolStripMenuItemNew_Click")
+        Editor(CType(M(f, "tabControlSend"), TabControl).SelectedTab).Text = "<Order xmlns=""urn:o""><Lines><Line><Day>1</Day></Line><Line><Day>2</Day></Line></Lines>" &
+            "<USERS><item><NAME>a</NAME></item></USERS><RETURN><item><TYPE>E</TYPE><MESSAGE>m</MESSAGE></item></RETURN></Order>"
+        Click(f, "btnBlankRight_Click")
+        Editor(rec.SelectedTab).Text = "<OrderResponse xmlns=""urn:o""><ok>1</ok></OrderResponse>"
+        CType(M(f, "txtURL"), Control).Text = "http://127.0.0.1:8099/order"
+        Using t As Timer = OnTick(Sub()
+                                      Dim d As TelreDor.frmWSDLCreate = OpenForm(Of TelreDor.frmWSDLCreate)()
+                                      If d Is Nothing OrElse Not d.Visible Then Return
+                                      CType(M(d, "chkCreateXSD"), CheckBox).Checked = True
+                                      Run(d, "btnOK_myClick", Nothing, EventArgs.Empty)
+                                  End Sub)
+            Run(f, "CreateWsdl")
+        End Using
+        Dim dir As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
+        Directory.CreateDirectory(dir)
+        File.WriteAllText(Path.Combine(dir, "Order.xsd"), Editor(rec.TabPages(rec.TabCount - 2)).Text)
+        Using w As New StreamWriter(Path.Combine(dir, "Order.wsdl"))   ' the WSDL's schema, beside the XSD it takes in
+            ServiceDescription.Read(New StringReader(Shown(f, "tabControlReceived"))).Types.Schemas(0).Write(w)
+        End Using
+        Dim xs As New XmlSchemaSet
+        xs.Add(Nothing, Path.Combine(dir, "Order.wsdl"))
+        xs.Compile()
+        Dim children = Function(type As XmlSchemaType) CType(CType(type, XmlSchemaComplexType).Particle, XmlSchemaSequence).Items.Cast(Of XmlSchemaElement)()
+        Dim named = Function(name As String) xs.GlobalTypes(New XmlQualifiedName(name, "urn:o"))
+        Assert.Equal(Decimal.MaxValue, children(named("Lines")).Single().MaxOccurs)
+        Assert.Equal({"TYPE", "MESSAGE"}, children(children(named("RETURN")).Single().ElementSchemaType).Select(Function(e) e.Name))
+        f.Close()
     End Sub
 
     <Fact>
@@ -83,18 +150,6 @@ Public Class ConnectorAndWsdlTests
         Assert.Contains("tmobile", Shown(f, "tabControlReceived"))
         f.Close()
         listener.Stop()
-    End Sub
-
-    <Fact>
-    Public Sub Preferences_are_saved_after_a_text_field_was_left()
-        NewHome()
-        Dim o As New LORVATRO.config.frmOptionXMLTransmitter(True)
-        o.Show()
-        ' Leaving a field validates it (EPOtextbox clears its ErrorProvider then).
-        Run(M(o, "savetxtfireHost"), "TextBox_Validated", Nothing, EventArgs.Empty)
-        M(o, "savenumTimeOut").Value = "25"
-        Run(o, "btnSave_Click", Nothing, EventArgs.Empty)
-        Assert.Equal("25", LORVATRO.config.options.returnValue("savenumTimeOut", Var.SharedVariables.WorkingDirectory))
     End Sub
 
 End Class

@@ -68,6 +68,21 @@ Friend Module MainWindow
         Application.DoEvents()
     End Sub
 
+    ''' <summary>Runs step on every tick of a window timer, also inside modal dialogs, until disposed.</summary>
+    Friend Function OnTick(ByVal stepAction As Action) As System.Windows.Forms.Timer
+        Dim t As New System.Windows.Forms.Timer With {.Interval = 150}
+        AddHandler t.Tick, Sub() stepAction()
+        t.Start()
+        Return t
+    End Function
+
+    Friend Function OpenForm(Of T As Form)() As T
+        For Each fo As Form In Application.OpenForms
+            If TypeOf fo Is T Then Return CType(fo, T)
+        Next
+        Return Nothing
+    End Function
+
     Friend Function Editor(ByVal page As TabPage) As LORVATRO.UI.LORVATROSourceControl
         Return CType(page.Controls(0), LORVATRO.UI.LORVATROSourceControl)
     End Function

@@ -95,21 +95,6 @@ Public Class StartAndSendTests
         Application.DoEvents()
     End Sub
 
-    ''' <summary>Runs step on every tick of a window timer, also inside modal dialogs, until disposed.</summary>
-    Private Shared Function OnTick(ByVal stepAction As Action) As System.Windows.Forms.Timer
-        Dim t As New System.Windows.Forms.Timer With {.Interval = 150}
-        AddHandler t.Tick, Sub() stepAction()
-        t.Start()
-        Return t
-    End Function
-
-    Private Shared Function OpenForm(Of T As Form)() As T
-        For Each fo As Form In Application.OpenForms
-            If TypeOf fo Is T Then Return CType(fo, T)
-        Next
-        Return Nothing
-    End Function
-
     ' Job 1: Sub Main as written on a fresh user folder: options check (defaults written), working
     ' folders, the licence state machine (a new machine gets the trial), the main window with the
     ' trial's title and no message box; closing saves config_last, and the next start reopens it.
@@ -199,6 +184,7 @@ Public Class StartAndSendTests
             WaitFor(Function() rec.TabPages.Count > tabs + 1)
             Assert.Equal("PUT", srv.Requests(1).Method)
             Assert.Contains("<order><id>7</id></order>", srv.Requests(1).Body)
+            Assert.Equal("text/xml", srv.Requests(1).Headers("Content-Type"))   ' the tab's ContentType header
 
             CType(M(f, "comMethod"), ComboBox).SelectedIndex = 0
             Run(f, "txtURL_KeyDown", txtURL, New KeyEventArgs(Keys.Enter Or Keys.Shift))
@@ -206,6 +192,7 @@ Public Class StartAndSendTests
             WaitFor(Function() srv.Count() > 3, 1000)
             Assert.Equal(3, srv.Count())
             Assert.Equal("POST", srv.Requests(2).Method)
+            Assert.Equal(1, txtURL.Items.Count)   ' the URL history holds the address once
             f.Close()
         End Using
     End Sub
@@ -235,12 +222,12 @@ Public Class StartAndSendTests
             Assert.Equal("PATCH", srv.Requests(2).Method)
 
             CType(M(f, "comMethod"), ComboBox).SelectedIndex = 0
-            txtURL.Text = srv.Url & "jsonp?x=1"
+            txtURL.Text = srv.Url & "jsonp"
             Assert.Equal(" Get JSONP", CType(M(f, "btnGet"), LORVATRO.UI.EPObutton).Caption)
             Run(f, "txtURL_KeyDown", txtURL, New KeyEventArgs(Keys.Enter))
             WaitFor(Function() rec.TabPages.Count > tabs + 3)
             Assert.Equal("GET", srv.Requests(3).Method)
-            Assert.Contains("callback=callback", srv.Requests(3).Query)
+            Assert.Equal("?callback=callback", srv.Requests(3).Query)
 
             ' The Timeout(s) box is in seconds: 1 s ends the wait for an answer that takes 4 s.
             CType(M(f, "numTimeout"), Control).Text = "1"
@@ -254,8 +241,8 @@ Public Class StartAndSendTests
         End Using
     End Sub
 
-    ' Job 4: Post All sends every send tab, each answer in its own tab; the Repeat box repeats after the
-    ' code's own question is answered Yes.
+    ' Job 4: Post All sends every send tab, each answer in its own tab; the Repeat box repeats the tabs
+    ' as edited after the code's own question is answered Yes.
     <Fact>
     Public Sub Post_all_and_repeat_send_every_tab()
         Using srv As New Server
@@ -270,6 +257,7 @@ Public Class StartAndSendTests
             Assert.Equal(New String() {"<a>1</a>", "<b>2</b>"}, srv.Requests.Select(Function(r) r.Body).OrderBy(Function(b) b).ToArray())
             Assert.Equal(tabs + 2, rec.TabPages.Count)
 
+            Editor(CType(M(f, "tabControlSend"), TabControl).SelectedTab).Text = "<b>3</b>"
             CType(M(f, "numRepeat"), TextBox).Text = "2"
             Dim question As String = Nothing
             Using t As System.Windows.Forms.Timer = OnTick(Sub()
@@ -278,12 +266,11 @@ Public Class StartAndSendTests
                                           question = CType(M(box, "txtMessage"), Control).Text
                                           Run(box, "btnOK_Click", Nothing, EventArgs.Empty)
                                       End Sub)
-                Click(f, "BtnPOstSelected_Click")
-                WaitFor(Function() rec.TabPages.Count = tabs + 4)
+                Click(f, "POSTAllToolStripMenuItem_Click")
+                WaitFor(Function() rec.TabPages.Count = tabs + 6)
             End Using
             Assert.Contains("repeat a selected action 2 times", question)
-            Assert.Equal("<b>2</b>", srv.Requests(2).Body)
-            Assert.Equal("<b>2</b>", srv.Requests(3).Body)
+            Assert.Equal(2, srv.Requests.Skip(2).Count(Function(r) r.Body = "<b>3</b>"))
             f.Close()
         End Using
     End Sub

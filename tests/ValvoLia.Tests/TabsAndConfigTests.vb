@@ -3,7 +3,7 @@ Imports System.Reflection
 Imports Xunit
 Imports ValvoLia
 
-' Jobs 7-12 through the main window's own handlers: request/response tabs, format and validate,
+' Jobs 7-13 through the main window's own handlers: request/response tabs, format and validate,
 ' configurations, clear, the program log and the panes. Each test starts the window on its own empty
 ' user folder (Mono reads ApplicationData from XDG_CONFIG_HOME), as Sub Main opens it. The modal
 ' windows a click opens (file dialogs, messages) are answered by a window timer, as a user would.
@@ -66,8 +66,9 @@ Public Class TabsAndConfigTests
     End Class
 
     ' Job 7: File›New makes a request tab with its own file under XML\<date>\; a file dropped on the
-    ' request tabs opens; an edit marks the caption and Save writes it back; a response tab is saved
-    ' and deleted with its file; Close All leaves only the first tab.
+    ' request or the response tabs opens; an edit marks the caption and Save writes it back; a response
+    ' tab is saved and deleted with its file; Close All leaves only the first tab, Close all But Active
+    ' Document only the active one.
     <Fact>
     Public Sub Request_and_response_tabs_open_save_close_and_delete()
         Dim f As frmMain = StartMain()
@@ -91,6 +92,8 @@ Public Class TabsAndConfigTests
         Click(f, "btnSaveSend_Click_1")
         Assert.Equal("<order><id>8</id></order>", File.ReadAllText(order))
         Assert.False(send.SelectedTab.Text.EndsWith("*"))
+        Run(rec, "OnDragDrop", New DragEventArgs(drop, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
+        Assert.Contains("<id>8</id>", Editor(rec.SelectedTab).Text)
 
         Click(f, "btnBlankRight_Click")
         Editor(rec.SelectedTab).Text = "<answer/>"
@@ -103,11 +106,16 @@ Public Class TabsAndConfigTests
             Assert.Empty(answer.Seen)
         End Using
         Click(f, "btnDeleteReceived_Click")
-        Assert.Equal(1, rec.TabPages.Count)
+        Assert.Equal(2, rec.TabPages.Count)
         Assert.False(File.Exists(answerFile))
 
         Click(f, "ToolStripMenuItemCloseAll_Click")
         Assert.Equal(1, send.TabPages.Count)
+        Click(f, "ToolStripMenuItemNew_Click")
+        Click(f, "ToolStripMenuItemNew_Click")
+        Dim active As TabPage = send.SelectedTab
+        CType(M(f, "ToolStripMenuItem15"), ToolStripMenuItem).PerformClick()
+        Assert.Equal({active}, send.TabPages.Cast(Of TabPage)().ToArray())
         f.Close()
     End Sub
 
@@ -137,6 +145,21 @@ Public Class TabsAndConfigTests
             Click(f, "btnValidateXMLResponse_Click")
             Assert.Contains(answer.Seen, Function(s) s.Contains("Unexpected character encountered while parsing value: }. Path 'a', line 1, position 6."))
         End Using
+        f.Close()
+    End Sub
+
+    ' Job 13: the Edit menu works on the active tab's editor: select all, upper case, and undo.
+    <Fact>
+    Public Sub Edit_menu_changes_the_active_editor_and_undo_takes_it_back()
+        Dim f As frmMain = StartMain()
+        Click(f, "ToolStripMenuItemNew_Click")
+        Dim ed As LORVATRO.UI.LORVATROSourceControl = Editor(CType(M(f, "tabControlSend"), TabControl).SelectedTab)
+        ed.Text = "<a>x</a>"
+        Click(f, "selectAllToolStripMenuItem_Click")
+        Click(f, "MakeUpperCaseToolStripMenuItem_Click")
+        Assert.Equal("<A>X</A>", ed.Text)
+        Click(f, "undoToolStripMenuItem_Click")
+        Assert.Equal("<a>x</a>", ed.Text)
         f.Close()
     End Sub
 
@@ -171,8 +194,7 @@ Public Class TabsAndConfigTests
         Assert.Equal("http://127.0.0.1:8787/svc", CType(M(g, "txtURL"), ComboBox).Text)
         Assert.Contains(CType(M(g, "aLORVATRO_H"), ArrayList).Cast(Of ZensaLin.HTTPheaders)(), Function(h) h.Name = "SOAPAction" AndAlso h.Value = "urn:op")
 
-        ' A dropped file named config_… opens as a configuration.
-        Click(g, "ToolStripMenuItemCloseAll_Click")
+        ' A dropped file named config_… opens as a configuration in place of the open tabs.
         Dim drop As New DataObject(DataFormats.FileDrop, New String() {zip})
         Run(g, "tabControlSend_DragDrop", send, New DragEventArgs(drop, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
         Assert.Equal(3, send.TabPages.Count)
