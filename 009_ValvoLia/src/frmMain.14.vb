@@ -298,26 +298,7 @@ Partial Public Class frmMain
 
             If dr = Windows.Forms.DialogResult.OK Then
                 Try
-                    ' CreateJSONInterfaceFromIFJSON reads the selected received tab, so the wizard
-                    ' response is put into a page before generation runs.
-                    createBlankPage(False, "", dexc.EXCResponse, False, False, "", False)
-
-                    If dexc.responseType = VELVAFEN.frmEXC.EnmResponseType.WSDL Then
-                        CreateWSDLfromEXCNew(False, dexc.UseXSD)
-
-                    ElseIf dexc.responseType = VELVAFEN.frmEXC.EnmResponseType.JSON Then
-                        ' The wizard's URL is passed so it takes precedence over the address
-                        ' parsed from the content.
-                        CreateJSONInterfaceFromIFJSON(False, dexc.URL)
-                    ElseIf dexc.responseType = VELVAFEN.frmEXC.EnmResponseType.JSONP Then
-                        CreateJSONInterfaceFromIFJSON(True, dexc.URL)
-                    End If
-
-                    ' Only strips the marker when another parameter follows it. For example,
-                    ' ...?ifjson&operation=x becomes ...?operation=x, while a bare ...?ifjson
-                    ' stays as it is.
-                    txtURL.Text = txtURL.Text.Replace("?ifjson&", "?")
-                    txtURL.Text = txtURL.Text.Replace("?ifwsdl&", "?")
+                    CreateInterfaceFromEXC(dexc)
                 Catch ex As Exception
 
                 End Try
@@ -328,6 +309,32 @@ Partial Public Class frmMain
         End Try
 
 
+    End Sub
+
+    ''' <summary>
+    ''' Builds the interface the wizard's choice names (WSDL, JSON or JSONP) from its answer.
+    ''' </summary>
+    Private Sub CreateInterfaceFromEXC(ByVal dexc As VELVAFEN.frmEXC)
+        ' CreateJSONInterfaceFromIFJSON reads the selected received tab, so the wizard
+        ' response is put into a page before generation runs.
+        createBlankPage(False, "", dexc.EXCResponse, False, False, "", False)
+
+        If dexc.responseType = VELVAFEN.frmEXC.EnmResponseType.WSDL Then
+            CreateWSDLfromEXCNew(False, dexc.UseXSD)
+
+        ElseIf dexc.responseType = VELVAFEN.frmEXC.EnmResponseType.JSON Then
+            ' The wizard's URL is passed so it takes precedence over the address
+            ' parsed from the content.
+            CreateJSONInterfaceFromIFJSON(False, dexc.URL)
+        ElseIf dexc.responseType = VELVAFEN.frmEXC.EnmResponseType.JSONP Then
+            CreateJSONInterfaceFromIFJSON(True, dexc.URL)
+        End If
+
+        ' Only strips the marker when another parameter follows it. For example,
+        ' ...?ifjson&operation=x becomes ...?operation=x, while a bare ...?ifjson
+        ' stays as it is.
+        txtURL.Text = txtURL.Text.Replace("?ifjson&", "?")
+        txtURL.Text = txtURL.Text.Replace("?ifwsdl&", "?")
     End Sub
 
     Private Sub ToolStripCreateWSDLfromResponse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -395,16 +402,7 @@ Partial Public Class frmMain
         Dim dr As DialogResult = dexc.ShowDialog()
 
         If dr = Windows.Forms.DialogResult.OK Then
-            createBlankPage(False, "", dexc.EXCResponse, False, False, "", False)
-            If dexc.responseType = VELVAFEN.frmEXC.EnmResponseType.WSDL Then
-                CreateWSDLfromEXCNew(False, dexc.UseXSD)
-            ElseIf dexc.responseType = VELVAFEN.frmEXC.EnmResponseType.JSON Then
-                CreateJSONInterfaceFromIFJSON(False, dexc.URL)
-            ElseIf dexc.responseType = VELVAFEN.frmEXC.EnmResponseType.JSONP Then
-                CreateJSONInterfaceFromIFJSON(True, dexc.URL)
-            End If
-            txtURL.Text = txtURL.Text.Replace("?ifjson&", "?")
-            txtURL.Text = txtURL.Text.Replace("?ifwsdl&", "?")
+            CreateInterfaceFromEXC(dexc)
         End If
 
     End Sub
