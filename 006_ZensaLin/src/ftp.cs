@@ -40,23 +40,25 @@ namespace ZensaLin
                 reqFTP.Credentials = new NetworkCredential(ftpUserID, ftpPassword);
                 reqFTP.Method = WebRequestMethods.Ftp.ListDirectoryDetails;
 
-                WebResponse response = reqFTP.GetResponse();
-                StreamReader reader = new StreamReader(response.GetResponseStream());
-
-                String line = reader.ReadLine();
-
-                while (line != null)
+                using (WebResponse response = reqFTP.GetResponse())
+                using (StreamReader reader = new StreamReader(response.GetResponseStream()))
                 {
-                    result.Append(line);
-                    result.Append("\n");
-                    line = reader.ReadLine();
-                }
-                // to remove the trailing '\n'
-                result.Remove(result.ToString().LastIndexOf("\n"), 1);
-                reader.Close();
-                response.Close();
 
-                downloadFiles = result.ToString().Split('\n');
+                    String line = reader.ReadLine();
+
+                    while (line != null)
+                    {
+                        result.Append(line);
+                        result.Append("\n");
+                        line = reader.ReadLine();
+                    }
+                    // to remove the trailing '\n'
+                    result.Remove(result.ToString().LastIndexOf("\n"), 1);
+                    reader.Close();
+                    response.Close();
+
+                    downloadFiles = result.ToString().Split('\n');
+                }
             }
             catch (Exception ex)
             {
