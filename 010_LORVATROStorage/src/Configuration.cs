@@ -97,11 +97,10 @@ namespace LORVATRO.Storage
                 }
                 ds.Dispose();
                 
-                // The result of saving is ignored, and the method returns true even when the zip
-                // fails or the XML file is missing.
-                StoreConfiguration(aFile, ConfigurationFile);
+                // The result of saving is returned, and a missing XML file returns false.
+                return StoreConfiguration(aFile, ConfigurationFile);
             }
-            return true;
+            return false;
         }
         private void StoreConfigurationIntoZipFile(string ConfigurationFileXML, ref ArrayList aFile)
         {
