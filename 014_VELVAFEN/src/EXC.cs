@@ -103,7 +103,7 @@ namespace VELVAFEN
             HTTP HTTPActions = new HTTP();
 
             rHTTPStatus = HTTPActions.GetData(URI, UserName, Password, Timeout, ExtraHeaders, "GET", ExtraHeaders2, blnGenerate,
-                                              null, false, "", "", "");
+                                              Certificate, false, "", "", "");
 
 
             rHTTPStatus = EPOJSON.Utilities.RemoveValues(rHTTPStatus);
