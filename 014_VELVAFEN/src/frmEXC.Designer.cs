@@ -1057,7 +1057,14 @@ namespace VELVAFEN
                 lorvatroTabControlEXC.SelectedTab = tabPage3;
                 PrepareWSDL();
  
-                string strBody = e_EXC.GenerateRequestEXCFM(txtFilter.Caption, txtURL.Caption, txtLogin.Caption, txtPassword.Caption, Convert.ToInt32(txtTimeout.Caption), null, txtSAPClient.Caption, txtSAPLanguage.Caption, txtSoapAction.Caption);
+                int iTimeout;
+                if (!int.TryParse(txtTimeout.Caption, out iTimeout))
+                {
+                    LORVATRO.UI.MessageBox.Show("Please enter a numeric timeout!", LORVATRO.UI.msgboxLORVATRO.dlg.Error);
+                    return;
+                }
+
+                string strBody = e_EXC.GenerateRequestEXCFM(txtFilter.Caption, txtURL.Caption, txtLogin.Caption, txtPassword.Caption, iTimeout, null, txtSAPClient.Caption, txtSAPLanguage.Caption, txtSoapAction.Caption);
 
                 if ((strBody.ToUpper().IndexOf("<SOAP:FAULT>") > -1) || (strBody.StartsWith("<html>")))
                 {
@@ -1242,9 +1249,9 @@ namespace VELVAFEN
 
             URL = txtURLgenerated.Caption;
 
-            this.DialogResult = System.Windows.Forms.DialogResult.OK;
-
             EXCResponse = e_EXC.GenerateRequestEXCFMSimple(URL, txtLogin.Caption, txtPassword.Caption, Convert.ToInt32(txtTimeout.Caption), null, txtSAPClient.Caption, txtSAPLanguage.Caption, operation);
+
+            this.DialogResult = System.Windows.Forms.DialogResult.OK;
             UseXSD = checkBoxXSD.Checked;
 
         }
@@ -1313,9 +1320,9 @@ namespace VELVAFEN
 
             URL = txtURLgenerated.Caption;
 
-            this.DialogResult = System.Windows.Forms.DialogResult.OK;
-
             EXCResponse = e_EXC.GenerateRequestEXCFMSimple(URL, txtLogin.Caption, txtPassword.Caption, Convert.ToInt32(txtTimeout.Caption), null, txtSAPClient.Caption, txtSAPLanguage.Caption,operation);
+
+            this.DialogResult = System.Windows.Forms.DialogResult.OK;
 
             UseXSD    = checkBoxXSD.Checked;
 
@@ -1398,9 +1405,9 @@ namespace VELVAFEN
 
             URL = txtURLgenerated.Caption;
 
-            this.DialogResult = System.Windows.Forms.DialogResult.OK;
-
             EXCResponse = e_EXC.GenerateRequestEXCFMSimple(URL, txtLogin.Caption, txtPassword.Caption, Convert.ToInt32(txtTimeout.Caption), null, txtSAPClient.Caption, txtSAPLanguage.Caption, operation);
+
+            this.DialogResult = System.Windows.Forms.DialogResult.OK;
             UseXSD = checkBoxXSD.Checked; 
 
         }
@@ -1520,13 +1527,27 @@ namespace VELVAFEN
         {
             if (e.KeyCode == Keys.Enter)
             {
-                CreateOutput();
+                try
+                {
+                    CreateOutput();
+                }
+                catch
+                {
+
+                }
             }
         }
 
         private void listViewEXC_DoubleClick(object sender, EventArgs e)
         {
-            CreateOutput();
+            try
+            {
+                CreateOutput();
+            }
+            catch
+            {
+
+            }
         }
 
         private void lorvatroTabControlEXC_SelectedIndexChanged(object sender, EventArgs e)

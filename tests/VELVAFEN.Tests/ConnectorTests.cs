@@ -91,6 +91,11 @@ public class ConnectorTests
         Assert.Equal(2, lv.Items.Count);
         Assert.Equal("List of users", lv.Items[1].SubItems[1].Text);
 
+        f.txtTimeout.Caption = "";
+        Call(f, "CreateOutput");
+        Assert.NotEqual(DialogResult.OK, f.DialogResult);   // no request could be made
+        f.txtTimeout.Caption = "10";
+
         lv.Items[1].Selected = true;
         Call(f, "CreateOutput");
 
