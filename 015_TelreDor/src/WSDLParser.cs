@@ -36,8 +36,8 @@ namespace TelreDor
             _schemas = service.Types.Schemas;
             // An empty name falls back to the retrieval URL, then to the target namespace if that
             // is empty too. The tree needs non-empty text for the root node.
-            if(service.Name==string.Empty)service.Name = service.RetrievalUrl;
-            if(service.Name==string.Empty)service.Name = service.TargetNamespace;
+            if(string.IsNullOrEmpty(service.Name))service.Name = service.RetrievalUrl;
+            if(string.IsNullOrEmpty(service.Name))service.Name = service.TargetNamespace;
             // The target namespace is stored in a static field, so the most recently constructed
             // parser sets it for every caller of TargetNamespace.
             pTargetNamespace=service.TargetNamespace;

@@ -43,12 +43,16 @@ Public Class ConnectorAndWsdlTests
             "<input><soap:body use='literal'/></input><output><soap:body use='literal'/></output></operation></binding>" &
             "<service name='ShopService'><port name='ShopSoap' binding='tns:ShopSoap'><soap:address location='http://127.0.0.1:8099/shop'/></port></service></definitions>")
         Dim f As frmMain = StartMain()
+        Dim root As String = Nothing
         Using t As Timer = OnTick(Sub()
                                       Dim d As TelreDor.frmWSDLImport = OpenForm(Of TelreDor.frmWSDLImport)()
-                                      If d IsNot Nothing AndAlso d.Visible Then Run(d, "btnOK_myClick", Nothing, EventArgs.Empty)
+                                      If d Is Nothing OrElse Not d.Visible Then Return
+                                      root = CType(M(d, "treeOperations"), TreeView).Nodes(0).Text
+                                      Run(d, "btnOK_myClick", Nothing, EventArgs.Empty)
                                   End Sub)
             Run(f, "ImportWSDLfile", wsdl, True)
         End Using
+        Assert.Equal("urn:shop", root)   ' a WSDL without a name is shown by its target namespace
         Assert.Contains("<Order xmlns=""urn:shop"">", Shown(f, "tabControlSend"))
         Assert.Contains("<qty>", Shown(f, "tabControlSend"))
         Assert.Contains("<OrderResponse xmlns=""urn:shop"">", Shown(f, "tabControlReceived"))
