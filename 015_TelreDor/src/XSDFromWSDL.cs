@@ -69,8 +69,8 @@ namespace TelreDor
 									myXSD.OperationNamespace = operationNamespace;
 									myXSD.XSDNamespace = xInputWSDL.LastChild.ChildNodes[i].ChildNodes[j].NamespaceURI;
 									myXSD.XSDContext = 
-										"<" + xInputWSDL.LastChild.ChildNodes[i].ChildNodes[j].Name + " xmlns:" + 
-										xInputWSDL.LastChild.ChildNodes[i].ChildNodes[j].Prefix  + 
+										"<" + xInputWSDL.LastChild.ChildNodes[i].ChildNodes[j].Name + (xInputWSDL.LastChild.ChildNodes[i].ChildNodes[j].Prefix.Length > 0 ? " xmlns:" + 
+										xInputWSDL.LastChild.ChildNodes[i].ChildNodes[j].Prefix : " xmlns") + 
 										"=\"http://www.w3.org/2001/XMLSchema\" xmlns:tns=\"" + System.Security.SecurityElement.Escape(operationNamespace) + "\">" + 
 										xInputWSDL.LastChild.ChildNodes[i].ChildNodes[j].InnerXml + 
 										"</" +
@@ -111,7 +111,7 @@ namespace TelreDor
 													
 													NodeFound = (XmlNode)aNodeFouds[k];
 													
-													if (xOutputWSDL.LastChild.ChildNodes[j].ChildNodes[l].ChildNodes[m].Attributes["name"].Value == NodeFound.Attributes["name"].Value)
+													if (xOutputWSDL.LastChild.ChildNodes[j].ChildNodes[l].ChildNodes[m].Attributes != null && xOutputWSDL.LastChild.ChildNodes[j].ChildNodes[l].ChildNodes[m].Attributes["name"] != null && NodeFound.Attributes != null && NodeFound.Attributes["name"] != null && xOutputWSDL.LastChild.ChildNodes[j].ChildNodes[l].ChildNodes[m].Attributes["name"].Value == NodeFound.Attributes["name"].Value)
 													{
 														NodesToRemove.Add (xOutputWSDL.LastChild.ChildNodes[j].ChildNodes[l].ChildNodes[m]);
 													}
@@ -182,6 +182,7 @@ namespace TelreDor
 					}
 
 					arrayXSD = al;
+					OutputWSDL = xOutputWSDL.InnerXml;
 				}
 			}
 			catch(Exception e)
@@ -190,7 +191,6 @@ namespace TelreDor
 				
 				
 			}
-			OutputWSDL = xOutputWSDL.InnerXml;
 			
 			return OutputWSDL;
 		}
