@@ -146,7 +146,8 @@ namespace TelreDor
 						//Leemos todos los nodos que tenemos y los eliminaos por separado
 						for (int i = 0 ; i <= xDoc.LastChild.ChildNodes.Count - 1 ; i++)
 						{
-							if (xDoc.LastChild.ChildNodes[i].Attributes["name"].Value == this.OperationName || xDoc.LastChild.ChildNodes[i].Attributes["name"].Value == this.OperationName + "Response" )
+							XmlAttribute nameAttr = xDoc.LastChild.ChildNodes[i].Attributes == null ? null : xDoc.LastChild.ChildNodes[i].Attributes["name"];
+							if (nameAttr != null && (nameAttr.Value == this.OperationName || nameAttr.Value == this.OperationName + "Response"))
 							{
 								aRemoveIndex.Add (xDoc.LastChild.ChildNodes[i]);
 							}
