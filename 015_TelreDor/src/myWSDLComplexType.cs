@@ -53,9 +53,11 @@ namespace TelreDor
 					found=true;
 					for (int i=0; i<=ComplexNode.ChildNodes.Count-1; i++)    //Child Elements
 					{
-						// Assumes every child has at least one child of its own; an empty child
-						// element makes ChildNodes[0] null and this line throws.
-						if (ComplexNode.ChildNodes[i].ChildNodes[0].LocalName=="#text")
+						// Children that are not elements are skipped; an empty child element has
+						// no text and is looked up in list a like any other non-text child.
+						if (ComplexNode.ChildNodes[i].NodeType!=XmlNodeType.Element)
+							continue;
+						if (ComplexNode.ChildNodes[i].FirstChild!=null && ComplexNode.ChildNodes[i].FirstChild.LocalName=="#text")
 						{
                             // The sample's text is used as the XSD type name, e.g. text "string"
                             // gives type="s:string".
@@ -153,6 +155,8 @@ namespace TelreDor
 					for (int i=0; i<=ComplexNode.ChildNodes.Count-1; i++)    //Child Elements
 					{
 						XmlNode child=ComplexNode.ChildNodes[i];
+						if (child.NodeType!=XmlNodeType.Element)
+							continue;
 						tempComplex=null;
 						found=false;
 						for (int j=0; j<=a.Count-1; j++)
