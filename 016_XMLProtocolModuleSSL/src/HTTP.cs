@@ -310,7 +310,7 @@ namespace XMLProtocolModuleSSL
 																				{
 																					// ReadWriteTimeout is taken in milliseconds, unlike
 																					// the TimeOut parameter, which is in seconds.
-																					httpWebRequest.ReadWriteTimeout = Convert.ToInt16(item.Value.Trim());
+																					httpWebRequest.ReadWriteTimeout = Convert.ToInt32(item.Value.Trim());
 																				}
 																				catch (Exception exc)
 																				{
