@@ -35,22 +35,24 @@ namespace XMLProtocolModuleSSL
 				FtpWebRequest ftp = (FtpWebRequest) WebRequest.Create(new Uri(ftpServerIP)); 
 				ftp.Credentials = new NetworkCredential(ftpUserID,ftpPassword);
 				ftp.Method = WebRequestMethods.Ftp.ListDirectoryDetails;
-				WebResponse response = ftp.GetResponse();
-				StreamReader reader = new StreamReader(response.GetResponseStream());
-				string line = reader.ReadLine();
-				while (line != null) 
+				using (WebResponse response = ftp.GetResponse())
+				using (StreamReader reader = new StreamReader(response.GetResponseStream()))
 				{
-					result.Append(line);
-					result.Append("\n");
-					line = reader.ReadLine();
+					string line = reader.ReadLine();
+					while (line != null) 
+					{
+						result.Append(line);
+						result.Append("\n");
+						line = reader.ReadLine();
+					}
+					// Drops the newline appended after the last line so Split yields no trailing empty
+					// entry. An empty listing makes LastIndexOf return -1 and the resulting exception
+					// is caught, so the method returns null.
+					result.Remove(result.ToString().LastIndexOf("\n"), 1);
+					reader.Close();
+					response.Close();
+					return result.ToString().Split('\n');
 				}
-				// Drops the newline appended after the last line so Split yields no trailing empty
-				// entry. An empty listing makes LastIndexOf return -1 and the resulting exception
-				// is caught, so the method returns null.
-				result.Remove(result.ToString().LastIndexOf("\n"), 1);
-				reader.Close();
-				response.Close();
-				return result.ToString().Split('\n');
 			}
 			catch (Exception ex)
 			{
