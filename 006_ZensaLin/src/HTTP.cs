@@ -178,7 +178,7 @@ namespace ZensaLin
                         case "READWRITETIMEOUT": 
                             try
                             {
-                                webRequest.ReadWriteTimeout = Convert.ToInt16(HTTPheader.Value.Trim());
+                                webRequest.ReadWriteTimeout = Convert.ToInt32(HTTPheader.Value.Trim());
                             }
                             catch (Exception e)
                             {
@@ -594,7 +594,7 @@ namespace ZensaLin
                             case "READWRITETIMEOUT": 
                                 try
                                 {
-                                    webRequest.ReadWriteTimeout = Convert.ToInt16(HTTPheader.Value.Trim());
+                                    webRequest.ReadWriteTimeout = Convert.ToInt32(HTTPheader.Value.Trim());
                                 }
                                 catch (Exception e)
                                 {

@@ -165,6 +165,7 @@ Public Class StartAndSendTests
             Dim lstInfo As ListView = M(f, "lstInfo")
             NewRequestTab(f, "<order><id>7</id></order>")
             Run(f, "AddHeader", "X-Test", "abc")
+            Run(f, "AddHeader", "ReadWriteTimeout", "60000")   ' in milliseconds
             txtURL.Text = srv.Url & "post"
             Dim tabs As Integer = rec.TabPages.Count
             Click(f, "BtnPOstSelected_Click")
