@@ -1,5 +1,5 @@
 // Stand-in for the SCide sample editor that comes with ScintillaNET 2.x, written from the callers
-// (011 LORVATROSourceControl) on a plain Windows Forms control: the document panel holding the editor
+// (LORVATROUI's LORVATROSourceControl) on a plain Windows Forms control: the document panel holding the editor
 // (see ScintillaNET.Scintilla, itself a stand-in on a RichTextBox), its INI lexer and option helper.
 using System.Windows.Forms;
 using ScintillaNET;

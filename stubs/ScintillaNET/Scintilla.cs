@@ -1,5 +1,5 @@
 // Stand-in for the ScintillaNET 2.x editor control (and its SCide sample editor), written from the
-// callers in 011_LORVATROUI and 009_ValvoLia on a plain Windows Forms RichTextBox: the original wraps a
+// callers in LORVATROUI and ValvoLia on a plain Windows Forms RichTextBox: the original wraps a
 // native library that does not load on Linux and is not served by NuGet. Only the members the callers
 // use are here; they do the work on the text box.
 using System;

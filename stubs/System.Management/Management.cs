@@ -1,4 +1,4 @@
-// Stand-in for WMI's System.Management (Mono implements no WMI), written from 007 HDDinfo's calls:
+// Stand-in for WMI's System.Management (Mono implements no WMI), written from Var's HDDinfo calls:
 // New ManagementClass(className).GetInstances(), New ManagementObjectSearcher(query).Get(), For Each over
 // the ManagementObjectCollection, ManagementObject's property indexer and Dispose. The two WMI classes
 // HDDinfo asks for are read from this machine (see Win32Classes.cs).

@@ -1,4 +1,4 @@
-// Stand-in for WMI's System.Management (Mono implements no WMI), written from 007 HDDinfo's calls:
+// Stand-in for WMI's System.Management (Mono implements no WMI), written from Var's HDDinfo calls:
 // the instances of the two WMI classes HDDinfo reads, taken from this machine.
 // Win32_NetworkAdapterConfiguration: one per network interface (not loopback) from
 //   System.Net.NetworkInformation; IPEnabled = up and holding an IPv4 address, IPAddress = string array

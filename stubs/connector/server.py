@@ -1,11 +1,11 @@
 #!/usr/bin/env python3
 """Stand-in for the SAP system behind the LORVATRO Connector (a host that can't be had).
 
-Serves on 127.0.0.1 what 014 VELVAFEN (EXC, frmEXC) and 009's LORVATRO Connector menus send:
+Serves on 127.0.0.1 what VELVAFEN (EXC, frmEXC) and ValvoLia's LORVATRO Connector menus send:
   POST  SOAP call of /LORVATRO1/GFMC_FUNCTION_LIST (EXC.GenerateRequestEXCFM): the function modules
         of functions.json whose names match the request's I_FILTER (SQL LIKE: % any text, _ one
         character; * also any text), texts in the sap-language header's language (EN when absent).
-  GET   ?ifwsdl&operation=NAME  (EXC.GenerateRequestEXCFMSimple, 009 "WSDL (GET)"): the function's
+  GET   ?ifwsdl&operation=NAME  (EXC.GenerateRequestEXCFMSimple, ValvoLia's "WSDL (GET)"): the function's
         interface as XML with EPOFMIF_OPERATION, EPOFMIF_URI, EPOFMIF_REQUEST, EPOFMIF_RESPONSE;
         ?ifjson&operation=NAME[&callback=C]: the same as JSON ("OPERATION", "URI", "REQUEST",
         "RESPONSE"; sample values give each field's type, e.g. "CHAR(12)"), wrapped as C(...) when
@@ -113,7 +113,7 @@ class Handler(BaseHTTPRequestHandler):
         if self.bad_client():
             return
         body = self.rfile.read(int(self.headers.get("Content-Length") or 0))
-        if "ifwsdl" in self.path or "ifjson" in self.path:   # an interface query sent with the program's current method (009 "BRAVIBEX WSDL (GET)" uses POST in GET-POST mode)
+        if "ifwsdl" in self.path or "ifjson" in self.path:   # an interface query sent with the program's current method (ValvoLia's "BRAVIBEX WSDL (GET)" uses POST in GET-POST mode)
             return self.do_GET()
         try:
             call = list(ET.fromstring(body).find("{%s}Body" % SOAP_NS))[0]

@@ -1,10 +1,10 @@
 #!/usr/bin/env python3
 """Stand-in for the vendor's web hosts, which can't be had here (not the vendor's code).
 
-The program posts (002 LORVATRO.XMLProtocolModule.HTTP.POST) to
+The program posts (LORVATRO.XMLProtocolModule.HTTP.POST) to
   http://www.registration.example/myXMLTransmitter.php  - registration / activation request
-                                                          (004 frmRegistration): always refused here
-  http://www.vendor.example/myXMLTransmitter.php        - feedback (004 frmFeedBack): the message
+                                                          (LORVATROLicence's frmRegistration): always refused here
+  http://www.vendor.example/myXMLTransmitter.php        - feedback (LORVATROLicence's frmFeedBack): the message
                                                           is appended to the feedback file
 The URLs stay as the code has them: run the program with http_proxy pointing at this server
 (Mono's WebRequest honours http_proxy / no_proxy), so requests to those hosts come here.

@@ -4,7 +4,7 @@ Imports LORVATRO.UI
 Imports Newtonsoft.Json.Linq
 Imports Xunit
 
-' 011 LORVATRO.UI: the required-field check of its forms, and the editor of every tab
+' LORVATRO.UI: the required-field check of its forms, and the editor of every tab
 ' (LORVATROSourceControl) in job 8 (format and validate XML and JSON). Modal dialogs are read and
 ' closed by a timer while they show.
 Public Class UITests

@@ -60,7 +60,7 @@ Public Class SettingsTests
         Next
     End Sub
 
-    ' Enter Activation Code: the check reads this machine's disk through 007 HDDinfo (WMI stand-in).
+    ' Enter Activation Code: the check reads this machine's disk through Var's HDDinfo (WMI stand-in).
     <Fact>
     Public Sub The_activation_code_check_refuses_a_made_up_code()
         Dim msg As String = ""

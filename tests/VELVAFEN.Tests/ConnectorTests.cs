@@ -11,7 +11,7 @@ using System.Xml;
 using VELVAFEN;
 using Xunit;
 
-// Job 16: the LORVATRO Connector wizard (014) against a loopback HttpListener on 127.0.0.1.
+// Job 16: the LORVATRO Connector wizard (VELVAFEN) against a loopback HttpListener on 127.0.0.1.
 public class ConnectorTests
 {
     class Seen { public string Method, Query, Body; public NameValueHeaders Headers; }
@@ -54,7 +54,7 @@ public class ConnectorTests
     public void Function_list_request_carries_the_pattern_and_the_three_SAP_headers()
     {
         var (url, seen) = Serve("<answer/>");
-        var exc = typeof(frmEXC).Assembly.GetType("VELVAFEN.EXC");   // internal class of 014
+        var exc = typeof(frmEXC).Assembly.GetType("VELVAFEN.EXC");   // internal class of VELVAFEN
         string result = (string)exc.GetMethod("GenerateRequestEXCFM").Invoke(Activator.CreateInstance(exc, true),
             new object[] { "BAPI_USER_%", url, "u", "p", 10, null, "100", "DE", "/LORVATRO1/GFMC_FUNCTION_LIST" });
 

@@ -3,7 +3,7 @@ Imports System.Reflection
 Imports ValvoLia
 
 ''' <summary>
-''' What the tests of 009 share: the main window as Sub Main opens it on a fresh user folder (Mono reads
+''' What the tests of ValvoLia share: the main window as Sub Main opens it on a fresh user folder (Mono reads
 ''' ApplicationData from XDG_CONFIG_HOME), and reaching its Friend controls, private fields and handlers.
 ''' </summary>
 Friend Module MainWindow

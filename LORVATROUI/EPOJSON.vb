@@ -1,5 +1,5 @@
 ' EPOJSON: the maker's JSON helper, written from its callers (LORVATROSourceControl and
-' EPOrichtextBoxXML2: JsonFormatter; 009 frmMain: parseJSON, Utilities; 014 EXC: Utilities). The
+' EPOrichtextBoxXML2: JsonFormatter; ValvoLia's frmMain: parseJSON, Utilities; VELVAFEN's EXC: Utilities). The
 ' JSON work is done by Newtonsoft.Json. A JSONP text, callback(...), is handled by its inner JSON,
 ' and the wrapper is kept where text is given back.
 Imports System.IO

@@ -4,7 +4,7 @@ Namespace Licence
     ''' Affine decoding of a licence product code, keyed by the customer's hard disk number
     ''' (sibling of CAfinCrypto, which codes a date). CountKeys turns the disk number into the keys,
     ''' DecryptStr decodes Encrypted into DecryptedStr. It only decodes; it makes no code.
-    ''' The class was missing and is written from its callers (004 myCheck, frmActivateCode): its
+    ''' The class was missing and is written from its callers (LORVATROLicence's myCheck, frmActivateCode): its
     ''' decoding is this project's, not the maker's, so no code the maker issued can be expected to
     ''' pass it.
     ''' </summary>
