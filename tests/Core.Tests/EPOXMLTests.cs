@@ -1,7 +1,7 @@
 using WELRETRO;
 using Xunit;
 
-// Job 14: imported templates keep their elements while their sample values are blanked.
+// Imported templates keep their elements while their sample values are blanked.
 public class EPOXMLTests
 {
     [Fact]

@@ -6,7 +6,7 @@ using System.Threading.Tasks;
 using Xunit;
 using ZensaLin;
 
-// Jobs 2 and 3: ZensaLin.HTTP reads an error answer, against a loopback HttpListener (the sends
+// ZensaLin.HTTP reads an error answer, against a loopback HttpListener (the sends
 // themselves are tried through the main window in ValvoLia.Tests).
 public class HttpTests
 {

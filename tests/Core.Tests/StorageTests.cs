@@ -3,7 +3,7 @@ using System.IO;
 using LORVATRO.Storage;
 using Xunit;
 
-// Job 9: a configuration and its tab files go into a .zip and come back out.
+// A configuration and its tab files go into a .zip and come back out.
 public class StorageTests
 {
     [Fact]

@@ -5,7 +5,7 @@ Imports Newtonsoft.Json.Linq
 Imports Xunit
 
 ' LORVATRO.UI: the required-field check of its forms, and the editor of every tab
-' (LORVATROSourceControl) in job 8 (format and validate XML and JSON). Modal dialogs are read and
+' (LORVATROSourceControl) formatting and validating XML and JSON. Modal dialogs are read and
 ' closed by a timer while they show.
 Public Class UITests
 

@@ -8,7 +8,7 @@ Imports LORVATRO.Licence
 Imports LORVATRO.Secure
 Imports Xunit
 
-' Jobs 17, 18, 19: preferences in config\options.xml, feedback sending, the licence code and trial checks.
+' Preferences in config\options.xml, feedback sending, the licence code and trial checks.
 ' Each test gets its own empty user folders (Mono reads ApplicationData from XDG_CONFIG_HOME).
 Public Class SettingsTests
 

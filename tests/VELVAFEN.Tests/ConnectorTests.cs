@@ -11,7 +11,7 @@ using System.Xml;
 using VELVAFEN;
 using Xunit;
 
-// Job 16: the LORVATRO Connector wizard (VELVAFEN) against a loopback HttpListener on 127.0.0.1.
+// The LORVATRO Connector wizard (VELVAFEN) against a loopback HttpListener on 127.0.0.1.
 public class ConnectorTests
 {
     class Seen { public string Method, Query, Body; public NameValueHeaders Headers; }

@@ -9,7 +9,7 @@ Imports System.Xml.Schema
 Imports Xunit
 Imports ValvoLia
 
-' Jobs 14, 15 and 16 as the running program does them: a WSDL imported and one created by the main
+' WSDL and Connector work as the running program does it: a WSDL imported and one created by the main
 ' window, the LORVATRO Connector interfaces built by its own code and its Actions-menu items. Each test
 ' uses its own user folder (Mono reads ApplicationData from XDG_CONFIG_HOME).
 Public Class ConnectorAndWsdlTests
@@ -29,7 +29,7 @@ Public Class ConnectorAndWsdlTests
         Application.DoEvents()
     End Sub
 
-    ' Job 14: Import WSDL on a file: the operation chosen in frmWSDLImport gives the request and response
+    ' Import WSDL on a file: the operation chosen in frmWSDLImport gives the request and response
     ' templates, its address in the URL box and its soapAction header.
     <Fact>
     Public Sub Import_WSDL_opens_the_templates_of_the_chosen_operation_with_its_address_and_action()
@@ -61,7 +61,7 @@ Public Class ConnectorAndWsdlTests
         f.Close()
     End Sub
 
-    ' Job 15: Create WSDL with "Create XSD" from the request and response tabs gives an XSD tab and a WSDL
+    ' Create WSDL with "Create XSD" from the request and response tabs gives an XSD tab and a WSDL
     ' tab whose schema takes it in and compiles: a repeated element is one element of any number, and two
     ' structures of one name are two types.
     <Fact>

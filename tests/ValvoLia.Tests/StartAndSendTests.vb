@@ -6,7 +6,7 @@ Imports System.Text
 Imports Xunit
 Imports ValvoLia
 
-' Jobs 1-6 and 20: the start (Sub Main on a fresh user folder), sending and receiving through the main
+' The start (Sub Main on a fresh user folder), sending and receiving through the main
 ' window's own handlers, the method list, the send headers and the URL box. Sends go to a loopback
 ' HttpListener. Each test uses its own user folder (Mono reads ApplicationData from XDG_CONFIG_HOME).
 Public Class StartAndSendTests
@@ -95,7 +95,7 @@ Public Class StartAndSendTests
         Application.DoEvents()
     End Sub
 
-    ' Job 1: Sub Main as written on a fresh user folder: options check (defaults written), working
+    ' Sub Main as written on a fresh user folder: options check (defaults written), working
     ' folders, the licence state machine (a new machine gets the trial), the main window with the
     ' trial's title and no message box; closing saves config_last, and the next start reopens it.
     <Fact>
@@ -154,7 +154,7 @@ Public Class StartAndSendTests
         Assert.Equal("<kept>1</kept>", reopened)
     End Sub
 
-    ' Job 2: Post of a saved request tab (btnPost, Actions›Post, Shift+Enter), PUT through the method
+    ' Post of a saved request tab (btnPost, Actions›Post, Shift+Enter), PUT through the method
     ' list; the answer opens in a new response tab with its headers, a log row and a full progress bar.
     <Fact>
     Public Sub Post_sends_the_saved_tab_and_opens_the_answer()
@@ -198,7 +198,7 @@ Public Class StartAndSendTests
         End Using
     End Sub
 
-    ' Job 3: GET (Get button), OPTIONS and PATCH through the method list (Actions›Get), a JSONP URL by Enter
+    ' GET (Get button), OPTIONS and PATCH through the method list (Actions›Get), a JSONP URL by Enter
     ' in the URL box, which gets the callback parameter, and the timeout in seconds.
     <Fact>
     Public Sub Get_options_and_jsonp_reach_the_server()
@@ -242,7 +242,7 @@ Public Class StartAndSendTests
         End Using
     End Sub
 
-    ' Job 4: Post All sends every send tab, each answer in its own tab; the Repeat box repeats the tabs
+    ' Post All sends every send tab, each answer in its own tab; the Repeat box repeats the tabs
     ' as edited after the code's own question is answered Yes.
     <Fact>
     Public Sub Post_all_and_repeat_send_every_tab()
@@ -276,7 +276,7 @@ Public Class StartAndSendTests
         End Using
     End Sub
 
-    ' Job 5: the method list sets the captions, the enabled buttons and the METHOD header.
+    ' The method list sets the captions, the enabled buttons and the METHOD header.
     <Fact>
     Public Sub Method_list_sets_captions_buttons_and_METHOD_header()
         Dim f As frmMain = StartMain()
@@ -303,7 +303,7 @@ Public Class StartAndSendTests
         f.Close()
     End Sub
 
-    ' Job 6: Actions›Modify Send Headers → frmHeaders, Add → frmAddHeader, Update: the header is sent
+    ' Actions›Modify Send Headers → frmHeaders, Add → frmAddHeader, Update: the header is sent
     ' and kept in the saved configuration.
     <Fact>
     Public Sub Send_headers_dialog_adds_a_header_that_is_sent_and_stored()
@@ -349,7 +349,7 @@ Public Class StartAndSendTests
         End Using
     End Sub
 
-    ' Job 20: the port follows the URL, https shows the certificate field, and the URL history is kept
+    ' The port follows the URL, https shows the certificate field, and the URL history is kept
     ' for the next start (drop-down and autocomplete).
     <Fact>
     Public Sub Url_box_port_certificate_and_history()

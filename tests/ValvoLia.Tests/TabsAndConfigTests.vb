@@ -3,7 +3,7 @@ Imports System.Reflection
 Imports Xunit
 Imports ValvoLia
 
-' Jobs 7-13 through the main window's own handlers: request/response tabs, format and validate,
+' The main window's own handlers for request/response tabs, format and validate,
 ' configurations, clear, the program log and the panes. Each test starts the window on its own empty
 ' user folder (Mono reads ApplicationData from XDG_CONFIG_HOME), as Sub Main opens it. The modal
 ' windows a click opens (file dialogs, messages) are answered by a window timer, as a user would.
@@ -65,7 +65,7 @@ Public Class TabsAndConfigTests
         End Sub
     End Class
 
-    ' Job 7: File›New makes a request tab with its own file under XML\<date>\; a file dropped on the
+    ' File›New makes a request tab with its own file under XML\<date>\; a file dropped on the
     ' request or the response tabs opens; an edit marks the caption and Save writes it back; a response
     ' tab is saved and deleted with its file; Close All leaves only the first tab, Close all But Active
     ' Document only the active one.
@@ -119,7 +119,7 @@ Public Class TabsAndConfigTests
         f.Close()
     End Sub
 
-    ' Job 8: well-formed XML and JSON are indented; a broken document stays as typed, and Validate
+    ' Well-formed XML and JSON are indented; a broken document stays as typed, and Validate
     ' shows the reader's error with its line and position (XML in a request, JSON in a response).
     <Fact>
     Public Sub Format_indents_and_validate_reports_a_broken_document_with_its_place()
@@ -148,7 +148,7 @@ Public Class TabsAndConfigTests
         f.Close()
     End Sub
 
-    ' Job 13: the Edit menu works on the active tab's editor: select all, upper case, and undo.
+    ' The Edit menu works on the active tab's editor: select all, upper case, and undo.
     <Fact>
     Public Sub Edit_menu_changes_the_active_editor_and_undo_takes_it_back()
         Dim f As frmMain = StartMain()
@@ -163,7 +163,7 @@ Public Class TabsAndConfigTests
         f.Close()
     End Sub
 
-    ' Job 9: File›Save Configuration stores two tabs, the URL and a header into a .zip
+    ' File›Save Configuration stores two tabs, the URL and a header into a .zip
     ' (LORVATRO.Storage.Configuration); File›Open Configuration brings them back on a fresh start,
     ' and so does the file dropped on the request tabs.
     <Fact>
@@ -202,7 +202,7 @@ Public Class TabsAndConfigTests
         g.Close()
     End Sub
 
-    ' Job 10: Clear›URL history empties the address list; Clear›All closes every added tab on both
+    ' Clear›URL history empties the address list; Clear›All closes every added tab on both
     ' sides, empties the log and the send headers.
     <Fact>
     Public Sub Clear_all_empties_tabs_log_and_headers_and_the_url_history()
@@ -228,7 +228,7 @@ Public Class TabsAndConfigTests
         f.Close()
     End Sub
 
-    ' Job 11: File›Save Program Log writes each log row to the .txt file chosen.
+    ' File›Save Program Log writes each log row to the .txt file chosen.
     <Fact>
     Public Sub Program_log_is_written_to_the_chosen_txt_file()
         Dim f As frmMain = StartMain()
@@ -245,7 +245,7 @@ Public Class TabsAndConfigTests
         f.Close()
     End Sub
 
-    ' Job 12: View›Display opens frmView; the HTTP headers pane unticked there is hidden and the
+    ' View›Display opens frmView; the HTTP headers pane unticked there is hidden and the
     ' program log (hidden at a first start) ticked is shown, and both stay so at the next start.
     <Fact>
     Public Sub Panes_chosen_in_frmView_stay_so_after_a_restart()
