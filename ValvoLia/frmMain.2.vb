@@ -1,4 +1,0 @@
-Partial Public Class frmMain
-    Inherits LORVATRO.UI.frmUImain
-
-End Class
