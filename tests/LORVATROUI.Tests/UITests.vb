@@ -80,7 +80,7 @@ Public Class UITests
     End Sub
 
     <Fact>
-    Public Sub Job8_xml_is_indented_and_broken_xml_reports_the_parser_error_with_its_place()
+    Public Sub Xml_is_indented_and_broken_xml_reports_the_parser_error_with_its_place()
         Dim sc = NewEditor()
         sc.Text = "<order id=""7""><item>pen</item><qty>2</qty></order>"
         Assert.Equal(enmContentType.xml, sc.eXMLType)
@@ -108,7 +108,7 @@ Public Class UITests
     End Sub
 
     <Fact>
-    Public Sub Job8_json_is_indented_and_broken_json_reports_the_reader_error_with_its_place()
+    Public Sub Json_is_indented_and_broken_json_reports_the_reader_error_with_its_place()
         Dim sc = NewEditor()
         sc.Text = "{""name"":""pen"",""sizes"":[1,2],""price"":1.50}"
         Assert.Equal(enmContentType.json, sc.eXMLType)
