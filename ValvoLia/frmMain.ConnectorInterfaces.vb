@@ -488,7 +488,7 @@ Partial Public Class frmMain
         CreateWSDlfromEXCNew_Local(True)
     End Sub
 
-    Private Sub CreateWSDLFromLORVATROConnectorresponseTabIfwsdlToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CreateJSONFromLORVATROConnectorresponseTabIlToolStripMenuItem1.Click
+    Private Sub CreateJSONFromLORVATROConnectorresponseTabIlToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CreateJSONFromLORVATROConnectorresponseTabIlToolStripMenuItem1.Click
         CreateJSONInterfaceFromIFJSON(False)
     End Sub
 

@@ -24,7 +24,7 @@ Partial Public Class frmMain
     ''' case-sensitive. A drag with no file list fails and is logged as an alert. Activate brings
     ''' the window to the front after a drop from another application.
     ''' </summary>
-    Private Sub tabControlReceived_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles tabControlReceived.DragDrop
+    Private Sub tabControlReceived_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles tabControlReceived.DragDrop
         Try
             Dim arr As System.Array = e.Data.GetData(DataFormats.FileDrop)
             Dim item As String
@@ -92,7 +92,7 @@ Partial Public Class frmMain
 
             prBar.Value = 0
             Method = eMethod.ePOST
-            MaheHeaders_R_clear()
+            MakeHeaders_R_clear()
             Dim current As Date
 
             If Repeat() Then

@@ -641,11 +641,11 @@ Partial Public Class frmMain
 
         Try
 
-            Dim ProxyUserPass As String
+            Dim ProxyUserName As String
             Try
-                ProxyUserPass = options.returnValue("savetxtproxyUser", SharedVariables.WorkingDirectory)
+                ProxyUserName = options.returnValue("savetxtproxyUser", SharedVariables.WorkingDirectory)
             Catch ex As Exception
-                ProxyUserPass = ""
+                ProxyUserName = ""
 
             End Try
 
@@ -660,14 +660,14 @@ Partial Public Class frmMain
                 AddInfoText(Err.Description, Now(), Now, "Alert")
                 xuseFireWall = False
             End Try
-            Dim ProxyUserName As String
-            ProxyUserName = options.returnValue("savetxtproxyPass", SharedVariables.WorkingDirectory)
+            Dim ProxyUserPass As String
+            ProxyUserPass = options.returnValue("savetxtproxyPass", SharedVariables.WorkingDirectory)
 
             Dim FireHost As String
             FireHost = options.returnValue("savetxtfireHost", SharedVariables.WorkingDirectory)
 
             Dim payLoad As String
-            payLoad = lorvatroHTTP.GetData("http://www.vendor-site.example/ValvoLia.xml", "", "", 10, aLORVATRO_R, "GET", aLORVATRO_H, False, Nothing, xuseFireWall, FireHost, ProxyUserPass, ProxyUserName)
+            payLoad = lorvatroHTTP.GetData("http://www.vendor-site.example/ValvoLia.xml", "", "", 10, aLORVATRO_R, "GET", aLORVATRO_H, False, Nothing, xuseFireWall, FireHost, ProxyUserName, ProxyUserPass)
 
 
             Dim startPos As Integer
@@ -800,7 +800,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub tabControlReceived_DragDrop(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles tabControlReceived.DragEnter
+    Private Sub tabControlReceived_DragEnter(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles tabControlReceived.DragEnter
         If (e.Data.GetDataPresent(DataFormats.FileDrop)) Then
             e.Effect = DragDropEffects.Copy
         Else

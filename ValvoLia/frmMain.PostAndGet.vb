@@ -176,7 +176,7 @@ Partial Public Class frmMain
     Private Sub PostAction(Optional ByVal CreateTabs As Boolean = False, Optional ByVal bStore As Boolean = True)
         Transfer = eTransfer.UPLOAD
         If bStore Then SaveRequestAll(Nothing, True)
-        MaheHeaders_R_clear()
+        MakeHeaders_R_clear()
         ' In other modes the request is still saved and the received headers cleared, but nothing
         ' is sent.
         If Mode = eMode.HTTP_POST_GET Or Mode = eMode.SOAP Then
@@ -338,7 +338,7 @@ Partial Public Class frmMain
     ''' Execute the HTTP POST GET or Send SOAP message and create new Tab with the received response
     ''' </summary>
     Private Function GETmode(Optional ByVal createNewTab As Boolean = True) As Boolean
-        MaheHeaders_R_clear()
+        MakeHeaders_R_clear()
         Transfer = eTransfer.DOWNLOAD
         Dim dStart As DateTime = Now
         ' This is captured before the JSONP rewrite, so the last address keeps the text as the

@@ -323,7 +323,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub MaheHeaders_R_clear()
+    Private Sub MakeHeaders_R_clear()
         Try
             ' The grid is unbound and bound again because an ArrayList gives the grid no change
             ' notice; this way the emptied list shows up.
