@@ -47,10 +47,9 @@ namespace LORVATRO.Storage
             if (File.Exists(ConfigurationFileXML))
             {
                 DataSet ds = new DataSet();
-                DataTable dt = new DataTable();
                 ds.ReadXml(ConfigurationFileXML);
 
-                dt = ds.Tables["Configuration"];
+                DataTable dt = ds.Tables["Configuration"];
                 if (dt != null)
                 {
                     for (int i = 0; i <= dt.Rows.Count - 1; i++)
@@ -110,10 +109,9 @@ namespace LORVATRO.Storage
                 if (File.Exists(ConfigurationFileXML))
                 {
                     DataSet ds = new DataSet();
-                    DataTable dt = new DataTable();
                     ds.ReadXml(ConfigurationFileXML);
 
-                    dt = ds.Tables["Configuration"];
+                    DataTable dt = ds.Tables["Configuration"];
                     if (dt != null)
                     {
                         for (int i = 0; i <= dt.Rows.Count - 1; i++)
@@ -258,10 +256,9 @@ namespace LORVATRO.Storage
                     sr.Close();
 
                     DataSet ds = new DataSet();
-                    DataTable dt = new DataTable();
                     ds.ReadXml(FileName2);
 
-                    dt = ds.Tables["Configuration"];
+                    DataTable dt = ds.Tables["Configuration"];
                     if (dt != null)
                     {
                         for (int i2 = 0; i2 <= dt.Rows.Count - 1; i2++)

@@ -91,7 +91,6 @@ namespace TelreDor
 
 					for (int i=0;i<=al.Count-1;i++)
 					{
-						myXSD = new XSDschema();
 						myXSD = (XSDschema)al[i];
 						aNodeFouds = myXSD.aStayNodes;
 						for (int k=0;k<=aNodeFouds.Count-1;k++)
@@ -147,8 +146,6 @@ namespace TelreDor
 					{
 						try
 						{
-							myXSD = new XSDschema();
-						
 							myXSD = (XSDschema)al[k];
 
 							// A schema of the XSD's own namespace takes it in by include (XSD allows no

@@ -70,7 +70,6 @@ namespace TelreDor
 							// written for each match.
 							for (int j=0; j<= a.Count-1 ; j++)
 							{
-								tempComplex=new myWSDLComplexType();
 								tempComplex=(myWSDLComplexType)a[j];
 								if (tempComplex.Name==ComplexNode.ChildNodes[i].LocalName)
 								{

@@ -1207,8 +1207,6 @@ namespace VELVAFEN
 
         private string BuildURI(string xURL, string operation)
         {
-                EXC e_EXC = new EXC();
-
                 URL = xURL.Replace("xmlhandler","jsonhandler");
                 URL = URL.Replace("EPOFM","EPOFMJSON");
 
@@ -1269,7 +1267,6 @@ namespace VELVAFEN
                 string operation = listViewEXC.SelectedItems[0].Text;
 
 
-                EXC e_EXC = new EXC();
 
                 URL = txtURL.Caption + "?ifwsdl&operation=" + operation;
 
@@ -1347,7 +1344,6 @@ namespace VELVAFEN
         {
             string strCallback ="";
 
-            EXC e_EXC = new EXC();
 
             URL = txtURL.Caption.Replace("xmlhandler", "jsonphandler");
             URL = URL.Replace("EPOFM", "EPOFMJSONP");

@@ -502,8 +502,7 @@ Partial Public Class frmMain
                 Try
                     Dim newWSDLCleared As String = TelreDor.XSDFromWSDL.SeparateXSD(NewWSDL, OperationName, OperationNS, aXD)
                     For ix = 0 To aXD.Count - 1
-                        Dim CXSD As New TelreDor.XSDschema
-                        CXSD = CType(aXD(ix), TelreDor.XSDschema)
+                        Dim CXSD As TelreDor.XSDschema = CType(aXD(ix), TelreDor.XSDschema)
 
                         Dim pendingXSDContext As String = CXSD.XSDContext
                         Dim pendingXSDFileName As String = CXSD.FileNameXSD
@@ -673,8 +672,7 @@ Partial Public Class frmMain
                         ' user.
                         Dim newWSDLCleared As String = TelreDor.XSDFromWSDL.SeparateXSD(NewWSDL, SoapAction, OperationNamespace, aXD)
                         For ix = 0 To aXD.Count - 1
-                            Dim CXSD As New TelreDor.XSDschema
-                            CXSD = CType(aXD(ix), TelreDor.XSDschema)
+                            Dim CXSD As TelreDor.XSDschema = CType(aXD(ix), TelreDor.XSDschema)
 
                             Dim pendingXSDContext As String = CXSD.XSDContext
                             Dim pendingXSDFileName As String = CXSD.FileNameXSD

@@ -37,7 +37,6 @@ Partial Public Class frmMain
                 sTarget = txtURL.Text
             End If
 
-            Dim IF_WSDL As New TelreDor.CreateWSDL
             try
                 sTargetUri = New Uri(sTarget)
             catch ex as exception
@@ -48,8 +47,7 @@ Partial Public Class frmMain
 
             Try
                 try
-                    dim Source1 as New TabPage()
-                    Source1 = tabControlSend.SelectedTab
+                    dim Source1 as TabPage = tabControlSend.SelectedTab
                     Dim rtx1 As LORVATRO.UI.LORVATROSourceControl = CType(Source1.Controls(0), LORVATRO.UI.LORVATROSourceControl)
                     ' Format runs before the type check, so it also runs when the request turns
                     ' out not to be XML.
@@ -76,8 +74,7 @@ Partial Public Class frmMain
                 End try
 
                 Try
-                    Dim Source1 As New TabPage()
-                    Source1 = tabControlReceived.SelectedTab
+                    Dim Source1 As TabPage = tabControlReceived.SelectedTab
                     Dim rtx1 As LORVATRO.UI.LORVATROSourceControl = CType(Source1.Controls(0), LORVATRO.UI.LORVATROSourceControl)
                     ' Unlike the request, the response is not formatted before its type is read.
                     If rtx1.eXMLType = LORVATRO.UI.enmContentType.xml Then
@@ -129,8 +126,7 @@ Partial Public Class frmMain
                     ' WSDL, both named after OperationName.
                     ResultWsdl = XSDFromWSDL.SeparateXSD(TelreDor.SharedVariables.Resultwsdl, TelreDor.SharedVariables.OperationName, TelreDor.SharedVariables.OperationNamespace, ArrFileXSD)
                     For x = 0 To ArrFileXSD.Count - 1
-                        Dim XSDItem As New XSDschema
-                        XSDItem = CType(ArrFileXSD(x), XSDschema)
+                        Dim XSDItem As XSDschema = CType(ArrFileXSD(x), XSDschema)
                         Dim sFileContext, sFileName As String
                         sFileContext = XSDItem.XSDContext
                         sFileName = XSDItem.FileNameXSD
@@ -238,7 +234,6 @@ Partial Public Class frmMain
 
         Try
             Dim sTag As String
-            Dim IF_WSDL As TelreDor.CreateWSDL
             Dim sTargetUri As Uri
             Dim Protocol As ZensaLin.HTTP
 
@@ -247,7 +242,6 @@ Partial Public Class frmMain
             Dim bUseFireWall As Boolean
             Try
 
-                IF_WSDL = New TelreDor.CreateWSDL
                 bRequiredCertificate = False
                 Protocol = New ZensaLin.HTTP()
                 ' The SOAPAction header is removed from the header list and grid before the GET,

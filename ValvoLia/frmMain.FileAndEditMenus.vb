@@ -207,7 +207,7 @@ Partial Public Class frmMain
     ''' </summary>
     Public ReadOnly Property ActiveSourceControl() As LORVATROSourceControl
         Get
-            Dim c As New LORVATROSourceControl
+            Dim c As LORVATROSourceControl
             ' test if any tabpages
             Try
                 c = Me.tabControlSend.SelectedTab.Controls.Item(0)

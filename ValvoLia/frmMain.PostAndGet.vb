@@ -516,7 +516,7 @@ Partial Public Class frmMain
 
     Private Sub LoadView()
         Try
-            Dim bValue As Boolean = System.Convert.ToBoolean(CBool(config.options.returnValue("saveChboxServerSide", WorkingDirectory)))
+            Dim bValue As Boolean = CBool(config.options.returnValue("saveChboxServerSide", WorkingDirectory))
             ' A stored True means the panel is shown, so the collapse flag is the opposite. Any
             ' failure stops the sequence and leaves the remaining panels as they are.
             If bValue Then
@@ -525,21 +525,21 @@ Partial Public Class frmMain
                 UpdateView(viewType.Right, True)
             End If
 
-            bValue = System.Convert.ToBoolean(CBool(config.options.returnValue("saveChboxClientSide", WorkingDirectory)))
+            bValue = CBool(config.options.returnValue("saveChboxClientSide", WorkingDirectory))
             If bValue Then
                 UpdateView(viewType.Left, False)
             Else
                 UpdateView(viewType.Left, True)
             End If
 
-            bValue = System.Convert.ToBoolean(CBool(config.options.returnValue("saveChboxHttpHeaders", WorkingDirectory)))
+            bValue = CBool(config.options.returnValue("saveChboxHttpHeaders", WorkingDirectory))
             If bValue Then
                 UpdateView(viewType.Headers, False)
             Else
                 UpdateView(viewType.Headers, True)
             End If
 
-            bValue = System.Convert.ToBoolean(CBool(config.options.returnValue("saveChboxLogProgram", WorkingDirectory)))
+            bValue = CBool(config.options.returnValue("saveChboxLogProgram", WorkingDirectory))
             If bValue Then
                 UpdateView(viewType.Log, False)
             Else

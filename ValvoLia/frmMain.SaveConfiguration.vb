@@ -160,8 +160,6 @@ Partial Public Class frmMain
 
                         'ulozi obsah zalozky - RTX.Text
                         Try
-                            tobject = New XMLEPOTab()
-                            EDC = New LORVATROSourceControl
                             If Me.tabControlSend.TabPages(i).Controls.Count > 0 Then
                                 EDC = Me.tabControlSend.TabPages(i).Controls.Item(0)
                                 EDC.eTabType = enmTabType.SourceControl

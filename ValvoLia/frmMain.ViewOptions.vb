@@ -121,7 +121,6 @@ Partial Public Class frmMain
         'SEND TAB
         For i = 0 To tabControlSend.TabCount - 1
             Try
-                myTextSend = New LORVATROSourceControl
                 ' Tabs whose first control is named rtxtSendRequest keep their own settings. The
                 ' Try per tab means a tab that throws is skipped without stopping the loop.
                 Dim apply As Boolean = Not tabControlSend.TabPages(i).Controls(0).Name = "rtxtSendRequest"
@@ -144,7 +143,6 @@ Partial Public Class frmMain
         'RECEIVED TAB
         For i = 0 To tabControlReceived.TabCount - 1
             Try
-                myTextReceived = New LORVATROSourceControl
                 Dim apply As Boolean = Not tabControlReceived.TabPages(i).Controls(0).Name = "rtxReceivedRequest"
                 If apply Then
                     myTextReceived = tabControlReceived.TabPages(i).Controls(0)
@@ -169,7 +167,6 @@ Partial Public Class frmMain
         'SEND TAB
         For i = 0 To tabControlSend.TabCount - 1
             Try
-                myTextSend = New LORVATROSourceControl
                 Dim apply As Boolean = Not tabControlSend.TabPages(i).Controls(0).Name = "rtxtSendRequest"
                 If apply Then
                     myTextSend = tabControlSend.TabPages(i).Controls(0)
@@ -191,7 +188,6 @@ Partial Public Class frmMain
         'RECEIVED TAB
         For i = 0 To tabControlReceived.TabCount - 1
             Try
-                myTextReceived = New LORVATROSourceControl
                 Dim apply As Boolean = Not tabControlReceived.TabPages(i).Controls(0).Name = "rtxReceivedRequest"
                 If apply Then
                     myTextReceived = tabControlReceived.TabPages(i).Controls(0)
@@ -216,7 +212,6 @@ Partial Public Class frmMain
         'SEND TAB
         For i = 0 To tabControlSend.TabCount - 1
             Try
-                myTextSend = New LORVATROSourceControl
                 Dim apply As Boolean = Not tabControlSend.TabPages(i).Controls(0).Name = "rtxtSendRequest"
                 If apply Then
                     myTextSend = tabControlSend.TabPages(i).Controls(0)
@@ -231,7 +226,6 @@ Partial Public Class frmMain
         'RECEIVED TAB
         For i = 0 To tabControlReceived.TabCount - 1
             Try
-                myTextReceived = New LORVATROSourceControl
                 Dim apply As Boolean = Not tabControlReceived.TabPages(i).Controls(0).Name = "rtxReceivedRequest"
                 If apply Then
                     myTextReceived = tabControlReceived.TabPages(i).Controls(0)
@@ -257,7 +251,6 @@ Partial Public Class frmMain
         'SEND TAB
         For i = 0 To tabControlSend.TabCount - 1
             Try
-                myTextSend = New LORVATROSourceControl
                 Dim apply As Boolean = Not tabControlSend.TabPages(i).Controls(0).Name = "rtxtSendRequest"
                 If apply Then
                     myTextSend = tabControlSend.TabPages(i).Controls(0)
@@ -272,7 +265,6 @@ Partial Public Class frmMain
         'RECEIVED TAB
         For i = 0 To tabControlReceived.TabCount - 1
             Try
-                myTextReceived = New LORVATROSourceControl
                 Dim apply As Boolean = Not tabControlReceived.TabPages(i).Controls(0).Name = "rtxReceivedRequest"
                 If apply Then
                     myTextReceived = tabControlReceived.TabPages(i).Controls(0)
@@ -304,7 +296,6 @@ Partial Public Class frmMain
         'SEND TAB
         For i = 0 To tabControlSend.TabCount - 1
             Try
-                myTextSend = New LORVATROSourceControl
                 Dim apply As Boolean = Not tabControlSend.TabPages(i).Controls(0).Name = "rtxtSendRequest"
                 If apply Then
                     myTextSend = tabControlSend.TabPages(i).Controls(0)
@@ -324,7 +315,6 @@ Partial Public Class frmMain
         'RECEIVED TAB
         For i = 0 To tabControlReceived.TabCount - 1
             Try
-                myTextReceived = New LORVATROSourceControl
                 Dim apply As Boolean = Not tabControlReceived.TabPages(i).Controls(0).Name = "rtxReceivedRequest"
                 If apply Then
                     myTextReceived = tabControlReceived.TabPages(i).Controls(0)

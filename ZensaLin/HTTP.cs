@@ -67,9 +67,7 @@ namespace ZensaLin
             {
                 for (int t=0;t<=aHeaderSource.Count-1;t++)
                 {
-                    HTTPheaders HTTPheader = new HTTPheaders();
-
-                    HTTPheader = (HTTPheaders)aHeaderSource[t];
+                    HTTPheaders HTTPheader = (HTTPheaders)aHeaderSource[t];
                     
                     if (HTTPheader.Name != "" & HTTPheader.Name.ToUpper() != "METHOD")
                     {
@@ -322,8 +320,7 @@ namespace ZensaLin
             }
 
 
-            WebHeaderCollection myWebHeaderCollection = new WebHeaderCollection();
-            myWebHeaderCollection = webResponse.Headers; 
+            WebHeaderCollection myWebHeaderCollection = webResponse.Headers; 
 
             //Update Received
             if (aHeaderResponse != null)
@@ -484,9 +481,7 @@ namespace ZensaLin
             {
                 for (int t=0;t<=aHeaderSource.Count-1;t++)
                 {
-                    HTTPheaders HTTPheader = new HTTPheaders();
-
-                    HTTPheader = (HTTPheaders)aHeaderSource[t];
+                    HTTPheaders HTTPheader = (HTTPheaders)aHeaderSource[t];
                     
                     if (HTTPheader.Name != "" & HTTPheader.Name.ToUpper() != "METHOD")
                     {
@@ -755,8 +750,7 @@ namespace ZensaLin
                 }
             }            
 
-            WebHeaderCollection myWebHeaderCollection = new WebHeaderCollection();
-            myWebHeaderCollection = webResponse.Headers; 
+            WebHeaderCollection myWebHeaderCollection = webResponse.Headers; 
 
             //Update Received
             for (int t = 0; t <= myWebHeaderCollection.AllKeys.Length - 1; t++)
