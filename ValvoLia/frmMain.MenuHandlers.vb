@@ -112,8 +112,8 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub SendFeedbackToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SendFeedbackToolStripMenuItem.Click
-        Dim frmRegistration As New LORVATRO.Licence.frmFeedBack("feedback@vendor-mail.example", SharedVariables.WorkingDirectory)
-        frmRegistration.ShowDialog()
+        Dim frmFeedBackDialog As New LORVATRO.Licence.frmFeedBack("feedback@vendor-mail.example", SharedVariables.WorkingDirectory)
+        frmFeedBackDialog.ShowDialog()
     End Sub
 
     Private Sub LicenseAgreementToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LicenseAgreementToolStripMenuItem.Click
@@ -154,8 +154,8 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub AboutToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AboutToolStripMenuItem.Click
-        Dim frmSTC As New frmAbout2(SharedVariables.HomePage, SharedVariables.email)
-        frmSTC.ShowDialog()
+        Dim frmAboutDialog As New frmAbout2(SharedVariables.HomePage, SharedVariables.email)
+        frmAboutDialog.ShowDialog()
     End Sub
 
     Private Sub ClientSideToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClientSideToolStripMenuItem1.Click

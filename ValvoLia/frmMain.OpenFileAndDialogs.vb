@@ -305,7 +305,7 @@ Partial Public Class frmMain
     Private Sub AddInfoText(ByVal text As String, ByVal DateInput As Date, ByVal DateOutput As Date, ByVal Response As String)
 
         Try
-            Dim monday2 As New System.Windows.Forms.ListViewItem
+            Dim logItem As New System.Windows.Forms.ListViewItem
             Dim Difference As TimeSpan
 
 
@@ -313,15 +313,15 @@ Partial Public Class frmMain
 
             ' A new ListViewItem already holds one empty subitem for its own text, so these land
             ' in columns two to six: start, end, seconds, message, response.
-            monday2.SubItems.Add(DateInput)
-            monday2.SubItems.Add(DateOutput)
+            logItem.SubItems.Add(DateInput)
+            logItem.SubItems.Add(DateOutput)
             ' Seconds are rounded to five places, so 1.2345678 s shows as 1.23457. Callers passing
             ' Now twice log 0.
-            monday2.SubItems.Add(Math.Round(Difference.TotalSeconds, 5))
-            monday2.SubItems.Add(text)
-            monday2.SubItems.Add(Response)
+            logItem.SubItems.Add(Math.Round(Difference.TotalSeconds, 5))
+            logItem.SubItems.Add(text)
+            logItem.SubItems.Add(Response)
             lstInfo.Select()
-            lstInfo.Items.Add(monday2)
+            lstInfo.Items.Add(logItem)
             lstInfo.Sorting = SortOrder.Descending
             lstInfo.Items(0).Selected = True
             lstInfo.FocusedItem = lstInfo.Items(0)

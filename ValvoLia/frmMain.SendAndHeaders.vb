@@ -152,7 +152,7 @@ Partial Public Class frmMain
 
         Dim myStream As StreamReader = Nothing
         Dim myString As String
-        Dim findFile As Boolean
+        Dim isTextFile As Boolean
         SharedVariables.OpenStatus = True
         PictureBox1.Visible = SharedVariables.OpenStatus
         Application.DoEvents()
@@ -168,10 +168,10 @@ Partial Public Class frmMain
 
         Try
             myString = Utils.LoadStreamWithEncodingDetection(fileName)
-            findFile = Utils.FindFileTypeIsText(fileName)
-            ' Only files detected as text are converted by ConvertToHTML_; findFile also goes to
+            isTextFile = Utils.FindFileTypeIsText(fileName)
+            ' Only files detected as text are converted by ConvertToHTML_; isTextFile also goes to
             ' the thread so it knows which kind of content it got.
-            If findFile = True Then myString = LORVATRO.UI.ClassSharedFunctions.ConvertToHTML_(myString)
+            If isTextFile = True Then myString = LORVATRO.UI.ClassSharedFunctions.ConvertToHTML_(myString)
 
             Dim showAnswer As Boolean = True
             Dim SingleActive As Boolean = True
@@ -193,7 +193,7 @@ Partial Public Class frmMain
 
             ' The request runs on its own thread and reports back through GetThreadCompleted;
             ' SendFile returns before any reply arrives.
-            Dim lorvaTroProtocolThread As New ProtocolThread(Me, txtUsername.Text, txtPassword.Text, txtURL.Text, numTimeout.Text, Me.useFireWall, myCertificate, aLORVATRO_H, Date.Now, SingleActive, myString, Me.pMethod, findFile, fileName, Nothing, AddressOf Me.GetThreadCompleted)
+            Dim lorvaTroProtocolThread As New ProtocolThread(Me, txtUsername.Text, txtPassword.Text, txtURL.Text, numTimeout.Text, Me.useFireWall, myCertificate, aLORVATRO_H, Date.Now, SingleActive, myString, Me.pMethod, isTextFile, fileName, Nothing, AddressOf Me.GetThreadCompleted)
             Dim myThread As New Thread(AddressOf lorvaTroProtocolThread.BeginProcessingPOST)
             myThread.Name = txtURL.Text
             myThread.Start()
@@ -421,20 +421,20 @@ Partial Public Class frmMain
 
     Private Sub AddHeader(ByVal name As String, ByVal value As String)
 
-        Dim createnew As Boolean = False
+        Dim headerFound As Boolean = False
         Dim Lorvatro_H As HTTPheaders
         Dim i As Integer
         ' Every entry with the same name, matched case-sensitively, gets the new value; a new
-        ' header is added only when none matches, so createnew True means "found".
+        ' header is added only when none matches.
         For i = 0 To aLORVATRO_H.Count - 1
             Lorvatro_H = New HTTPheaders
             Lorvatro_H = aLORVATRO_H.Item(i)
             If Lorvatro_H.Name = name Then
                 Lorvatro_H.Value = value
-                createnew = True
+                headerFound = True
             End If
         Next
-        If createnew = False Then
+        If headerFound = False Then
             Lorvatro_H = New HTTPheaders
             Lorvatro_H.Name = name
             Lorvatro_H.Value = value

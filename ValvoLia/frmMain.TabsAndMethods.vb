@@ -405,7 +405,7 @@ Partial Public Class frmMain
             End If
             Try
 
-                Dim RemovedMethod As Boolean = False
+                Dim methodHeaderFound As Boolean = False
                 Dim myHeaders As ZensaLin.HTTPheaders
 
                 ' A header whose name is "METHOD" in any case gets the chosen method text; all
@@ -416,7 +416,7 @@ Partial Public Class frmMain
 
 
                     If myHeaders.Name.ToUpper = "METHOD" Then
-                        RemovedMethod = True
+                        methodHeaderFound = True
 
                         myHeaders.Value = comMethod.Text
                     End If

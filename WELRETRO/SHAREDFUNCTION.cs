@@ -33,11 +33,11 @@ namespace WELRETRO
             System.IO.FileStream fs = new System.IO.FileStream(FileName, System.IO.FileMode.Open, System.IO.FileAccess.Read);
             System.IO.BinaryReader br = new System.IO.BinaryReader(fs);
             // Convert.ToInt32 throws for files over int.MaxValue bytes.
-            byte[] gdfg = br.ReadBytes(System.Convert.ToInt32(lngth));
+            byte[] fileBytes = br.ReadBytes(System.Convert.ToInt32(lngth));
             br.Close();
             fs.Close();
 
-            String s1 = System.Convert.ToBase64String(gdfg);
+            String s1 = System.Convert.ToBase64String(fileBytes);
 
             return (s1);
         }
@@ -46,7 +46,7 @@ namespace WELRETRO
         {
             // Decoding happens first, so invalid Base64 throws before any existing file is
             // deleted.
-            byte[] asdf = System.Convert.FromBase64String(encodedText);
+            byte[] decodedBytes = System.Convert.FromBase64String(encodedText);
 
             if (File.Exists(FileName))
             {
@@ -55,7 +55,7 @@ namespace WELRETRO
 
             using (var stream = File.Create(FileName))
             {
-                stream.Write(asdf, 0, asdf.Length);
+                stream.Write(decodedBytes, 0, decodedBytes.Length);
             }
 
             return (true);
