@@ -391,13 +391,12 @@ Partial Public Class frmMain
                     End If
                 End If
                 SaveRequestAll(Nothing, True)
-                Dim tccReceived As New TagControlClass
-                tccReceived = CType(tabControlSend.SelectedTab.Tag, TagControlClass)
-                If tccReceived Is Nothing Then
+                Dim tccSend As TagControlClass = CType(tabControlSend.SelectedTab.Tag, TagControlClass)
+                If tccSend Is Nothing Then
                     MessageBox.Show("Please select and save request.", msgboxLORVATRO.dlg.Warning)
                     Exit Sub
                 End If
-                If tccReceived.FileName Is Nothing Then
+                If tccSend.FileName Is Nothing Then
                     MessageBox.Show("Please select and save request.", msgboxLORVATRO.dlg.Warning)
                     Exit Sub
                 End If
@@ -405,7 +404,7 @@ Partial Public Class frmMain
                 ' The request was saved just above, so the file read here holds the current editor
                 ' content. Base64 contains "+", "/" and "=", which must be URL-encoded to survive
                 ' in a query string.
-                base64String = WELRETRO.SHAREDFUNCTION.LoadBase64File(tccReceived.FileName)
+                base64String = WELRETRO.SHAREDFUNCTION.LoadBase64File(tccSend.FileName)
                 base64String = UrlEncode(base64String)
                 If QueryString.IndexOf(myQueryString) > -1 Then
                     Dim i As Integer = QueryString.IndexOf(myQueryString)
