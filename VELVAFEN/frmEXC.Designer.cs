@@ -1221,23 +1221,30 @@ namespace VELVAFEN
 
         private void CreateJSON()
         {
-            if (txtURLgenerated.Caption.Length == 0)
+            try
             {
-                PrepareJSON();
-            }
+                if (txtURLgenerated.Caption.Length == 0)
+                {
+                    PrepareJSON();
+                }
 
-            responseType = EnmResponseType.JSON;
+                responseType = EnmResponseType.JSON;
 
-            if (listViewEXC.SelectedItems.Count > 0)
-            {
-                string operation = listViewEXC.SelectedItems[0].Text;
-                closeJSON(operation);
-                this.Close();
+                if (listViewEXC.SelectedItems.Count > 0)
+                {
+                    string operation = listViewEXC.SelectedItems[0].Text;
+                    closeJSON(operation);
+                    this.Close();
+                }
+                else
+                {
+                    closeJSON("dummy");
+                    this.Close();
+                }
             }
-            else
+            catch
             {
-                closeJSON("dummy");
-                this.Close();
+
             }
         }
 
@@ -1523,27 +1530,13 @@ namespace VELVAFEN
         {
             if (e.KeyCode == Keys.Enter)
             {
-                try
-                {
-                    CreateOutput();
-                }
-                catch
-                {
-
-                }
+                CreateOutput();
             }
         }
 
         private void listViewEXC_DoubleClick(object sender, EventArgs e)
         {
-            try
-            {
-                CreateOutput();
-            }
-            catch
-            {
-
-            }
+            CreateOutput();
         }
 
         private void lorvatroTabControlEXC_SelectedIndexChanged(object sender, EventArgs e)
