@@ -145,6 +145,7 @@ Namespace HTTP
                 receiveStringData = receiveStringData & myStream.ReadToEnd
                 receiveStringData = receiveStringData & vbNewLine
             Catch
+                Success = False
                 Return (Err.Description)
             Finally
                 response.Close()
@@ -162,7 +163,7 @@ Namespace HTTP
             ' Each took its enumerator first. Replace changes every copy of the character at once,
             ' so 'é' (233) turns into "&#233;" throughout.
             For Each K In text
-                If AscW(K) > 128 Then
+                If AscW(K) >= 128 Then
                     Dim uni As String = "&#" & AscW(K) & ";"
                     text = text.Replace(K, uni)
                 End If
@@ -181,15 +182,14 @@ Namespace HTTP
                 Dim v As String = source(K)
                 If (v = "#" And source(K - 1) = "&") Then
                     index = source.IndexOf(";", K + 1)
-                    asci = source.Substring(K + 1, index - K - 1)
+                    If index <> -1 Then asci = source.Substring(K + 1, index - K - 1)
                 End If
                 v = "&#" & asci & ";"
                 Try
                     replacement = ChrW(asci)
                     text = text.Replace(v, replacement)
                 Catch
-                    ' One entity that fails to convert makes the whole result "0".
-                    text = "0"
+                    ' Not a decimal code, so the text is left as it is.
                 End Try
             Next
             Return text
@@ -248,7 +248,7 @@ Namespace HTTP
                     End If
 
                     ' An unknown charset name throws here and ends up as the error text set in the
-                    ' outer Catch.
+                    ' Catch below.
                     Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding(ct)
 
                     sr = New StreamReader(str, enc)
@@ -268,10 +268,9 @@ Namespace HTTP
                     ReceiveData = (Err.Description)
                 Finally
                     Try
-                        ' If the stream was never opened, the Catch below turns the failed Close
-                        ' into the returned text.
+                        ' A reader that was never made is skipped, so the error text set above stays.
                         str.Close()
-                        sr.Close()
+                        If sr IsNot Nothing Then sr.Close()
                         res.Close()
                     Catch exc As Exception
                         System.Diagnostics.Debug.WriteLine(Err.Description)
