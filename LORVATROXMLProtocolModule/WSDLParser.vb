@@ -196,15 +196,15 @@ Public Class WSDLParser
 #End Region
 #Region "Parsing Port"
     ''' <summary>
-    ''' Returns a message name, not a port type. The first child whose name contains operation as a
-    ''' case-sensitive substring wins. "Get" would match "GetPrice", so document order decides.
+    ''' Returns a message name, not a port type. The first child whose name equals operation,
+    ''' compared case-sensitively, wins. "Get" would not match "GetPrice".
     ''' </summary>
     Public Function PortType(ByVal operation As String, ByVal e As eType) As String
         Dim function1 As Integer = doc(prefix & "definitions")(prefix & "portType").ChildNodes.Count
         Dim i As Integer
         For i = 0 To function1 - 1
             Dim str As String = doc(prefix & "definitions")(prefix & "portType").ChildNodes.Item(i).Attributes("name").Value
-            If str.IndexOf(operation) <> -1 Then
+            If str = operation Then
                 If e = eType.input Then
                     str = doc(prefix & "definitions")(prefix & "portType").ChildNodes.Item(i).Item(prefix & "input").Attributes("message").Value
                 Else
@@ -246,14 +246,14 @@ Public Class WSDLParser
                 Dim cuenta As Integer
                 For cuenta = 0 To schema1 - 1
                     Dim nodo As String
-                    If doc(prefix & "definitions").ChildNodes.Item(cuenta).Attributes.Count = 0 Then
+                    If doc(prefix & "definitions").ChildNodes.Item(cuenta).Attributes Is Nothing OrElse doc(prefix & "definitions").ChildNodes.Item(cuenta).Attributes.Count = 0 Then
                         nodo = ""
                     Else
                         nodo = doc(prefix & "definitions").ChildNodes.Item(cuenta).Attributes.Item(0).Value
                     End If
-                    ' Every definitions child whose first attribute contains the message name
-                    ' contributes its parts. A longer name containing it matches too.
-                    If nodo.IndexOf(PortType(operation, e)) <> -1 Then
+                    ' Every definitions child whose first attribute equals the message name
+                    ' contributes its parts. A longer name containing it does not match.
+                    If nodo <> "" AndAlso nodo = PortType(operation, e) Then
                         Try
                             function1 = doc(prefix & "definitions").ChildNodes.Item(cuenta).ChildNodes.Count
 
@@ -277,13 +277,15 @@ Public Class WSDLParser
             Else
 
                 ' Wrapped style: the message's element is looked up among the top-level schema
-                ' nodes. Each of those nodes must have a name attribute.
+                ' nodes. Nodes without a name attribute are skipped.
                 Dim tipo As String = ElementType(PortType(operation, e))
                 schema1 = doc(prefix & "definitions")(prefix & "types")(prefixSchema & "schema").ChildNodes.Count
                 Dim cuenta As Integer
                 For cuenta = 0 To schema1 - 1
 
-                    If doc(prefix & "definitions")(prefix & "types")(prefixSchema & "schema").ChildNodes.Item(cuenta).Attributes("name").Value = tipo Then
+                    If doc(prefix & "definitions")(prefix & "types")(prefixSchema & "schema").ChildNodes.Item(cuenta).Attributes IsNot Nothing _
+                    AndAlso doc(prefix & "definitions")(prefix & "types")(prefixSchema & "schema").ChildNodes.Item(cuenta).Attributes("name") IsNot Nothing _
+                    AndAlso doc(prefix & "definitions")(prefix & "types")(prefixSchema & "schema").ChildNodes.Item(cuenta).Attributes("name").Value = tipo Then
                         ' The complexType's first child, normally a sequence, lists the
                         ' parameters.
                         function1 = doc(prefix & "definitions")(prefix & "types")(prefixSchema & "schema").ChildNodes.Item(cuenta).Item(prefixSchema & "complexType").ChildNodes.Item(0).ChildNodes.Count
@@ -306,8 +308,8 @@ Public Class WSDLParser
                                     Else
                                         Out.Type = RemovePrefix(doc(prefix & "definitions")(prefix & "types")(prefixSchema & "schema").ChildNodes.Item(cuenta).Item(prefixSchema & "complexType").ChildNodes.Item(0).ChildNodes.Item(cuenta2).Item(prefixSchema & "simpleType").Item(prefixSchema & "restriction").Attributes("base").Value)
                                     End If
-                                Catch
-                                    Throw New System.Exception("NO VALID TYPE FOR " & Out.Type)
+                                Catch ex As System.Exception
+                                    Throw New System.Exception("NO VALID TYPE FOR " & Out.Name, ex)
                                 End Try
 
 
@@ -338,7 +340,8 @@ Public Class WSDLParser
                             Else
                                 Out.Type = RemovePrefix(doc(prefix & "definitions")(prefix & "types")(prefixSchema & "schema").ChildNodes.Item(cuenta).ChildNodes.Item(0).ChildNodes.Item(cuenta2).ChildNodes.Item(0).Item(prefixSchema & "restriction").Attributes("base").Value)
                             End If
-                            If doc(prefix & "definitions")(prefix & "types")(prefixSchema & "schema").ChildNodes.Item(cuenta).ChildNodes.Item(0).ChildNodes.Item(cuenta2).ChildNodes.Item(0).Item(prefixSchema & "restriction").ChildNodes.Item(0).LocalName = "maxLength" Then
+                            If doc(prefix & "definitions")(prefix & "types")(prefixSchema & "schema").ChildNodes.Item(cuenta).ChildNodes.Item(0).ChildNodes.Item(cuenta2).Attributes("type") Is Nothing _
+                            AndAlso doc(prefix & "definitions")(prefix & "types")(prefixSchema & "schema").ChildNodes.Item(cuenta).ChildNodes.Item(0).ChildNodes.Item(cuenta2).ChildNodes.Item(0).Item(prefixSchema & "restriction").ChildNodes.Item(0).LocalName = "maxLength" Then
                                 ' Size is set only when the restriction's first child is
                                 ' maxLength. A value of "50" gives Size 50.
                                 Out.Size = CInt(RemovePrefix(doc(prefix & "definitions")(prefix & "types")(prefixSchema & "schema").ChildNodes.Item(cuenta).ChildNodes.Item(0).ChildNodes.Item(cuenta2).ChildNodes.Item(0).Item(prefixSchema & "restriction").Item(prefixSchema & "maxLength").Attributes("value").Value))
