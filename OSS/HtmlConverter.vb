@@ -49,7 +49,10 @@ Public Class HtmlConverter
 
             If c = "#" And theText.Chars(i - 1) = "&" Then
                 currentIndexAt = theText.IndexOf(";", i + 1)
-                theCode = theText.Substring(i + 1, currentIndexAt - i - 1)
+                Dim codeValue As Integer
+                If currentIndexAt > i AndAlso Integer.TryParse(theText.Substring(i + 1, currentIndexAt - i - 1), Globalization.NumberStyles.None, Globalization.CultureInfo.InvariantCulture, codeValue) AndAlso codeValue <= 65535 Then
+                    theCode = theText.Substring(i + 1, currentIndexAt - i - 1)
+                End If
             End If
 
             ' Runs on every iteration with the last code found; once that code is replaced,
