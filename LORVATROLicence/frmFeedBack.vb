@@ -49,16 +49,20 @@ Public Class frmFeedBack
             Txt = Txt & "Message:" & rtxtBody.Text
 
 
-            ' Any exception from composing or posting lands in the Catch, which shows the error
-            ' and opens the mail client instead.
+            ' Any exception from composing or posting, and a post that reports failure, lands in
+            ' the Catch, which shows the error and opens the mail client instead.
             strResulttmp = Post.SendData("http://www.vendor.example/myXMLTransmitter.php", "", "", 10, Txt, ss)
+            If Not ss Then Throw New Exception(strResulttmp)
 
         Catch
 
             Dim temp As New msgboxLORVATRO(msgboxLORVATRO.dlg.err_ok, Err.Description, "Info", "", "")
+            temp.ShowDialog()
 
-
-            Process.Start("mailto:" & txtTo.Text)
+            Try
+                Process.Start("mailto:" & txtTo.Text)
+            Catch
+            End Try
 
         End Try
 
