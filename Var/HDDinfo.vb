@@ -1,13 +1,10 @@
 Imports System.Management
 ''' <summary>
-''' Each property runs a fresh WMI query and returns a new ArrayList. The shared fields are
-''' overwritten on every call, so calls running at the same time share them.
+''' Each property runs a fresh WMI query and returns a new ArrayList. The shared string field is
+''' overwritten by DomainName on every call, so calls running at the same time share it.
 ''' </summary>
 Public Class HDDinfo
 
-    Private Shared mc As ManagementClass
-    Private Shared moc As ManagementObjectCollection
-    Private Shared mo As ManagementObject
     Private Shared s As String
 
     ''' <summary>
@@ -16,9 +13,9 @@ Public Class HDDinfo
     Public Shared ReadOnly Property NET() As ArrayList
         Get
             Dim a As New ArrayList
-            mc = New ManagementClass("Win32_NetworkAdapterConfiguration")
-            moc = mc.GetInstances()
-            For Each mo In moc
+            Using mc As New ManagementClass("Win32_NetworkAdapterConfiguration")
+            Using moc As ManagementObjectCollection = mc.GetInstances()
+            For Each mo As ManagementObject In moc
                 If mo("IPEnabled") = True Then
 
                     ' IPAddress is an array. Only element 0 is kept, so any other addresses on the
@@ -27,6 +24,8 @@ Public Class HDDinfo
                 End If
                 mo.Dispose()
             Next
+            End Using
+            End Using
             Return a
         End Get
     End Property
@@ -37,14 +36,16 @@ Public Class HDDinfo
     Public Shared ReadOnly Property MAC() As ArrayList
         Get
             Dim a As New ArrayList
-            mc = New ManagementClass("Win32_NetworkAdapterConfiguration")
-            moc = mc.GetInstances()
-            For Each mo In moc
+            Using mc As New ManagementClass("Win32_NetworkAdapterConfiguration")
+            Using moc As ManagementObjectCollection = mc.GetInstances()
+            For Each mo As ManagementObject In moc
                 If mo("IPEnabled") = True Then
                     a.Add(mo("MacAddress").ToString())
                 End If
                 mo.Dispose()
             Next
+            End Using
+            End Using
             Return a
         End Get
     End Property
@@ -52,9 +53,9 @@ Public Class HDDinfo
     Public Shared ReadOnly Property DomainName() As ArrayList
         Get
             Dim a As New ArrayList
-            mc = New ManagementClass("Win32_NetworkAdapterConfiguration")
-            moc = mc.GetInstances()
-            For Each mo In moc
+            Using mc As New ManagementClass("Win32_NetworkAdapterConfiguration")
+            Using moc As ManagementObjectCollection = mc.GetInstances()
+            For Each mo As ManagementObject In moc
                 If mo("IPEnabled") = True Then
                     Try
                         ' A null DNSDomain makes ToString throw. The catch then stores "N/A", so
@@ -67,6 +68,8 @@ Public Class HDDinfo
                 End If
                 mo.Dispose()
             Next
+            End Using
+            End Using
             Return a
         End Get
     End Property
@@ -78,11 +81,15 @@ Public Class HDDinfo
     Public Shared ReadOnly Property getHDDnumber() As ArrayList
         Get
             Dim Drives As New ArrayList
-            Dim s As New ManagementObjectSearcher("SELECT * FROM Win32_DiskDrive")
-            Dim disk As New ManagementObject
-            For Each disk In s.Get()
+            Using s As New ManagementObjectSearcher("SELECT * FROM Win32_DiskDrive")
+            Using results As ManagementObjectCollection = s.Get()
+            Dim disk As ManagementObject
+            For Each disk In results
                 Drives.Add(disk("Model").ToString())
+                disk.Dispose()
             Next
+            End Using
+            End Using
             Return Drives
         End Get
     End Property

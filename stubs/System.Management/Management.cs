@@ -1,6 +1,6 @@
 // Stand-in for WMI's System.Management (Mono implements no WMI), written from Var's HDDinfo calls:
 // New ManagementClass(className).GetInstances(), New ManagementObjectSearcher(query).Get(), For Each over
-// the ManagementObjectCollection, ManagementObject's property indexer and Dispose. The two WMI classes
+// the ManagementObjectCollection, ManagementObject's property indexer, and Dispose of each. The two WMI classes
 // HDDinfo asks for are read from this machine (see Win32Classes.cs).
 using System.Collections;
 using System.Collections.Generic;
@@ -37,7 +37,7 @@ namespace System.Management
         }
     }
 
-    public class ManagementObjectCollection : IEnumerable
+    public class ManagementObjectCollection : IEnumerable, IDisposable
     {
         private readonly List<ManagementObject> objects;
 
@@ -50,9 +50,13 @@ namespace System.Management
         {
             return objects.GetEnumerator();
         }
+
+        public void Dispose()
+        {
+        }
     }
 
-    public class ManagementClass
+    public class ManagementClass : IDisposable
     {
         private readonly string className;
 
@@ -65,9 +69,13 @@ namespace System.Management
         {
             return new ManagementObjectCollection(Win32Classes.Instances(className));
         }
+
+        public void Dispose()
+        {
+        }
     }
 
-    public class ManagementObjectSearcher
+    public class ManagementObjectSearcher : IDisposable
     {
         private readonly string queryString;
 
@@ -84,6 +92,10 @@ namespace System.Management
             if (from < 0 || from + 1 >= words.Length)
                 throw new ArgumentException("Invalid query", "queryString");
             return new ManagementObjectCollection(Win32Classes.Instances(words[from + 1]));
+        }
+
+        public void Dispose()
+        {
         }
     }
 }
