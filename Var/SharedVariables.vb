@@ -658,7 +658,7 @@ Public Class SharedVariables
             Return pWorkingDirectoryPROOnly
         End Get
         Set(ByVal Value As String)
-            pWorkingDirectoryPRO = Value
+            pWorkingDirectoryPROOnly = Value
         End Set
     End Property
 
