@@ -117,8 +117,8 @@ Public Class Utils
                         ' after "encoding=" becomes utf-16 once the quotes are removed.
                         lineOne = lineOne.Substring(lineOne.IndexOf("<?"), lineOne.IndexOf("?>"))
                         If lineOne.ToUpper.IndexOf("ENCODING=") > -1 Then
-                            encodingFormat = lineOne.Substring(lineOne.IndexOf("encoding=") + 9)
-                            encodingFormat = encodingFormat.Replace("""", "")
+                            encodingFormat = lineOne.Substring(lineOne.ToUpper.IndexOf("ENCODING=") + 9).Trim().Split(" "c)(0)
+                            encodingFormat = encodingFormat.Replace("""", "").Replace("'", "")
                             encodingFormat = encodingFormat.Replace("?>", "")
                         End If
 
@@ -174,6 +174,7 @@ Public Class Utils
                     sFile.Close()
                 End If
             End If
+            sFile.Close()
             Return ReturnMe
         Catch ex As Exception
 
@@ -436,6 +437,7 @@ Public Class cService
             End If
             ' The PRO_Services folder must already exist, because WriteXml does not create it.
             f.WriteXml(FileName(Name))
+            Return True
         End Function
     End Class
 
@@ -609,7 +611,7 @@ Public Class cService
             If e = Action.create Then tbl.Rows.Add(r)
             If Not (f.Tables.Contains("Folders")) Then f.Tables.Add(tbl)
             f.WriteXml(FileName(pNAme))
-
+            Return True
         End Function
 
         ''' <summary>
@@ -626,13 +628,14 @@ Public Class cService
             f.ReadXml(FileName(pNAme))
             tbl = f.Tables("Folders")
             Dim i As Integer
-            For i = 0 To tbl.Rows.Count - 1
-                ' The For bound is fixed when the loop starts, but RemoveAt shrinks the table.
+            For i = tbl.Rows.Count - 1 To 0 Step -1
+                ' Walking from the last row means RemoveAt never shifts a row not yet checked.
                 ' This exit keeps Rows(i) in range.
                 If i > tbl.Rows.Count - 1 Then Exit For
                 If tbl.Rows(i)("Folder") = folderName Then tbl.Rows.RemoveAt(i)
             Next
             f.WriteXml(FileName(pNAme))
+            Return True
         End Function
     End Class
 
