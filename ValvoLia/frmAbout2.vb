@@ -91,9 +91,9 @@ Public Class frmAbout2
             ' Build counts days from 1 Jan 2000 and Revision counts two-second steps since
             ' midnight. For example, Build 730 and Revision 21600 give 31 Dec 2001 12:00.
             Dim datBuild As Date = CDate("01/01/2000").AddDays(objVersion.Build).AddSeconds(objVersion.Revision * 2)
-            ' The hour is added based on whether daylight saving is in effect now, not at the
+            ' The hour is added based on whether daylight saving is in effect at the
             ' build date.
-            If TimeZone.IsDaylightSavingTime(DateTime.Now, TimeZone.CurrentTimeZone.GetDaylightChanges(DateTime.Now.Year)) Then datBuild = datBuild.AddHours(1)
+            If TimeZone.IsDaylightSavingTime(datBuild, TimeZone.CurrentTimeZone.GetDaylightChanges(datBuild.Year)) Then datBuild = datBuild.AddHours(1)
             ' If reversion part of version number is 0 or progressed past current date/time
             ' Then the value is invalid (as might be for example if .NET's default identification)
             If DateTime.Compare(datBuild, DateTime.Now) > 0 Or (objVersion.Build < 730) Or (objVersion.Revision = 0) Then
