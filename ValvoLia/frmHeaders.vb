@@ -112,20 +112,21 @@ Public Class frmHeaders
     End Sub
     Private Sub btnAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAdd.myClick
         Try
-            Dim frmad As New frmAddHeader
-            Dim rezult As System.Windows.Forms.DialogResult
-            rezult = frmad.ShowDialog()
-            If rezult = Windows.Forms.DialogResult.OK Then
-                Dim h As New ZensaLin.HTTPheaders
-                h.Name = frmad.txtName.Text
-                h.Value = frmad.txtValue.Text
-                aF.Add(h)
-                EpOgrid1.DataSource = Nothing
-                EpOgrid1.DataSource = aF
-                EpOgrid1.Select(EpOgrid1.CurrentRowIndex)
-            End If
-            frmad.TopMost = False
-            Me.TopMost = True
+            Using frmad As New frmAddHeader
+                Dim rezult As System.Windows.Forms.DialogResult
+                rezult = frmad.ShowDialog()
+                If rezult = Windows.Forms.DialogResult.OK Then
+                    Dim h As New ZensaLin.HTTPheaders
+                    h.Name = frmad.txtName.Text
+                    h.Value = frmad.txtValue.Text
+                    aF.Add(h)
+                    EpOgrid1.DataSource = Nothing
+                    EpOgrid1.DataSource = aF
+                    EpOgrid1.Select(EpOgrid1.CurrentRowIndex)
+                End If
+                frmad.TopMost = False
+                Me.TopMost = True
+            End Using
         Catch
 
         End Try
