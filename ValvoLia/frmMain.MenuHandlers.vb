@@ -33,7 +33,7 @@ Partial Public Class frmMain
             ' With the option set, the configured editor is started with the file as its
             ' argument. Otherwise Windows opens the file with its associated program.
             If pUseReg Then
-                Process.Start(sResp, FileName)
+                Process.Start(sResp, """" & FileName & """")
             Else
                 Process.Start(FileName)
             End If
@@ -427,7 +427,7 @@ Partial Public Class frmMain
             If xProgram.Length = 0 Then
                 LORVATRO.UI.MessageBox.Show("Please select external program to open.", LORVATRO.UI.msgboxLORVATRO.dlg.Error)
             Else
-                Process.Start(xProgram, fName)
+                Process.Start(xProgram, """" & fName & """")
             End If
         Catch
         End Try
@@ -683,14 +683,14 @@ Partial Public Class frmMain
 
             Dim HXverStr As String
             Dim BXverStr As String
-            ' Dots are removed and the remaining digits are compared as one integer, so
-            ' "3.4.12" becomes 3412. A version string that is not numeric makes CInt throw,
+            ' The versions are compared part by part as integers, so "3.10.1" is newer than
+            ' "3.9.12". A version part that is not numeric makes CInt throw,
             ' which the Catch turns into False.
-            HXverStr = ver2.Replace(".", "")
-            BXverStr = ver1.Replace(".", "")
+            HXverStr = ver2
+            BXverStr = ver1
 
 
-            If (CInt(BXverStr) < CInt(HXverStr)) Then
+            If (CompareVersionParts(BXverStr, HXverStr) < 0) Then
                 CheckExistBoolean = True
             Else
                 CheckExistBoolean = False
@@ -703,6 +703,19 @@ Partial Public Class frmMain
         End Try
         Return CheckExistBoolean
 
+    End Function
+
+    Private Shared Function CompareVersionParts(ByVal a As String, ByVal b As String) As Integer
+        Dim pa() As String = a.Split("."c)
+        Dim pb() As String = b.Split("."c)
+        For I As Integer = 0 To Math.Max(pa.Length, pb.Length) - 1
+            Dim x As Integer = 0
+            Dim y As Integer = 0
+            If I < pa.Length Then x = CInt(pa(I))
+            If I < pb.Length Then y = CInt(pb(I))
+            If x <> y Then Return x.CompareTo(y)
+        Next
+        Return 0
     End Function
 
 
@@ -735,24 +748,30 @@ Partial Public Class frmMain
 
         End If
         Me.Cursor = Cursors.WaitCursor
+        Try
 
-        If Not filename Is Nothing Then
-            If filename.Length > 0 Then
+            If Not filename Is Nothing Then
+                If filename.Length > 0 Then
 
-                ' The folder is remembered so the next dialog starts where this file came
-                ' from.
-                OpenConfigurationFileDialogLastPath = System.IO.Path.GetDirectoryName(filename)
-                Dim fs As System.IO.StreamReader = New IO.StreamReader(filename)
-                fileContent = fs.ReadToEnd
-                fs.Close()
+                    ' The folder is remembered so the next dialog starts where this file came
+                    ' from.
+                    OpenConfigurationFileDialogLastPath = System.IO.Path.GetDirectoryName(filename)
+                    Dim fs As System.IO.StreamReader = New IO.StreamReader(filename)
+                    Try
+                        fileContent = fs.ReadToEnd
+                    Finally
+                        fs.Close()
+                    End Try
 
-                createBlankPage(False, filename, fileContent, False, True, System.IO.Path.GetFileName(filename), False)
+                    createBlankPage(False, filename, fileContent, False, True, System.IO.Path.GetFileName(filename), False)
+
+                End If
+
 
             End If
-
-
-        End If
-        Me.Cursor = Cursors.Arrow
+        Finally
+            Me.Cursor = Cursors.Arrow
+        End Try
     End Sub
 
 
