@@ -193,7 +193,6 @@ Partial Public Class frmMain
     Private Sub CreateWSDlfromEXCNew_Local(ByVal UseXSD As Boolean)
         Try
             Dim sTag As String
-            Dim b64DECODED As String
             Dim sResultWSDL As String
 
             'Check from which tab Open is realized
@@ -204,7 +203,6 @@ Partial Public Class frmMain
                     LORVATRO.UI.MessageBox.Show("Please open LORVATRO Connector IF xml file in the response.", LORVATRO.UI.msgboxLORVATRO.dlg.IconError)
                     Exit Sub
                 End If
-                b64DECODED = IO.Path.GetTempFileName()
 
 
                 sResultWSDL = CreateEPOFMIFWSDLNew(sTag, False, UseXSD)
@@ -416,13 +414,13 @@ Partial Public Class frmMain
                 sTag = Source1.rtx.Scintilla.Text
                 If sTag = "" Then
                     LORVATRO.UI.MessageBox.Show("Please open LORVATRO Connector IF xml file in the response.", LORVATRO.UI.msgboxLORVATRO.dlg.IconError)
-                    Exit Sub
+                    Exit Try
                 End If
                 sEPOWSDLPath = tct.FileName
                 CreateEPOFMIFWSDL(sTag, False)
             Else
                 LORVATRO.UI.MessageBox.Show("Please open LORVATRO Connector IF xml file in the response.", LORVATRO.UI.msgboxLORVATRO.dlg.IconError)
-                Exit Sub
+                Exit Try
             End If
         Catch ex As Exception
             LORVATRO.UI.MessageBox.Show(Err.Description, LORVATRO.UI.msgboxLORVATRO.dlg.IconError)
@@ -454,13 +452,13 @@ Partial Public Class frmMain
                 sTag = Source1.rtx.Scintilla.Text
                 If sTag = "" Then
                     LORVATRO.UI.MessageBox.Show("Please open LORVATRO Connector IF xml file in the response.", LORVATRO.UI.msgboxLORVATRO.dlg.IconError)
-                    Exit Sub
+                    Exit Try
                 End If
                 sEPOWSDLPath = tct.FileName
                 sResponse = CreateEPOFMIFWSDLNew(sTag, IsTalvoZo, UseXSD)
             Else
                 LORVATRO.UI.MessageBox.Show("Please open LORVATRO Connector IF xml file in the response.", LORVATRO.UI.msgboxLORVATRO.dlg.IconError)
-                Exit Sub
+                Exit Try
             End If
         Catch ex As Exception
             LORVATRO.UI.MessageBox.Show(Err.Description, LORVATRO.UI.msgboxLORVATRO.dlg.IconError)
