@@ -493,6 +493,7 @@ Partial Public Class frmMain
                             objectTagControl = CType(tabControlReceived.TabPages(i).Tag, TagControlClass)
                             mXMLFile = objectTagControl.FileName
                         Catch
+                            If objectTagControl Is Nothing Then objectTagControl = New TagControlClass
                             mXMLFile = "CLEAR"
                         End Try
                         If UCase(mXMLFile) = "CLEAR" Then
