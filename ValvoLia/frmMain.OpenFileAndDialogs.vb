@@ -255,7 +255,7 @@ Partial Public Class frmMain
 
     Private Sub OpenPrograms(ByVal dt As DataTable)
 
-        If Not dt.Rows(0) Is Nothing Then
+        If dt.Rows.Count > 0 Then
             Dim dr As DataRow = dt.Rows(0)
             Dim strName As String = "ListBoxexternalPrograms"
             Dim str As String
@@ -327,7 +327,7 @@ Partial Public Class frmMain
             lstInfo.FocusedItem = lstInfo.Items(0)
 
         Catch ex As Exception
-            AddInfoText(Err.Description, Now, Now, "Alert")
+            System.Diagnostics.Debug.WriteLine(ex.Message)
         End Try
 
 
@@ -649,7 +649,7 @@ Partial Public Class frmMain
 
                 End Try
 
-                postServer = txtURL.Text.IndexOf(_uri.Host)
+                postServer = txtURL.Text.IndexOf(_uri.Host, StringComparison.OrdinalIgnoreCase)
                 ipStart = postServer + _uri.Host.Length
 
                 ' The search starts after the host; searching from the start would match the "//"
@@ -694,6 +694,8 @@ Partial Public Class frmMain
 
         Try
             pathNotepad = options.returnValue("saveTxtXMLeditor", LocalSetting)
+            Dim XMLTagSender As LORVATRO.UI.TagControlClass = CType(tabControlSend.SelectedTab.Tag, LORVATRO.UI.TagControlClass)
+            If Not XMLTagSender Is Nothing Then fileName = XMLTagSender.FileName
 
             If fileName Is Nothing Then
                 Exit Sub
@@ -708,7 +710,7 @@ Partial Public Class frmMain
             ' The setting selects the configured editor; otherwise the shell opens the file with
             ' its associated program.
             If options.returnValue("saveChboxUseRegister", LocalSetting) Then
-                Process.Start(pathNotepad, fileName)
+                Process.Start(pathNotepad, """" & fileName & """")
             Else
                 Process.Start(fileName)
             End If
