@@ -178,9 +178,9 @@ Partial Public Class frmMain
             Dim myCertificate As String
             myCertificate = Nothing
 
-            ' The certificate is used only when the address starts with lower-case "https"; for
+            ' The certificate is used only when the address starts with "https" in any case; for
             ' any other address Nothing is passed.
-            If txtURL.Text.StartsWith("https") Then
+            If txtURL.Text.StartsWith("https", System.StringComparison.OrdinalIgnoreCase) Then
                 myCertificate = txtCertificate.FileName
             End If
 
