@@ -129,6 +129,7 @@ Partial Public Class frmMain
                 Dim tb As LORVATRO.UI.EPOtabPage
                 Dim rTemp As LORVATRO.UI.LORVATROSourceControl
 
+                Dim configXML As String = fileXML
                 cTab = 0
                 ' Columns are read in schema order. Each send tab is a run of columns: "tab_N",
                 ' then its FileNameXML/FileNameXMLConfig/FileNameXSL/UseXSL/FileNameSend columns,
@@ -152,7 +153,7 @@ Partial Public Class frmMain
                             tab__0.Tag = tcc
 
                             ' fileXML is reused from here on. It now holds this tab's document
-                            ' path, and the next tab records that path as its FileNameConfig.
+                            ' path; later tabs record the configuration file as their FileNameConfig.
                             fileXML = tcc.FileName
                         End If
 
@@ -188,7 +189,7 @@ Partial Public Class frmMain
                             tb.Tag = tb.Tag.replace("*AppDIR*", Var.SharedVariables.WorkingDirectory)
 
                             tcc.FileName = CStr(tb.Tag)
-                            tcc.FileNameConfig = fileXML
+                            tcc.FileNameConfig = configXML
                             FileName = System.IO.Path.GetFileNameWithoutExtension(tb.Tag)
                             tcc.DisplayName = FileName
                             tb.Tag = tcc
@@ -356,14 +357,14 @@ Partial Public Class frmMain
 
                         ElseIf cl.ToString.ToUpper = "RECEIVED_TAB_" & cTab.ToString & "FILENAMEXML" Then
                             x.FileNameXML = CStr(row(UCase("received_tab_" & cTab.ToString & "FileNameXML")))
-                        ElseIf cl.ToString = "RECEIVED_TAB_" & cTab.ToString & "FileNameXSL" Then
+                        ElseIf cl.ToString.ToUpper = "RECEIVED_TAB_" & cTab.ToString & "FILENAMEXSL" Then
                             x.FileNameXSL = CStr(row(UCase("received_tab_" & cTab.ToString & "FileNameXSL")))
-                        ElseIf cl.ToString = "RECEIVED_TAB_" & cTab.ToString & "USEXSL" Then
+                        ElseIf cl.ToString.ToUpper = "RECEIVED_TAB_" & cTab.ToString & "USEXSL" Then
                             x.UseXSL = CBool(CStr(row(UCase("received_tab_" & cTab.ToString & "UseXSL"))))
                             If x.UseXSL = True Then saveFile = True
-                        ElseIf cl.ToString = "RECEIVED_TAB_" & cTab.ToString & "FILENAMESEND" Then
+                        ElseIf cl.ToString.ToUpper = "RECEIVED_TAB_" & cTab.ToString & "FILENAMESEND" Then
                             x.FileNameSend = CStr(row(UCase("Received_tab_" & cTab.ToString & "FileNameSend")))
-                        ElseIf cl.ToString = "RECEIVED_TAB_" & cTab.ToString & "END" Then
+                        ElseIf cl.ToString.ToUpper = "RECEIVED_TAB_" & cTab.ToString & "END" Then
                             If (saveFile = True) Then
                                 rTemp.XMLEPOTabSet(x)
                             End If
