@@ -269,8 +269,8 @@ Partial Public Class frmMain
 
             Dim OptionsTable As DataTable = New DataTable
             ' Only row 0 of the options table is copied. If GetTable1 returns no rows, Rows(0)
-            ' throws, and the outermost empty handler ends the save without writing the file and
-            ' without any message.
+            ' throws, and the outermost handler ends the save without writing the file and passes
+            ' the error on to the caller.
             OptionsTable = LORVATRO.config.options.GetTable1(Var.SharedVariables.WorkingDirectory)
             Dim dt As New DataTable
             dt.TableName = "OPTIONS"
@@ -290,14 +290,15 @@ Partial Public Class frmMain
                 ' One DataSet named "Store" is written with the tables Configuration, HEADERS and
                 ' OPTIONS, in that order.
                 dataSet.WriteXml(fileName)
+                If info Then MessageBox.Show("Configuration was saved.", msgboxLORVATRO.dlg.info)
             Catch ex As Exception
                 MessageBox.Show(Err.Description, msgboxLORVATRO.dlg.warning)
             End Try
-            If info Then MessageBox.Show("Configuration was saved.", msgboxLORVATRO.dlg.info)
         Catch ex As Exception
-
+            Me.Cursor = Cursors.Arrow
+            Throw
         End Try
-        ' This runs outside the Try, so the cursor is reset even after a failure.
+        ' This runs after the Try; after a failure the handler above resets the cursor.
         Me.Cursor = Cursors.Arrow
     End Sub
 
@@ -440,7 +441,8 @@ Partial Public Class frmMain
     ''' <param name="fileName">File name.</param>
     ''' <remarks></remarks>
     Private Sub LORVATROBrowserFileClick(ByVal fileName As String)
-        AddFileToTab()
+        Dim sTXT As String = Var.Utils.LoadStreamWithEncodingDetection(fileName)
+        Me.createBlankPage(True, fileName, sTXT, False, True, IO.Path.GetFileName(fileName), False)
     End Sub
 
     ''' <summary>Function reopen file selected in FileTree object by request of file editor</summary>
@@ -469,6 +471,8 @@ Partial Public Class frmMain
             sMessage += "error--------"
             sMessage += vbNewLine & ex.Source & vbNewLine & ex.Message & vbNewLine
             sMessage += "--------"
+        Finally
+            temp.Close()
         End Try
 
         Return sMessage
