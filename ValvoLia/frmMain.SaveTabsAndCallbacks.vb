@@ -81,7 +81,7 @@ Partial Public Class frmMain
                             End Try
                         End If
                     Catch ex As Exception
-
+                        AddInfoText(ex.Message, Now, Now, "false")
                     End Try
                 End If
             Next
@@ -197,6 +197,7 @@ Partial Public Class frmMain
                             eSource.SaveSTREAM1(fName)
                             eSource.Clear()
                             OpenFile(fName, False)
+                            Continue For
                         Else
                             strname = "Request_" + Guid.NewGuid.ToString
                             strname = "XML\" + LogDirectory + "\" + strname + ".xml"
@@ -237,7 +238,7 @@ Partial Public Class frmMain
                         End Try
                     End If
                 Catch ex As Exception
-
+                    AddInfoText(ex.Message, Now, Now, "false")
                 End Try
             Next
         Catch ex As Exception
@@ -267,6 +268,7 @@ Partial Public Class frmMain
                         myTag = CType(tabControlSend.SelectedTab.Tag, TagControlClass)
                         fName = myTag.FileName
                     Catch
+                        myTag = New TagControlClass
                         fName = "CLEAR"
                     End Try
                     ' DisplayName keeps the caption as it was before saving.
@@ -378,10 +380,8 @@ Partial Public Class frmMain
         ' Starting from Nothing means an empty source string returns Nothing, not an empty string.
         resultS = Nothing
         For i = 0 To Chars.Length - 1
-            ' On .NET Framework Char.GetHashCode repeats the code unit in both 16-bit halves, so
-            ' this test drops U+0000 and also every char from U+8000 upward, whose hash comes out
-            ' negative.
-            If Chars(i).GetHashCode > 0 Then resultS = resultS & Chars(i)
+            ' Only U+0000 is dropped; every other char is kept.
+            If Chars(i) <> ControlChars.NullChar Then resultS = resultS & Chars(i)
         Next
 
         Return resultS
@@ -502,10 +502,11 @@ Partial Public Class frmMain
             End Try
             'check if there's any carriage return on TagName
             TagName = TagName.Replace(vbCr, "")
-            ' Every replacement here removes only CR; an LF from the title stays in the caption.
+            ' These replacements remove CR, and the last one removes LF from the title.
             TagName = TagName.Replace(vbCr, "")
             TagName = TagName.Replace(ControlChars.Cr, "")
             TagName = TagName.Replace(Chr(13), "")
+            TagName = TagName.Replace(vbLf, "")
 
         Else
             TagName = NameTab
@@ -571,9 +572,9 @@ Partial Public Class frmMain
         PictureBox1.Visible = Var.SharedVariables.OpenStatus
         System.Windows.Forms.Application.DoEvents()
         Dim certificatename As String = Nothing
-        ' The prefix test is case-sensitive: only a URL starting with lowercase "https" gets the
+        ' The prefix test ignores case: a URL starting with "https" in any case gets the
         ' certificate.
-        If txtURL.Text.StartsWith("https") Then
+        If txtURL.Text.StartsWith("https", StringComparison.OrdinalIgnoreCase) Then
             certificatename = txtCertificate.FileName
         End If
 
