@@ -408,11 +408,11 @@ Partial Public Class frmMain
                 base64String = UrlEncode(base64String)
                 If QueryString.IndexOf(myQueryString) > -1 Then
                     Dim i As Integer = QueryString.IndexOf(myQueryString)
-                    QueryString = QueryString.Substring(0, i - 1)
-                    QueryString = QueryString & myQueryString & "=" & base64String
+                    QueryString = QueryString.Substring(0, i)
+                    QueryString = QueryString & myQueryString & "=" & base64String & "&callback=" & JSONPcallback
                 Else
                     If QueryString.EndsWith("?") Then
-                        QueryString = QueryString & "request + " = " + base64"
+                        QueryString = QueryString & myQueryString & "=" & base64String
                     Else
                         QueryString = QueryString & "&" & myQueryString & "=" & base64String
                     End If
@@ -756,7 +756,7 @@ Partial Public Class frmMain
             ' Without a stored label, the dialog starts from the folder last saved to.
             If myLabel.Length = 0 Then myLabel = OpenConfigurationFileDialogLastPath
             ' Any failure, including a selected tab whose first control is not a source control,
-            ' ends the save silently in the outer Catch.
+            ' ends the save in the outer Catch, which shows the error.
             Dim myTab As LORVATRO.UI.LORVATROSourceControl = CType(tabControlSend.SelectedTab.Controls(0), LORVATRO.UI.LORVATROSourceControl)
             Dim DialogType As frmMain.dlgType
             ' A content type not listed here leaves DialogType at its enum default.
@@ -769,18 +769,16 @@ Partial Public Class frmMain
             Dim myFileName As String = DLGsave(DialogType, myLabel, "")
             If myFileName Is Nothing Then Exit Sub
 
-            ' The folder is remembered before the empty-name check, so it is kept even when the
-            ' save stops there.
-            OpenConfigurationFileDialogLastPath = System.IO.Path.GetDirectoryName(myFileName)
-
             If myFileName.Length = 0 Then
                 Dim m As New msgboxLORVATRO(msgboxLORVATRO.dlg.Warning, "Please type file name.", SharedVariables.ApplicationName, "", "")
                 Exit Sub
 
             End If
+            ' The folder is remembered once a file name has been given.
+            OpenConfigurationFileDialogLastPath = System.IO.Path.GetDirectoryName(myFileName)
             SaveRequestAS(myFileName)
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, msgboxLORVATRO.dlg.Failure)
         End Try
 
     End Sub
