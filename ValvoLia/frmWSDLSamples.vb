@@ -104,6 +104,7 @@ Public Class frmWSDLSamples
     ''' ShowDialog sees OK.
     ''' </summary>
     Private Sub Open()
+        If Me.ListView1.SelectedItems.Count = 0 Then Exit Sub
         Me.DialogResult = Windows.Forms.DialogResult.OK
         Me.Close()
     End Sub
