@@ -81,30 +81,36 @@ Public Class DataGridComboBoxColumn
                     ' Only the running light uses BackwardDiagonal. The other states use
                     ' ForwardDiagonal.
                     Dim bg As New System.Drawing.Drawing2D.LinearGradientBrush(r, Color.White, myColor, Drawing2D.LinearGradientMode.BackwardDiagonal)
-                    g.FillRectangle(sfondo, bounds.X, bounds.Y, bounds.X + bounds.Width, bounds.Y)
+                    g.FillRectangle(sfondo, bounds.X, bounds.Y, bounds.Width, bounds.Height)
                     g.FillPie(bg, r, 0, 360)
+                    bg.Dispose()
                     ' not running
                 ElseIf state = -1 Then
                     myColor = Color.Black
-                    g.FillRectangle(sfondo, bounds.X, bounds.Y, bounds.X + bounds.Width, bounds.Y)
+                    g.FillRectangle(sfondo, bounds.X, bounds.Y, bounds.Width, bounds.Height)
                     Dim bg As New System.Drawing.Drawing2D.LinearGradientBrush(r, Color.White, myColor, Drawing2D.LinearGradientMode.ForwardDiagonal)
                     g.FillPie(bg, r, 0, 360)
+                    bg.Dispose()
                 ElseIf state = -2 Then
                     myColor = Color.Yellow
-                    g.FillRectangle(sfondo, bounds.X, bounds.Y, bounds.X + bounds.Width, bounds.Y)
+                    g.FillRectangle(sfondo, bounds.X, bounds.Y, bounds.Width, bounds.Height)
                     Dim bg As New System.Drawing.Drawing2D.LinearGradientBrush(r, Color.White, myColor, Drawing2D.LinearGradientMode.ForwardDiagonal)
                     g.FillPie(bg, r, 0, 360)
+                    bg.Dispose()
                 ElseIf state = -3 Then
                     myColor = Color.Brown
-                    g.FillRectangle(sfondo, bounds.X, bounds.Y, bounds.X + bounds.Width, bounds.Y)
+                    g.FillRectangle(sfondo, bounds.X, bounds.Y, bounds.Width, bounds.Height)
                     Dim bg As New System.Drawing.Drawing2D.LinearGradientBrush(r, Color.White, myColor, Drawing2D.LinearGradientMode.ForwardDiagonal)
                     g.FillPie(bg, r, 0, 360)
+                    bg.Dispose()
                 Else
                     myColor = Color.Red
                     Dim bg As New System.Drawing.Drawing2D.LinearGradientBrush(r, Color.White, myColor, Drawing2D.LinearGradientMode.ForwardDiagonal)
-                    g.FillRectangle(sfondo, bounds.X, bounds.Y, bounds.X + bounds.Width, bounds.Y)
+                    g.FillRectangle(sfondo, bounds.X, bounds.Y, bounds.Width, bounds.Height)
                     g.FillPie(bg, r, 0, 360)
+                    bg.Dispose()
                 End If
+                sfondo.Dispose()
             End If
             '------------- fine servizio    ----------
             '
