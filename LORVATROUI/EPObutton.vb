@@ -108,7 +108,7 @@ Public Class EPObutton
         Dim myBrush As New SolidBrush(myColor)
         Dim myHandle As IntPtr = Nothing
         ' Drawing before the window exists would create it too early (under Mono, outside its form).
-        If Not Me.IsHandleCreated Then Exit Sub
+        If Not Me.IsHandleCreated Then myBrush.Dispose() : Exit Sub
         'Diameter of the corner circles.
         Dim myCirc As Double = CInt((Me.Height * ratio) / 100)
         'Width of the control minus the diameter of the circles.
@@ -122,7 +122,7 @@ Public Class EPObutton
         ' With the default ratio of 25 and a height of 24, the diameter is CInt(600 / 100) = 6,
         ' which leaves 69 and 18 for a 75 by 24 control. A height of 0 or a ratio of 0 gives a
         ' diameter of 0, and nothing is drawn.
-        If myCirc = 0 Then Exit Sub
+        If myCirc = 0 Then myNewGraphics.Dispose() : myBrush.Dispose() : Exit Sub
 
         'Upper left circle. The depression moves every shape inwards.
         Dim myEllipse2 As New Rectangle(0 + p2, 0 + p2, myCirc, myCirc)
@@ -151,6 +151,8 @@ Public Class EPObutton
         'Lower rectangle between the two lower circles. Its height is also the radius of the circles.
         Dim myRectangle3 As New Rectangle(myCirc / 2 + p2, myBaseRectangleSizeY + myCirc / 2 - p2, myBaseEllipseSizeY - 2 * p2, myCirc / 2)
         myNewGraphics.FillRectangle(myBrush, myRectangle3)
+        myBrush.Dispose()
+        myNewGraphics.Dispose()
     End Sub
     Public Property ColorBack As Color
         Get
@@ -165,7 +167,7 @@ Public Class EPObutton
             Return pRatio
         End Get
         Set(ByVal value As Integer)
-            pRatio = 25
+            pRatio = value
         End Set
     End Property
     Public Property useResolution() As Boolean
