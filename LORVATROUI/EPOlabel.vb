@@ -18,6 +18,11 @@ Partial Public Class EPOlabel
         ' Resolution changes arrive through a shared event, so each label rescales itself without
         ' its form's help.
         AddHandler ClassSharedVariables.onChangeResolutionCons, AddressOf onChangeResolutionCons
+        AddHandler Me.Disposed, AddressOf EPOlabel_Disposed
+    End Sub
+
+    Private Sub EPOlabel_Disposed(ByVal sender As Object, ByVal e As System.EventArgs)
+        RemoveHandler ClassSharedVariables.onChangeResolutionCons, AddressOf onChangeResolutionCons
     End Sub
 
     Public Property useResolution() As Boolean
@@ -42,7 +47,7 @@ Partial Public Class EPOlabel
 
         newLocation.X = Me.Location.X / resolution
         newLocation.Y = Me.Location.Y
-        Me.Font = New Font(Me.Font.Name, Me.Font.Size / resolution, FontStyle.Regular, GraphicsUnit.Point, 238)
+        Me.Font = New Font(Me.Font.Name, Me.Font.Size / resolution, Me.Font.Style, GraphicsUnit.Point, Me.Font.GdiCharSet)
         Me.Location = newLocation
 
     End Sub
