@@ -100,5 +100,9 @@ Partial Public Class EPOlistbox
         g.FillRectangle(brush, rel2)
         Dim rel3 As New Rectangle((circleSize / 2) + depressionPixels, yIn + ((circleSize / 2) - depressionPixels), xIn - (2 * depressionPixels), circleSize / 2)
         g.FillRectangle(brush, rel3)
+        g.Dispose()
+        brush.Dispose()
+        c.Dispose()
+        cb.Dispose()
     End Sub
 End Class
