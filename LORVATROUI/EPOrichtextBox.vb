@@ -29,6 +29,17 @@ Public Class EPOrichtextBox
 
 #End Region
 
+    Protected Overrides Sub OnHandleCreated(ByVal e As System.EventArgs)
+        RemoveHandler frmFind.myFind, AddressOf myFind
+        AddHandler frmFind.myFind, AddressOf myFind
+        MyBase.OnHandleCreated(e)
+    End Sub
+
+    Protected Overrides Sub OnHandleDestroyed(ByVal e As System.EventArgs)
+        If Not RecreatingHandle Then RemoveHandler frmFind.myFind, AddressOf myFind
+        MyBase.OnHandleDestroyed(e)
+    End Sub
+
     ''' <summary>
     ''' Only rtxHighLightSyntax updates this flag, so it reflects the text at the last highlight,
     ''' not the current text.
@@ -47,7 +58,7 @@ Public Class EPOrichtextBox
     Private pshowUndoRight As Boolean = True
 
     Public Shared keywords() As String = {"anyURI", "base64Binary", "boolean", _
-   "byte", "date", "dateTime", "decimal", "double", "duration", "ENTITIY", _
+   "byte", "date", "dateTime", "decimal", "double", "duration", "ENTITY", _
    "float", "gDay", "gMonth", "gMonthDay", _
    "gYear", "gYearMonth", "hexBinary", "ID", "IDREF", "integer", _
    "int", "language", "long", "Name", "NCName", "negativeInteger", _
@@ -90,8 +101,9 @@ Public Class EPOrichtextBox
             showFind()
         ElseIf Control.ModifierKeys = Keys.Control And e.KeyCode = Keys.Space Then
             ' Control.ModifierKeys must be exactly Control, so Ctrl+Shift+Space does nothing. The
-            ' whole text is replaced, and it becomes empty when the clipboard has no Unicode text.
-            rtx.Text = GetClipboardText()
+            ' whole text is replaced, and it is kept when the clipboard has no Unicode text.
+            Dim clipText As String = GetClipboardText()
+            If clipText IsNot Nothing Then rtx.Text = clipText
         ElseIf Control.ModifierKeys = Keys.Control And e.KeyCode = Keys.F Then
             showFind()
         End If
@@ -102,8 +114,8 @@ Public Class EPOrichtextBox
     End Sub
 
     ''' <summary>
-    ''' Returns Nothing when the clipboard holds no Unicode text. Callers assign the result straight
-    ''' to rtx.Text.
+    ''' Returns Nothing when the clipboard holds no Unicode text. The paste key and menu then keep
+    ''' rtx.Text as it is.
     ''' </summary>
     Public Function GetClipboardText() As String
         Dim iData As IDataObject = Clipboard.GetDataObject()
@@ -173,8 +185,8 @@ salir:
     End Sub
 
     ''' <summary>
-    ''' Returns the chosen file name even if SaveSTREAM reported False. It returns Nothing only when
-    ''' the dialog is cancelled.
+    ''' Returns the chosen file name when the save succeeds. It returns Nothing when the dialog is
+    ''' cancelled or the save fails.
     ''' </summary>
     Public Function Save() As String
         Dim dlg As New SaveFileDialog
@@ -182,8 +194,12 @@ salir:
         dlg.Filter = "XML files (*.xml)|*.xml;|All files (*.*)|*.*"
         Dim res As DialogResult = dlg.ShowDialog
         If res = Windows.Forms.DialogResult.OK Then
-            SaveSTREAM(dlg.FileName)
-            Return dlg.FileName
+            Try
+                If SaveSTREAM(dlg.FileName) Then Return dlg.FileName
+                MessageBox.Show("The file could not be saved.", msgboxLORVATRO.dlg.err)
+            Catch ex As Exception
+                MessageBox.Show(ex.Message, msgboxLORVATRO.dlg.err)
+            End Try
         End If
         Return Nothing
     End Function
@@ -265,7 +281,7 @@ salir:
         Dim doc As New System.Xml.XmlDocument
         doc.XmlResolver = Nothing
 
-        ' Empty text returns False. Every other path, a parse failure included, returns True.
+        ' Empty text returns False, as does a parse or save failure. Otherwise it returns True.
         If rtx.Text.Length = 0 Then Return Nothing
         Try
             ' Each call writes a new GUID-named file under WorkingDirectory\XML. LoadSTREAM then
@@ -276,7 +292,9 @@ salir:
             doc.Save(fn) 'it reformats to the FileName w/o verification
             LoadSTREAM(fn)
 
-        Catch
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, dlg.exclamation)
+            Return False
         End Try
         Return True
     End Function
@@ -409,6 +427,8 @@ salir:
             For Each Token As String In strings
                 ParseLine(Token)
             Next Token
+            rtx.Select(rtx.TextLength - 1, 1)
+            rtx.SelectedText = ""
 
         End If
 
@@ -540,6 +560,10 @@ salir:
 
         Dim myrect3 As New Rectangle((fWidth / 2) + depresioninY, (Y + (fWidth / 2)) - depresioninY, X - (2 * depresioninY), (fWidth / 2))
         g.FillRectangle(brushColor, myrect3)
+        brushColor.Dispose()
+        brushColor2.Dispose()
+        brushColor3.Dispose()
+        g.Dispose()
 
     End Sub
 
@@ -658,7 +682,8 @@ salir:
     End Sub
 
     Private Sub PasteFromClipboardToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles PasteFromClipboardToolStripMenuItem.Click
-        rtx.Text = GetClipboardText()
+        Dim clipText As String = GetClipboardText()
+        If clipText IsNot Nothing Then rtx.Text = clipText
     End Sub
 
     Private Sub HighLightSyntaxToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles HighLightSyntaxToolStripMenuItem.Click
