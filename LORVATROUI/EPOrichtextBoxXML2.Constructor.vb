@@ -80,6 +80,9 @@ Partial Public Class EPOrichtextBoxXML2
     ' Clean up any resources being used.
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
         If disposing Then
+            RemoveHandler frmFind.myFind, AddressOf myFind
+            RemoveHandler frmFind.myReplace, AddressOf myReplace
+            RemoveHandler frmFind.myClosed, AddressOf myClosed
             If components IsNot Nothing Then
                 components.Dispose()
             End If
