@@ -55,6 +55,11 @@ Partial Public Class EPOrichtextBoxXML2
         g.FillRectangle(tmpBrush, New System.Drawing.Rectangle(0 + depression1, cercleDiameter / 2 + depression1, width + cercleDiameter - 2 * depression1, height - 2 * depression1))
         g.FillRectangle(tmpBrush, New System.Drawing.Rectangle(cercleDiameter / 2 + depression1, 0 + depression1, width - 2 * depression1, cercleDiameter / 2))
         g.FillRectangle(tmpBrush, New System.Drawing.Rectangle(cercleDiameter / 2 + depression1, height + cercleDiameter / 2 - depression1, width - 2 * depression1, cercleDiameter / 2))
+
+        g.Dispose()
+        tmpBrush.Dispose()
+        tmpBrushW.Dispose()
+        tmpBrushX.Dispose()
     End Sub
 
     Private Sub rtx_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles rtx.MouseMove
@@ -416,10 +421,11 @@ Partial Public Class EPOrichtextBoxXML2
 
     Private Sub btnEdit_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnEdit.Click
         If txtXSLT.TextLength > 0 Then
-            ' True lets StreamReader detect the encoding from a byte order mark.
-            Dim tr As StreamReader = New StreamReader(txtXSLT.Text, True)
+            Dim tr As StreamReader = Nothing
             Dim msg As String = Nothing
             Try
+                ' True lets StreamReader detect the encoding from a byte order mark.
+                tr = New StreamReader(txtXSLT.Text, True)
                 msg = tr.ReadToEnd()
                 tr.Close()
                 Dim frmRes As New frmResult(msg, txtXSLT.Text)
@@ -431,6 +437,10 @@ Partial Public Class EPOrichtextBoxXML2
                 frmRes.TopMost = True
             Catch
                 MessageBox.Show(Err.Description, msgboxLORVATRO.dlg.err)
+            Finally
+                If tr IsNot Nothing Then
+                    tr.Close()
+                End If
             End Try
         End If
     End Sub
