@@ -101,6 +101,9 @@ Partial Public Class EPOrichtextBoxXML2
                 resultMessage += vbCrLf
             Catch ex As Exception
                 resultMessage = ex.Message & ":" & ex.Source
+            Finally
+                vr.Close()
+                txtReader.Close()
             End Try
 
             Dim resultTest As frmMessage
@@ -157,6 +160,8 @@ Partial Public Class EPOrichtextBoxXML2
             ReturnedVal += ex.Message
             ReturnedVal += vbCrLf
             ReturnedVal += "--------"
+        Finally
+            reader.Close()
         End Try
         Return ReturnedVal
     End Function
@@ -285,6 +290,8 @@ Partial Public Class EPOrichtextBoxXML2
     End Sub
 
     Private Sub WebBrowser2()
+        Dim oldWbc As Control = SplitContainer2.Panel2.Controls("WebBrowser2")
+        If oldWbc IsNot Nothing Then oldWbc.Dispose()
         Dim wbc As WebBrowser = New WebBrowser
         SplitContainer2.Panel2.Controls.Add(wbc)
         wbc.Anchor = (AnchorStyles.Top Or AnchorStyles.Bottom Or AnchorStyles.Left Or AnchorStyles.Right)
@@ -306,6 +313,7 @@ Partial Public Class EPOrichtextBoxXML2
 
     Private Sub WebBrowser()
 
+        If WebBrowserObject IsNot Nothing Then WebBrowserObject.Dispose()
         WebBrowserObject = New WebBrowser()
         SplitContainer3.Panel2.Controls.Add(WebBrowserObject)
         WebBrowserObject.Anchor = (AnchorStyles.Top Or AnchorStyles.Bottom Or AnchorStyles.Left Or AnchorStyles.Right)
@@ -502,9 +510,9 @@ Partial Public Class EPOrichtextBoxXML2
             oProcessStartInfo.FileName = "cmd.exe"
             oProcess.StartInfo = oProcessStartInfo
             oProcess.Start()
-            ' The wait is capped at 2000 ms. The folder scan below sees only files the tool has
-            ' written by then.
-            oProcess.WaitForExit(2000)
+            ' The wait lasts until the tool exits, so the folder scan below sees all the files it
+            ' has written.
+            oProcess.WaitForExit()
 
             Dim fd2 As String = nTargetLocation
             Dim filePaths2 As String() = Directory.GetFiles(fd2)
