@@ -39,7 +39,7 @@ Partial Public Class EPOrichtextBoxXML2
     ''' at the end.
     ''' </summary>
     Public Shared keywords() As String = New String() {"anyURI", "base64Binary", "boolean", "byte", "date", "" & _
-            "dateTime", "decimal", "double", "duration", "ENTITIY", "float", "gDay", "gMonth", "gMonthDay" & _
+            "dateTime", "decimal", "double", "duration", "ENTITY", "float", "gDay", "gMonth", "gMonthDay" & _
             "", "gYear", "gYearMonth", "hexBinary", "ID", "IDREF", "integer", "int", "language", "long", "Name" & _
             "", "NCName", "negativeInteger", "NMTOKEN", "nonNegativeInteger", "nonPositiveInteger", "" & _
             "normalizedString", "NOTATION", "positiveInteger", "QName", "short", "string", "time", "toke" & _
