@@ -124,6 +124,8 @@ Public Class EPOtextbox
 #Enable Warning BC42016 ' Conversión tácita de "Double" a "Integer".
 
         myGraphic.FillRectangle(myBrush, rect7)
+        myGraphic.Dispose()
+        myBrush.Dispose()
 
         ' Keeps the text area the same colour as the shape just filled.
         TextBox.BackColor = myColor
