@@ -136,8 +136,12 @@ Public Class LORVATROElypse
             Dim a7 As New Rectangle(eSize / 2 + depress, areaDown + eSize / 2 - depress, areaExit - (2 * depress), eSize / 2)
             ' Draws the rectangle bottom.
             g.FillRectangle(brushBottom, a7)
+            Lbrush.Dispose()
+            brushUp.Dispose()
+            brushBottom.Dispose()
 
         End If
+        g.Dispose()
 
     End Sub
     Public Property ColorBack() As Color
