@@ -30,6 +30,7 @@ Public Class LORVATROFind
 
     End Sub
     Protected Overrides Sub OnPaint(e As System.Windows.Forms.PaintEventArgs)
+        MyBase.OnPaint(e)
         DrawElipse(Color.White, pRatio)
     End Sub
     Public Property DefaultExt As String
@@ -89,6 +90,11 @@ Public Class LORVATROFind
         ' Draws the rectangle bottom.
         g.FillRectangle(fillb, a7)
 
+        g.Dispose()
+        fillb.Dispose()
+        whiteFront.Dispose()
+        blackFront.Dispose()
+
     End Sub
     Public Property Ratio() As Integer
         Get
@@ -102,7 +108,7 @@ Public Class LORVATROFind
     Private Sub SaveFileDialog()
         Dim myWebBrowse As New SaveFileDialog
 
-        myWebBrowse.CheckFileExists = True
+        myWebBrowse.CheckFileExists = False
         myWebBrowse.CheckPathExists = True
         myWebBrowse.AddExtension = True
 
