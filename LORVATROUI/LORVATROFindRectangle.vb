@@ -43,7 +43,7 @@ Public Class LORVATROFindRectangle
     End Property
     Private Sub SaveFileDialog()
         Dim dlg As New System.Windows.Forms.SaveFileDialog
-        dlg.CheckFileExists = True
+        dlg.CheckFileExists = False
         dlg.CheckPathExists = True
         dlg.AddExtension = True
         dlg.DefaultExt = pDefaultExt
@@ -71,8 +71,8 @@ Public Class LORVATROFindRectangle
         dlg.ShowNewFolderButton = False
         dlgresult = dlg.ShowDialog
         If dlgresult = Windows.Forms.DialogResult.OK Then
-            ' The folder path goes straight to the text box, not through FileName, so the change
-            ' event comes only from TextChanged.
+            ' The folder path goes straight to the text box, so the change event comes from
+            ' TextChanged.
             txtFind.Text = dlg.SelectedPath
         End If
     End Sub
@@ -117,8 +117,11 @@ Public Class LORVATROFindRectangle
 
         Set(ByVal Value As String)
             pFileNAme = Value
-            txtFind.Text = pFileNAme
-            RaiseEvent myFileNameChanged(Nothing, Nothing)
+            If txtFind.Text = pFileNAme Then
+                RaiseEvent myFileNameChanged(Nothing, Nothing)
+            Else
+                txtFind.Text = pFileNAme
+            End If
         End Set
     End Property
     Property InitDir() As String
