@@ -84,6 +84,8 @@ Partial Public Class LORVATROMaskedTextBoxRC
         g.FillRectangle(brush, rel3)
 
         TextBox.BackColor = myColor
+        g.Dispose()
+        brush.Dispose()
     End Sub
 
     Property Ratio() As Integer
@@ -104,7 +106,7 @@ Partial Public Class LORVATROMaskedTextBoxRC
 
     End Sub
 
-    Private Sub TextBox_Enter(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TextBox_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox.Enter
         Me.Active = True
     End Sub
 
@@ -125,16 +127,17 @@ Partial Public Class LORVATROMaskedTextBoxRC
         End Get
     End Property
 
-    Private Sub TextBox_Leave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TextBox_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox.Leave
         Me.UnActive()
     End Sub
 
     ''' <summary>
-    ''' Repaints with the unactive colour but leaves pColor unchanged.
+    ''' Repaints with the unactive colour and stores it in pColor, so later repaints use it.
     ''' </summary>
     Private Sub UnActive()
         If Not Me.DesignMode Then
             pActive = False
+            pColor = EPOcolors.background(enm.unactive)
             TextBox.BackColor = EPOcolors.background(enm.unactive)
             DrawElipse(EPOcolors.background(enm.unactive), pRatio)
         End If
