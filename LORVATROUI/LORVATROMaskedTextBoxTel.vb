@@ -69,6 +69,8 @@ Public Class LORVATROMaskedTextBoxTel
         Dim r7 As New Rectangle(radio / 2 + d, maxY + radio / 2 - d, maxX - 2 * d, radio / 2)
         g.FillRectangle(b, r7)
 
+        g.Dispose()
+        b.Dispose()
         TextBox.BackColor = myColor
     End Sub
 
@@ -86,7 +88,7 @@ Public Class LORVATROMaskedTextBoxTel
         DrawElipse(pColor, pRatio, 0)
     End Sub
 
-    Private Sub TextBox_Enter(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TextBox_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox.Enter
         Me.Active = True
     End Sub
 
@@ -108,14 +110,15 @@ Public Class LORVATROMaskedTextBoxTel
     End Property
 
 
-    Private Sub TextBox_Leave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TextBox_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox.Leave
         Me.UnActive()
     End Sub
 
     Private Sub UnActive()
         If Not Me.DesignMode Then
-            ' pColor is not changed here, so the next OnPaint redraws in whatever Color last held.
+            ' pColor takes the inactive colour here, so the next OnPaint redraws in that colour.
             pActive = False
+            pColor = EPOcolors.background(EPOcolors.enm.unactive)
             TextBox.BackColor = EPOcolors.background(EPOcolors.enm.unactive)
             Me.DrawElipse(EPOcolors.background(EPOcolors.enm.unactive), pRatio, 0)
         End If
