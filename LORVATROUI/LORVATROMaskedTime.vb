@@ -77,6 +77,8 @@ Public Class LORVATROMaskedTime
         graphicObj.FillRectangle(myBrush, rectangulo7)
         ' Matches the inner box to the fill so it blends into the background.
         TextBox.BackColor = myColor
+        graphicObj.Dispose()
+        myBrush.Dispose()
     End Sub
 
     Public Property Ratio() As Integer
@@ -94,7 +96,7 @@ Public Class LORVATROMaskedTime
         Call DrawElipse(pColor, pRatio, 0)
     End Sub
 
-    Private Sub TextBox_Enter(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TextBox_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox.Enter
         Me.Active = True
     End Sub
     Public Property Active() As Boolean
@@ -115,13 +117,14 @@ Public Class LORVATROMaskedTime
         End Set
     End Property
 
-    Private Sub TextBox_Leave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TextBox_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox.Leave
         Call UnActive()
     End Sub
 
     Private Sub UnActive()
         If Not Me.DesignMode Then
             pActive = False
+            pColor = EPOcolors.background(EPOcolors.enm.unactive)
             Me.TextBox.BackColor = EPOcolors.background(EPOcolors.enm.unactive)
             Call DrawElipse(EPOcolors.background(EPOcolors.enm.unactive), pRatio, 0)
         End If
@@ -131,6 +134,7 @@ Public Class LORVATROMaskedTime
         TextBox.Text = Me.Text
         ' Handlers receive Nothing as the sender.
         RaiseEvent OnTextChangedLORVATRO(Nothing, e)
+        MyBase.OnTextChanged(e)
     End Sub
 
     Private Sub EPOtextbox_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
