@@ -109,7 +109,7 @@ Public Class LORVATROTabControl
 
     ''' <summary>
     ''' Saves the selected tab's editor to the file name stored in its tag. Any exception is caught
-    ''' and ignored.
+    ''' and reported.
     ''' </summary>
     Private Sub c3_Click(ByVal sender As Object, ByVal e As EventArgs)
         Try
@@ -125,6 +125,7 @@ Public Class LORVATROTabControl
             If Me.SelectedTab.Text.EndsWith("*") Then Me.SelectedTab.Text = Me.SelectedTab.Text.Substring(0, Me.SelectedTab.Text.Length - 1)
 
         Catch
+            MessageBox.Show(Err.Description, msgboxLORVATRO.dlg.err)
         End Try
     End Sub
 
@@ -187,7 +188,7 @@ Public Class LORVATROTabControl
             End Try
             Me.SelectedTab = newTPpage
         Catch
-
+            MessageBox.Show(Err.Description, msgboxLORVATRO.dlg.err)
         End Try
     End Sub
 
@@ -269,6 +270,8 @@ Public Class LORVATROTabControl
                 If e.Index = Me.TabPages.Count - 1 Then
                     g.FillRectangle(B, New Rectangle(e.Bounds.X + e.Bounds.Width + 3, 0, Me.Width, e.Bounds.Height))
                 End If
+                B.Dispose()
+                g.Dispose()
 
                 Dim C As Color = foreColorControls
                 Dim s As String = TabPages(e.Index).Text
@@ -327,7 +330,7 @@ Public Class LORVATROTabControl
                     currentTab = New cTab
                     currentTab = CType(HashTab(tabControllItem), LORVATRO.UI.cTab)
 
-                    If currentTab.IsTabIndex(e.X, e.Y) = True Then
+                    If currentTab.IsTabIndex(e.X, e.Y) = True AndAlso Me.TabPages.ContainsKey(currentTab.TabName) Then
                         TabItem = currentTab.TabInd
                         TabItemName = currentTab.TabName
                         TagControl = CStr(tabControllItem)
