@@ -35,6 +35,7 @@ Public Class LorvatroItemStart
     Private Sub mnuFileSayHi_MeasureItem(ByVal sender As Object, ByVal e As System.Windows.Forms.MeasureItemEventArgs) Handles Me.MeasureItem
         Dim drawFont As Font = New Font(FONT_NAME, FONT_SIZE, FontStyle.Regular)
         Dim size As SizeF = e.Graphics.MeasureString(Text, drawFont)
+        drawFont.Dispose()
 
         e.ItemWidth = 18
         e.ItemHeight = 18
@@ -49,6 +50,8 @@ Public Class LorvatroItemStart
         ' A negative sweep from 0 to -180 degrees fills the upper half of a 40-pixel circle, from
         ' Y-1 to Y+19, matching the strip's height.
         e.Graphics.FillPie(drawBrush, e.Bounds.X, e.Bounds.Y - 1, 40, 40, 0, -180)
+        drawBrush.Dispose()
+        drawFont.Dispose()
     End Sub
 
 End Class
