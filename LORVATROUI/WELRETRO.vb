@@ -152,16 +152,16 @@ Public Class myDir
 
     ''' <summary>
     ''' Builds cumulative prefixes, so "a/b/c" gives "a", "a/b" and "a/b/c". A path with no slash
-    ''' gives one entry. The search starts after index 0, so a leading slash does not make an empty
-    ''' segment.
+    ''' gives one entry, and an empty path none. The search starts after index 0, so a leading slash
+    ''' does not make an empty segment.
     ''' </summary>
     Public ReadOnly Property RelativePathSegment() As ArrayList
         Get
             Dim result As ArrayList = New ArrayList
             Dim poz As Integer = 0
-            Dim msource As String = Replace(pRelativePath, "\", "/")
+            Dim msource As String = pRelativePath.Replace("\", "/")
             Dim mPart As String = ""
-            While msource.IndexOf("/", poz + 1) <> -1
+            While poz + 1 < msource.Length AndAlso msource.IndexOf("/", poz + 1) <> -1
                 poz = msource.IndexOf("/", poz + 1)
 
                 mPart = msource.Substring(0, poz)
