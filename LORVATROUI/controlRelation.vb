@@ -55,5 +55,7 @@ Public Class controlRelation
         If pDrawHorizontal2 Then
             gr.DrawLine(myPen, 0 + pPenSize - 1, 0 + pPenSize - 1, w, 0 + pPenSize - 1)
         End If
+        myPen.Dispose()
+        gr.Dispose()
     End Sub
 End Class
