@@ -26,17 +26,17 @@ Public Class frmFind
             If comFind1.Text = "" Then Exit Sub
             Dim options As RichTextBoxFinds = RichTextBoxFinds.None
             If chCase.checkState = True Then
-                options = RichTextBoxFinds.MatchCase
+                options = options Or RichTextBoxFinds.MatchCase
             End If
             If chDown.checkState = True Then
-                options = RichTextBoxFinds.None
+                options = options Or RichTextBoxFinds.None
             End If
             If chUp.checkState = True Then
-                options = RichTextBoxFinds.Reverse
+                options = options Or RichTextBoxFinds.Reverse
             End If
 
             If chWhole.checkState = True Then
-                options = RichTextBoxFinds.WholeWord
+                options = options Or RichTextBoxFinds.WholeWord
             End If
             ' These values are read back in frmFind_Load, so the next dialog opens with the same
             ' choices; chUp is not stored.
@@ -51,17 +51,17 @@ Public Class frmFind
             If comFind2.Text = "" Then Exit Sub
             Dim options As RichTextBoxFinds = RichTextBoxFinds.None
             If chCase.checkState = True Then
-                options = RichTextBoxFinds.MatchCase
+                options = options Or RichTextBoxFinds.MatchCase
             End If
             If chDown.checkState = True Then
-                options = RichTextBoxFinds.None
+                options = options Or RichTextBoxFinds.None
             End If
             If chUp.checkState = True Then
-                options = RichTextBoxFinds.Reverse
+                options = options Or RichTextBoxFinds.Reverse
             End If
 
             If chWhole.checkState = True Then
-                options = RichTextBoxFinds.WholeWord
+                options = options Or RichTextBoxFinds.WholeWord
             End If
 
             ClassSharedVariables.findDown = chDown.checkState
