@@ -36,7 +36,7 @@ Public Class frmResult
     Private Sub btnSaveAS_myClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSaveAS.myClick
         Dim R As DialogResult
         Dim dlg As New SaveFileDialog()
-        dlg.DefaultExt = "*.xsl"
+        dlg.DefaultExt = "xsl"
         dlg.Filter = "XSL files (*.xsl)|*.xsl;|All files (*.*)|*.*"
         R = dlg.ShowDialog()
         If R = DialogResult.OK Then
