@@ -54,6 +54,9 @@ Public Class frmUI
     Private pMove As Boolean = False
     Private pResize As Boolean = False
     Private pResizeCommited As Boolean = False
+    Private pResizeWidth As Boolean = False
+    Private pResizeHeight As Boolean = False
+    Private pResizeTop As Boolean = False
     Private pStart As Point
     Private myGraphics As Graphics
     Private myGraphicsTMP As Graphics
@@ -156,7 +159,7 @@ Public Class frmUI
             jer = ABSdepression
         End If
         ' A zero diameter paints nothing, which leaves the whole form transparent.
-        If r = 0 Then Exit Sub
+        If r = 0 Then mybrush.Dispose() : labelBrush.Dispose() : blackBrush.Dispose() : Exit Sub
         ' Double values are rounded to Integer here, so edges can shift by one pixel.
         Dim rectangle2 As Rectangle = New Rectangle(0 + jer, zbyteky - jer, r, r)
         e.Graphics.FillPie(mybrush, rectangle2, 0, 360)
@@ -168,6 +171,9 @@ Public Class frmUI
         e.Graphics.FillRectangle(mybrush, rectangle4)
         Dim rectangle5 As Rectangle = New Rectangle(r / 2 + jer, zbyteky + r / 2 - jer, zbytekx - (2 * jer), r / 2)
         e.Graphics.FillRectangle(mybrush, rectangle5)
+        mybrush.Dispose()
+        labelBrush.Dispose()
+        blackBrush.Dispose()
     End Sub
 
     Public Sub EnableDoubleBuffering()
@@ -257,14 +263,15 @@ Public Class frmUI
             End If
 
             ' Mouse coordinates are client-relative and the form has no border, so the
-            ' bottom-right corner follows the pointer. A pointer at (800, 300) makes the form 800
-            ' by 300.
+            ' grabbed edge follows the pointer; at the bottom-right corner both edges do. With the
+            ' right edge grabbed, a pointer at X = 800 makes the form 800 wide.
             If pResizeCommited Then
 
                 Me.Invalidate()
                 Me.DoubleBuffered = True
-                Me.Width = e.X
-                Me.Height = e.Y
+                If pResizeWidth Then Me.Width = e.X
+                If pResizeHeight Then Me.Height = e.Y
+                If pResizeTop Then Me.SetBounds(Me.Left, Me.Top + e.Y, Me.Width, Me.Height - e.Y)
                 Application.DoEvents()
 
 
@@ -406,10 +413,13 @@ Public Class frmUI
     Private Sub frmUI_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyClass.MouseDown
         ' Resizing starts only when the button goes down inside an edge band.
         If pResize Then pResizeCommited = True
+        pResizeWidth = e.X > Me.Width - 5
+        pResizeTop = Not pResizeWidth And e.Y < 5
+        pResizeHeight = e.Y > Me.Height - 5
     End Sub
 
     Private Sub frmUI_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyClass.MouseUp
-        If pResize Then pResizeCommited = False
+        pResizeCommited = False
     End Sub
 
     Private Sub frmUI_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyClass.MouseMove
