@@ -46,6 +46,10 @@ Public Class frmUImain
         myGraphics = System.Drawing.Graphics.FromHwnd(hwnd)
 
         If ratio = 0 Then
+            myGraphics.Dispose()
+            myBrush.Dispose()
+            myBrush2.Dispose()
+            blackBrush.Dispose()
             Exit Sub
         Else
             'Left Bottom Elipse
@@ -57,6 +61,11 @@ Public Class frmUImain
             'Right Top Elipse
             myGraphics.FillRectangle(myBrush, New Rectangle((ratio / 2) + reffect, heightE + ratio / 2 - reffect, widthE - 2 * reffect, ratio / 2))
         End If
+
+        myGraphics.Dispose()
+        myBrush.Dispose()
+        myBrush2.Dispose()
+        blackBrush.Dispose()
 
     End Sub
 
