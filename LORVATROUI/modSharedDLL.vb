@@ -30,6 +30,7 @@ Public Class ClassSharedFunctions
         Dim i As Integer = 0
         Dim c As Char
         Dim s As String
+        text = text.Replace("&", "&amp;")
         Dim sourceText As String = text
         For i = 0 To sourceText.Length - 1
             c = sourceText(i)
@@ -38,7 +39,7 @@ Public Class ClassSharedFunctions
                 text = text.Replace(c, s)
             End If
         Next
-        ' The ampersand is not in this list, so the &# entities built above stay intact.
+        ' The ampersand was escaped before the loop, so the &# entities built above stay intact.
         text = text.Replace("<", "&lt;")
         text = text.Replace(">", "&gt;")
         text = text.Replace("""", "&quot;")
@@ -69,7 +70,7 @@ Public Class ClassSharedFunctions
                 indexOfAscii_ = sourceText.IndexOf(";", i + 1)
                 ' For "&#233;" this takes "233". The value is kept across iterations until the
                 ' next &# is found.
-                stAscii_ = sourceText.Substring(i + 1, indexOfAscii_ - i - 1)
+                If indexOfAscii_ > i Then stAscii_ = sourceText.Substring(i + 1, indexOfAscii_ - i - 1)
             End If
             cc = "&#" & stAscii_ & ";"
             Try
@@ -77,7 +78,7 @@ Public Class ClassSharedFunctions
                 Dim ch As String = ChrW(CInt(stAscii_))
                 text = text.Replace(cc, ch)
             Catch
-                text = "0"
+                ' Not a decimal code, so the text is left as it is.
             End Try
         Next
         ' Numeric entities are decoded first, and the named ones after that.
@@ -91,8 +92,6 @@ Public Class ClassSharedFunctions
     Public Shared Function ConvertToHTML_backSpecialCharOnly(ByVal text As String) As String
         text = text.Replace("&lt;", "<")
         text = text.Replace("&gt;", ">")
-        ' &amp; is decoded after &lt; and &gt;, so "&amp;lt;" ends as the text "&lt;" and not "<".
-        text = text.Replace("&amp;", "&")
         text = text.Replace("&quot;", """")
         text = text.Replace("&apos;", "'")
         text = text.Replace("&ndash;", "–")
@@ -101,6 +100,8 @@ Public Class ClassSharedFunctions
         text = text.Replace("&rsquo;", "’")
         text = text.Replace("&permil;", "‰")
         text = text.Replace("&euro;", "€")
+        ' &amp; is decoded last, so "&amp;lt;" or "&amp;quot;" ends as the text "&lt;" or "&quot;".
+        text = text.Replace("&amp;", "&")
         Return text
     End Function
 End Class
