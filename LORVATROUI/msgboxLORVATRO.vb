@@ -1,6 +1,6 @@
 ''' <summary>
 ''' Themed replacement for MsgBox. The caller reads the answer from DialogResult, which the Closing
-''' handler copies from bResult.
+''' handler copies from bResult once a button or key has set it.
 ''' </summary>
 Public Class msgboxLORVATRO
     Inherits frmUI
@@ -121,7 +121,7 @@ Public Class msgboxLORVATRO
     End Sub
 
     Private Sub msgboxLORVATRO_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
-        Me.DialogResult = bResult
+        If bResult <> CType(0, MsgBoxResult) Then Me.DialogResult = bResult
     End Sub
 
 
