@@ -36,8 +36,8 @@ Public Class cFavorities
             ' case-insensitive match.
             dt.Rows(0).Item("URL") = LORVATRO_URL
             ' The Hash column holds text, so the integer from GetHashCode is stored as its decimal
-            ' string. The seed row hashes the template path.
-            dt.Rows(0).Item("Hash") = LORVATRO_Path.GetHashCode
+            ' string. The seed row hashes the service URL.
+            dt.Rows(0).Item("Hash") = LORVATRO_URL.GetHashCode
             ds.Tables.Add(dt)
             ds.WriteXml(fileXML)
         End If
@@ -79,6 +79,7 @@ Public Class cFavorities
     End Function
 
     Public Function LoadFromXML(ByVal Hash As String) As Boolean
+        Dim found As Boolean = False
         Try
             Dim ds As DataSet
             Dim dr As DataRow
@@ -87,19 +88,20 @@ Public Class cFavorities
             ds.ReadXml(fileXML)
             dt = ds.Tables("Favorities")
             ' Every row is scanned. With duplicate hashes the last match wins, and with none the
-            ' fields keep their values and True is still returned.
+            ' fields keep their values and False is returned.
             For Each dr In dt.Rows
                 If dr.Item("Hash") = Hash Then
                     pNote = dr.Item("Note")
                     pPath = dr.Item("Path")
                     pURL = dr.Item("URL")
+                    found = True
                 End If
             Next
         Catch
             MsgBox(Err.Description)
             Return False
         End Try
-        Return True
+        Return found
     End Function
 
     Public ReadOnly Property getHash() As String
