@@ -167,6 +167,7 @@ Public Class frmOptionXMLTransmitter
             SaveConfig()
         Catch
             Dim msgLOG As New UI.msgboxLORVATRO(msgboxLORVATRO.dlg.IError, "Saving was not successfull!" & vbNewLine & Err.Description, Var.SharedVariables.ApplicationName, "", "")
+            msgLOG.ShowDialog()
         End Try
         Me.DialogResult = Windows.Forms.DialogResult.OK
         Me.Close()
@@ -331,9 +332,10 @@ Public Class frmOptionXMLTransmitter
 
 
         Try
-            Dim frmFind As New frmFindFile("*.exe")
-            frmFind.ShowDialog()
-            fileName = frmFind.LorvatroFind1.FileName
+            Using frmFind As New frmFindFile("*.exe")
+                frmFind.ShowDialog()
+                fileName = frmFind.LorvatroFind1.FileName
+            End Using
 
             ' Files that do not exist, including a cancelled pick, are not added.
             If File.Exists(fileName) = False Then
