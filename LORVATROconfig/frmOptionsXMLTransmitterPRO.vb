@@ -16,6 +16,7 @@ Public Class frmOptionsXMLTransmitterPRO
                 SaveConfig()
             Catch
                 Dim msgWarning As New LORVATRO.UI.msgboxLORVATRO(LORVATRO.UI.msgboxLORVATRO.dlg.warning, "Saving was not successfull!" + vbNewLine + Err.Description, ApplicationName, , )
+                msgWarning.ShowDialog()
             End Try
         End If
         ' The form closes whether the answer was No or saving failed.
