@@ -453,8 +453,8 @@ Partial Public Class frmMain
 
         proxyPass = LORVATRO.config.options.returnValue("savetxtproxyPass", Var.SharedVariables.WorkingDirectory)
         firehost = LORVATRO.config.options.returnValue("savetxtfireHost", Var.SharedVariables.WorkingDirectory)
-        ' Only a lowercase "https" prefix passes the certificate file. Otherwise Nothing is sent.
-        If txtURL.Text.StartsWith("https") Then
+        ' An "https" prefix in any case passes the certificate file. Otherwise Nothing is sent.
+        If txtURL.Text.StartsWith("https", StringComparison.OrdinalIgnoreCase) Then
             certificateFile = txtCertificate.FileName
         End If
 

@@ -31,7 +31,7 @@ Partial Public Class frmMain
         else
             Me.Cursor = Cursors.WaitCursor
             dim sTarget as string
-            if (not txtURL.Text.StartsWith("http://") and not txtURL.Text.StartsWith("https://")) then
+            if (not txtURL.Text.StartsWith("http://", StringComparison.OrdinalIgnoreCase) and not txtURL.Text.StartsWith("https://", StringComparison.OrdinalIgnoreCase)) then
             sTarget = "http://" & txtURL.Text
             else
                 sTarget = txtURL.Text

@@ -550,7 +550,7 @@ Partial Public Class frmMain
 
     Private Function RepairURI(ByVal URI As String) As String
         If URI.StartsWith("htp://") Then URI = URI.Replace("htp://", "")
-        If Not URI.StartsWith("http://") And Not URI.StartsWith("https://") Then
+        If Not URI.StartsWith("http://", StringComparison.OrdinalIgnoreCase) And Not URI.StartsWith("https://", StringComparison.OrdinalIgnoreCase) Then
             Return "http://" & URI
         Else
             Return URI

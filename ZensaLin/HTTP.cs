@@ -41,7 +41,7 @@ namespace ZensaLin
             string UrlAdress = Url;
             TimeOut = TimeOut * 1000; //TimeOut to Seconds
 
-            if (UrlAdress.StartsWith("http://") || UrlAdress.StartsWith("https://"))
+            if (UrlAdress.StartsWith("http://", StringComparison.OrdinalIgnoreCase) || UrlAdress.StartsWith("https://", StringComparison.OrdinalIgnoreCase))
             {
 
             }
@@ -402,7 +402,7 @@ namespace ZensaLin
             //TimeOut as seconds
             TimeOut = TimeOut * 1000;
 
-            if (UrlAdress.StartsWith("http://") || UrlAdress.StartsWith("https://"))
+            if (UrlAdress.StartsWith("http://", StringComparison.OrdinalIgnoreCase) || UrlAdress.StartsWith("https://", StringComparison.OrdinalIgnoreCase))
             {
 
             }
