@@ -421,7 +421,7 @@ Partial Public Class frmMain
                 Else
 
                     uri = New System.Uri(txtURL.Text)
-                    txtURL.Text = tmp1.Replace(uri.Host, uri.Host & ":" & numPort.Text)
+                    txtURL.Text = Replace(tmp1, uri.Host, uri.Host & ":" & numPort.Text, 1, 1, CompareMethod.Text)
                 End If
             Catch ex As Exception
                 Me.AddInfoText(Err.Description, Now, Now, "Alert")
@@ -453,7 +453,7 @@ Partial Public Class frmMain
 
         ' The editor path comes from the options under WorkingDirectory, not from LocalSetting.
         _editor = LORVATRO.config.options.returnValue("saveTxtXMLeditor", Var.SharedVariables.WorkingDirectory)
-        System.Diagnostics.Process.Start(_editor, fileName)
+        System.Diagnostics.Process.Start(_editor, """" & fileName & """")
     End Sub
 
     Private Function CheckXMLSource(ByVal fileName As String) As String
