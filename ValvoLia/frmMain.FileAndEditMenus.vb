@@ -47,6 +47,7 @@ Partial Public Class frmMain
                     TagStruct = DirectCast(Me.tabControlReceived.SelectedTab.Tag, TagControlClass)
                     FileName = TagStruct.FileName
                 Catch
+                    TagStruct = New TagControlClass
                     FileName = "CLEAR"
                 End Try
 
@@ -328,6 +329,7 @@ nextTest:
                     TagStruct = DirectCast(Me.tabControlReceived.SelectedTab.Tag, TagControlClass)
                     FileName = TagStruct.FileName
                 Catch
+                    TagStruct = New TagControlClass
                     FileName = "CLEAR"
                 End Try
 

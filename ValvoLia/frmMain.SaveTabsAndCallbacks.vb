@@ -39,6 +39,7 @@ Partial Public Class frmMain
                             myTag = CType(tabControlReceived.TabPages(i).Tag, TagControlClass)
                             fName = myTag.FileName
                         Catch
+                            myTag = New TagControlClass
                             fName = "CLEAR"
                         End Try
                         ' The tab is selected first because saveResponse is called without naming
