@@ -470,7 +470,7 @@ Partial Public Class frmMain
         Dim SaveFileDialog1 As New SaveFileDialog()
         SaveFileDialog1.AddExtension = True
         Dim filter As String = "zip files (*.zip)|*.zip|XML files (*.xml)|*.xml|All files (*.*)|*.*"
-        SaveFileDialog1.DefaultExt = "*.zip"
+        SaveFileDialog1.DefaultExt = "zip"
         SaveFileDialog1.Filter = filter
         If Not fileName Is Nothing Then
             SaveFileDialog1.FileName = fileName
