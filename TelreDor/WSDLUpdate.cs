@@ -118,6 +118,7 @@ namespace TelreDor
                                                     // entry.
                                                     FullPath = ff.LorvatroFind1.FileName;
                                                 }
+                                                ff.Dispose();
                                             }
                                         }
                                     }
