@@ -966,12 +966,13 @@ jump:
 
         Dim DTDFile As String
         Dim test As MsgBoxResult
-        Dim testf As New frmFindFile("*.xsd")
-        testf.CaptionFile = "Please find a DTD (XSD) file"
-        test = testf.ShowDialog
-        If test = MsgBoxResult.Ok Then
-            DTDFile = testf.LorvatroFind1.FileName
-        End If
+        Using testf As New frmFindFile("*.xsd")
+            testf.CaptionFile = "Please find a DTD (XSD) file"
+            test = testf.ShowDialog
+            If test = MsgBoxResult.Ok Then
+                DTDFile = testf.LorvatroFind1.FileName
+            End If
+        End Using
 
         If Trim(FileName1) = "" Or Trim(DTDFile) = "" Then
 
@@ -999,6 +1000,9 @@ jump:
         Catch ex1 As Exception
 
             Me.resultMessage = CStr(ex1.Message & ":" & ex1.Source)
+        Finally
+            xvr.Close()
+            xtr.Close()
         End Try
 
         Dim nnew As New frmMessage
@@ -1065,6 +1069,8 @@ jump:
             resultmessage = resultmessage & vbCrLf
             resultmessage = resultmessage & "--------"
 
+        Finally
+            xtr.Close()
         End Try
         Return resultmessage
     End Function
@@ -1260,8 +1266,8 @@ jump:
             process.StartInfo = processStartInfo
             process.Start()
 
-            ' Waits at most 2 seconds; files the tool writes later are not picked up below.
-            process.WaitForExit(2000)
+            ' Waits until the tool exits, so the scan below sees all the files it has written.
+            process.WaitForExit()
 
             filelist = Directory.GetFiles(folder)
 
