@@ -190,7 +190,7 @@ salir:
     ''' </summary>
     Public Function Save() As String
         Dim dlg As New SaveFileDialog
-        dlg.DefaultExt = "*.xml"
+        dlg.DefaultExt = "xml"
         dlg.Filter = "XML files (*.xml)|*.xml;|All files (*.*)|*.*"
         Dim res As DialogResult = dlg.ShowDialog
         If res = Windows.Forms.DialogResult.OK Then
@@ -514,9 +514,10 @@ salir:
     End Property
 
     ''' <summary>
-    ''' MyBase.OnPaint is not called, so Paint handlers attached to this control are not raised.
+    ''' MyBase.OnPaint raises the Paint handlers attached to this control before the frame is drawn.
     ''' </summary>
     Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
+        MyBase.OnPaint(e)
         Call DrawElipse(rtx.BackColor, pRatio)
         ChangeColors()
     End Sub

@@ -218,8 +218,9 @@ Partial Public Class EPOrichtextBoxXML2
             ShowFind(Me.Name, rtx.Name, False)
         ElseIf Windows.Forms.Control.ModifierKeys = Keys.Control And e.KeyCode = Keys.Space Then
             ' Ctrl+Space replaces the whole text. When the clipboard holds no Unicode text,
-            ' Nothing is assigned, which empties the box.
-            rtx.Text = GetClipboardText()
+            ' the text is kept.
+            Dim clipText As String = GetClipboardText()
+            If clipText IsNot Nothing Then rtx.Text = clipText
         ElseIf Windows.Forms.Control.ModifierKeys = Keys.Control And e.KeyCode = Keys.F Then
             ShowFind(Me.Name, rtx.Name, False)
         ElseIf Windows.Forms.Control.ModifierKeys = Keys.Control And e.KeyCode = Keys.R Then
@@ -386,7 +387,7 @@ Partial Public Class EPOrichtextBoxXML2
 
     Public Function Save2() As String
         Dim mySaveFileDialog As New SaveFileDialog()
-        mySaveFileDialog.DefaultExt = "*.xml"
+        mySaveFileDialog.DefaultExt = "xml"
         mySaveFileDialog.Filter = "XML files (*.xml)|*.xml;|JSON files (*.json)|*.json;|" _
          + "All files (*.*)|*.*"
         Dim DialogResult As DialogResult
@@ -745,6 +746,8 @@ Partial Public Class EPOrichtextBoxXML2
         For Each substring As String In substrings
             ParseLine(substring)
         Next
+        rtx.Select(rtx.TextLength - 1, 1)
+        rtx.SelectedText = ""
     End Sub
     Public Sub rtxHighLightSyntax()
 
@@ -790,7 +793,7 @@ Partial Public Class EPOrichtextBoxXML2
 #Region "Zeichnen"
 
     Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
-        ' MyBase.OnPaint is not called, so Paint event subscribers are not invoked.
+        MyBase.OnPaint(e)
         DrawElipse(rtx.BackColor, CByte(pRatio), 0)
         ChangeColors()
     End Sub

@@ -254,7 +254,7 @@ Partial Public Class EPOrichtextBoxXML2
             sStrEditor = Var.SharedVariables.TxtEditor
             ' If the configured editor fails, the file is opened with its associated program.
             ' Err.Description then describes the second failure.
-            System.Diagnostics.Process.Start(sStrEditor, FileName1)
+            System.Diagnostics.Process.Start(sStrEditor, """" & FileName1 & """")
         Catch ex As Exception
             Try
                 System.Diagnostics.Process.Start(FileName1)
@@ -272,7 +272,7 @@ Partial Public Class EPOrichtextBoxXML2
         Dim sStrEditor As String = Nothing
         Try
             sStrEditor = Var.SharedVariables.TxtEditor
-            System.Diagnostics.Process.Start(sStrEditor, FileName2)
+            System.Diagnostics.Process.Start(sStrEditor, """" & FileName2 & """")
         Catch ex As Exception
             Try
                 System.Diagnostics.Process.Start(FileName2)
