@@ -112,7 +112,7 @@ Public Class LORVATROFind
         myWebBrowse.CheckPathExists = True
         myWebBrowse.AddExtension = True
 
-        myWebBrowse.DefaultExt = pDefaultExt
+        myWebBrowse.DefaultExt = pDefaultExt.TrimStart("*"c, "."c)
         ' With the default "*.xsd", this gives "files (*.xsd)|*.xsd|All files (*.*)|*.*". A
         ' DefaultExt containing "|" would break the pattern pairs that the Filter property
         ' requires.
@@ -192,10 +192,13 @@ Public Class LORVATROFind
         End Get
         Set(ByVal value As String)
             pFileNAme = value
-            txtFind.Text = pFileNAme
-            ' A new value raises myFileNameChanged twice, once from TextChanged and once here.
-            ' Both times sender and e are Nothing, so handlers must not rely on them.
-            RaiseEvent myFileNameChanged(Nothing, Nothing)
+            ' A new value raises myFileNameChanged once, from TextChanged; an unchanged value raises
+            ' it here. sender and e are Nothing, so handlers must not rely on them.
+            If txtFind.Text = pFileNAme Then
+                RaiseEvent myFileNameChanged(Nothing, Nothing)
+            Else
+                txtFind.Text = pFileNAme
+            End If
         End Set
     End Property
     ''' <summary>
