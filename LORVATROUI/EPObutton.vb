@@ -196,6 +196,7 @@ Public Class EPObutton
         End If
     End Sub
     Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
+        MyBase.OnPaint(e)
 
         ' The dark shape is drawn first at full size. The fill colour then goes on top, inset by 1
         ' pixel, which leaves a 1-pixel dark rim. Reversing the two calls would hide the fill.

@@ -27,7 +27,7 @@ Public Class EPOtextbox
 
 
     ''' <summary>
-    ''' Raised from OnTextChanged in place of the standard TextChanged event; handlers always
+    ''' Raised from OnTextChanged before the standard TextChanged event; handlers always
     ''' receive Nothing as sender.
     ''' </summary>
     Public Event OnTextChangedLORVATRO(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -48,8 +48,8 @@ Public Class EPOtextbox
         Set(ByVal Color As Color)
             pColor = Color
             TextBox.BackColor = pColor
-            ' OnPaint ignores its argument, so Nothing is accepted and the shape is redrawn at
-            ' once.
+            ' OnPaint skips the base call for Nothing, so Nothing is accepted and the shape is
+            ' redrawn at once.
             OnPaint(Nothing)
             Dim unaColor As System.Drawing.Color
         End Set
@@ -194,10 +194,11 @@ Public Class EPOtextbox
     End Property
 
     ''' <summary>
-    ''' MyBase.OnPaint is not called, so Paint handlers attached to this control never run. It
-    ''' always draws pColor, whatever pActive is.
+    ''' MyBase.OnPaint runs Paint handlers, except when e is Nothing. It always draws pColor,
+    ''' whatever pActive is.
     ''' </summary>
     Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
+        If e IsNot Nothing Then MyBase.OnPaint(e)
         DrawElipse(pColor, CType(pRatio, Byte), 0)
     End Sub
 
@@ -210,12 +211,13 @@ Public Class EPOtextbox
     End Sub
 
     ''' <summary>
-    ''' MyBase.OnTextChanged is not called, so only OnTextChangedLORVATRO is raised. The two-way
+    ''' OnTextChangedLORVATRO is raised, then TextChanged through MyBase.OnTextChanged. The two-way
     ''' mirror stops once both texts are equal.
     ''' </summary>
     Protected Overrides Sub OnTextChanged(ByVal e As System.EventArgs)
         TextBox.Text = Me.Text
         RaiseEvent OnTextChangedLORVATRO(Nothing, e)
+        MyBase.OnTextChanged(e)
     End Sub
 
     Public Property RectangleTextBox() As Boolean

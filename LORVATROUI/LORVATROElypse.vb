@@ -164,6 +164,7 @@ Public Class LORVATROElypse
         End Set
     End Property
     Protected Overrides Sub OnPaint(e As System.Windows.Forms.PaintEventArgs)
+        MyBase.OnPaint(e)
         ' The second pass is inset by one pixel on each side and painted over the first. The first
         ' pass must come first, or the inset pass would be covered.
         If pUseRectangle Then DrawElipse(pColor2, pRatio)

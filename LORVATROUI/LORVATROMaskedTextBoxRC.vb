@@ -37,7 +37,7 @@ Partial Public Class LORVATROMaskedTextBoxRC
         Set(ByVal value As Color)
             pColor = value
             TextBox.BackColor = pColor
-            ' Repaints at once. OnPaint ignores its argument, so passing Nothing is accepted.
+            ' Repaints at once. OnPaint skips the base call for Nothing, so Nothing is accepted.
             OnPaint(Nothing)
         End Set
         Get
@@ -99,9 +99,10 @@ Partial Public Class LORVATROMaskedTextBoxRC
 
 
     ''' <summary>
-    ''' The base OnPaint is not called, so the Paint event is not raised.
+    ''' The base OnPaint raises the Paint event, except when e is Nothing.
     ''' </summary>
     Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
+        If e IsNot Nothing Then MyBase.OnPaint(e)
         Me.DrawElipse(pColor, pRatio)
 
     End Sub
@@ -146,12 +147,13 @@ Partial Public Class LORVATROMaskedTextBoxRC
 
     ''' <summary>
     ''' Control Text is copied into the inner box. The custom event is raised with Nothing as
-    ''' sender, and TextChanged is not raised because the base method is not called.
+    ''' sender, and then TextChanged is raised through the base method.
     ''' </summary>
     Protected Overrides Sub OnTextChanged(ByVal e As System.EventArgs)
         TextBox.Text = Me.Text
 
         RaiseEvent OnTextChangedLORVATRO(Nothing, e)
+        MyBase.OnTextChanged(e)
 
 
     End Sub

@@ -84,6 +84,7 @@ Public Class LORVATROMaskedTextBoxTel
     End Property
 
     Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
+        If e IsNot Nothing Then MyBase.OnPaint(e)
         ' pRatio is passed as a Byte parameter, so Ratio has to stay between 0 and 255.
         DrawElipse(pColor, pRatio, 0)
     End Sub
@@ -129,6 +130,7 @@ Public Class LORVATROMaskedTextBoxTel
         TextBox.Text = Me.Text
         ' Handlers receive Nothing as sender.
         RaiseEvent OnTextChangedLORVATRO(Nothing, e)
+        MyBase.OnTextChanged(e)
     End Sub
 
     Private Sub EPOtextbox_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load

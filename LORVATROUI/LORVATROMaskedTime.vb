@@ -34,8 +34,8 @@ Public Class LORVATROMaskedTime
         Set(ByVal Value As Color)
             pColor = Value
             TextBox.BackColor = pColor
-            ' OnPaint ignores its argument, so passing Nothing repaints at once with the new
-            ' colour.
+            ' OnPaint skips the base call for Nothing, so passing Nothing repaints at once with
+            ' the new colour.
             Me.OnPaint(Nothing)
         End Set
     End Property
@@ -91,6 +91,7 @@ Public Class LORVATROMaskedTime
     End Property
 
     Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
+        If e IsNot Nothing Then MyBase.OnPaint(e)
         ' pRatio is passed to a Byte parameter, so Ratio must stay within 0 to 255 or painting
         ' throws an overflow.
         Call DrawElipse(pColor, pRatio, 0)

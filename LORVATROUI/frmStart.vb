@@ -13,6 +13,7 @@ Public Class frmStart
     End Sub
 
     Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
+        MyBase.OnPaint(e)
         DrawCustomShape(30, 0, Me.Width - 31, 30, backColorControls)
     End Sub
 

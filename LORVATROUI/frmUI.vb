@@ -25,9 +25,10 @@ Public Class frmUI
     End Sub
 
     ''' <summary>
-    ''' MyBase.OnPaint is not called, so Paint event handlers on this form do not run.
+    ''' MyBase.OnPaint runs the Paint event handlers on this form before the frame is drawn.
     ''' </summary>
     Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
+        MyBase.OnPaint(e)
         ' Order matters. The darker fill goes first at full size, then the main color inset by 1
         ' px, which leaves a 1 px darker outline.
         DrawElipse(e, myColor2, pRatio, 0, 0)
