@@ -212,6 +212,8 @@ Public Class StartAndSendTests
             WaitFor(Function() rec.TabPages.Count > tabs)
             Assert.Equal("GET", srv.Requests(0).Method)
             Assert.Contains("<method>GET</method>", Editor(rec.SelectedTab).Text)
+            Click(f, "btnSaveResponse_Click_1")   ' the answer has no file yet: Save gives it one
+            Assert.Contains("<method>GET</method>", File.ReadAllText(CType(rec.SelectedTab.Tag, LORVATRO.UI.TagControlClass).FileName))
 
             CType(M(f, "comMethod"), ComboBox).SelectedIndex = 2 ' OPTIONS
             Click(f, "GETToolStripMenuItem_Click")
@@ -238,6 +240,20 @@ Public Class StartAndSendTests
             WaitFor(Function() rec.TabPages.Count > tabs + 4, 8000)
             Assert.True((Now - started).TotalSeconds < 3.5)
             Assert.DoesNotContain("<ok>", Editor(rec.SelectedTab).Text)
+
+            ' The JSON request replaces a request parameter that follows another one.
+            CType(M(f, "numTimeout"), Control).Text = "10"
+            NewRequestTab(f, "{""a"":1}")
+            txtURL.Text = srv.Url & "jsonp?x=1&request=old"
+            Run(f, "txtURL_KeyDown", txtURL, New KeyEventArgs(Keys.Enter))
+            WaitFor(Function() rec.TabPages.Count > tabs + 5)
+            Assert.StartsWith("?x=1&request=", srv.Requests(5).Query)
+            Assert.EndsWith("&callback=callback", srv.Requests(5).Query)
+
+            txtURL.Text = srv.Url.Replace("http://", "HTTP://") & "upper"   ' a scheme typed in capitals
+            Click(f, "btnGEt_Click")
+            WaitFor(Function() rec.TabPages.Count > tabs + 6)
+            Assert.Equal("GET", srv.Requests(6).Method)
             f.Close()
         End Using
     End Sub
