@@ -136,8 +136,12 @@ Public Class LORVATROElypse
             Dim a7 As New Rectangle(eSize / 2 + depress, areaDown + eSize / 2 - depress, areaExit - (2 * depress), eSize / 2)
             ' Draws the rectangle bottom.
             g.FillRectangle(brushBottom, a7)
+            Lbrush.Dispose()
+            brushUp.Dispose()
+            brushBottom.Dispose()
 
         End If
+        g.Dispose()
 
     End Sub
     Public Property ColorBack() As Color
@@ -160,6 +164,7 @@ Public Class LORVATROElypse
         End Set
     End Property
     Protected Overrides Sub OnPaint(e As System.Windows.Forms.PaintEventArgs)
+        MyBase.OnPaint(e)
         ' The second pass is inset by one pixel on each side and painted over the first. The first
         ' pass must come first, or the inset pass would be covered.
         If pUseRectangle Then DrawElipse(pColor2, pRatio)

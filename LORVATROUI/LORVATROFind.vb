@@ -30,6 +30,7 @@ Public Class LORVATROFind
 
     End Sub
     Protected Overrides Sub OnPaint(e As System.Windows.Forms.PaintEventArgs)
+        MyBase.OnPaint(e)
         DrawElipse(Color.White, pRatio)
     End Sub
     Public Property DefaultExt As String
@@ -89,6 +90,11 @@ Public Class LORVATROFind
         ' Draws the rectangle bottom.
         g.FillRectangle(fillb, a7)
 
+        g.Dispose()
+        fillb.Dispose()
+        whiteFront.Dispose()
+        blackFront.Dispose()
+
     End Sub
     Public Property Ratio() As Integer
         Get
@@ -102,11 +108,11 @@ Public Class LORVATROFind
     Private Sub SaveFileDialog()
         Dim myWebBrowse As New SaveFileDialog
 
-        myWebBrowse.CheckFileExists = True
+        myWebBrowse.CheckFileExists = False
         myWebBrowse.CheckPathExists = True
         myWebBrowse.AddExtension = True
 
-        myWebBrowse.DefaultExt = pDefaultExt
+        myWebBrowse.DefaultExt = pDefaultExt.TrimStart("*"c, "."c)
         ' With the default "*.xsd", this gives "files (*.xsd)|*.xsd|All files (*.*)|*.*". A
         ' DefaultExt containing "|" would break the pattern pairs that the Filter property
         ' requires.
@@ -186,10 +192,13 @@ Public Class LORVATROFind
         End Get
         Set(ByVal value As String)
             pFileNAme = value
-            txtFind.Text = pFileNAme
-            ' A new value raises myFileNameChanged twice, once from TextChanged and once here.
-            ' Both times sender and e are Nothing, so handlers must not rely on them.
-            RaiseEvent myFileNameChanged(Nothing, Nothing)
+            ' A new value raises myFileNameChanged once, from TextChanged; an unchanged value raises
+            ' it here. sender and e are Nothing, so handlers must not rely on them.
+            If txtFind.Text = pFileNAme Then
+                RaiseEvent myFileNameChanged(Nothing, Nothing)
+            Else
+                txtFind.Text = pFileNAme
+            End If
         End Set
     End Property
     ''' <summary>

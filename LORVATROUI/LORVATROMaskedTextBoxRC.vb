@@ -37,7 +37,7 @@ Partial Public Class LORVATROMaskedTextBoxRC
         Set(ByVal value As Color)
             pColor = value
             TextBox.BackColor = pColor
-            ' Repaints at once. OnPaint ignores its argument, so passing Nothing is accepted.
+            ' Repaints at once. OnPaint skips the base call for Nothing, so Nothing is accepted.
             OnPaint(Nothing)
         End Set
         Get
@@ -84,6 +84,8 @@ Partial Public Class LORVATROMaskedTextBoxRC
         g.FillRectangle(brush, rel3)
 
         TextBox.BackColor = myColor
+        g.Dispose()
+        brush.Dispose()
     End Sub
 
     Property Ratio() As Integer
@@ -97,14 +99,15 @@ Partial Public Class LORVATROMaskedTextBoxRC
 
 
     ''' <summary>
-    ''' The base OnPaint is not called, so the Paint event is not raised.
+    ''' The base OnPaint raises the Paint event, except when e is Nothing.
     ''' </summary>
     Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
+        If e IsNot Nothing Then MyBase.OnPaint(e)
         Me.DrawElipse(pColor, pRatio)
 
     End Sub
 
-    Private Sub TextBox_Enter(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TextBox_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox.Enter
         Me.Active = True
     End Sub
 
@@ -125,16 +128,17 @@ Partial Public Class LORVATROMaskedTextBoxRC
         End Get
     End Property
 
-    Private Sub TextBox_Leave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TextBox_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox.Leave
         Me.UnActive()
     End Sub
 
     ''' <summary>
-    ''' Repaints with the unactive colour but leaves pColor unchanged.
+    ''' Repaints with the unactive colour and stores it in pColor, so later repaints use it.
     ''' </summary>
     Private Sub UnActive()
         If Not Me.DesignMode Then
             pActive = False
+            pColor = EPOcolors.background(enm.unactive)
             TextBox.BackColor = EPOcolors.background(enm.unactive)
             DrawElipse(EPOcolors.background(enm.unactive), pRatio)
         End If
@@ -143,12 +147,13 @@ Partial Public Class LORVATROMaskedTextBoxRC
 
     ''' <summary>
     ''' Control Text is copied into the inner box. The custom event is raised with Nothing as
-    ''' sender, and TextChanged is not raised because the base method is not called.
+    ''' sender, and then TextChanged is raised through the base method.
     ''' </summary>
     Protected Overrides Sub OnTextChanged(ByVal e As System.EventArgs)
         TextBox.Text = Me.Text
 
         RaiseEvent OnTextChangedLORVATRO(Nothing, e)
+        MyBase.OnTextChanged(e)
 
 
     End Sub

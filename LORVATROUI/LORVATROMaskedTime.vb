@@ -34,8 +34,8 @@ Public Class LORVATROMaskedTime
         Set(ByVal Value As Color)
             pColor = Value
             TextBox.BackColor = pColor
-            ' OnPaint ignores its argument, so passing Nothing repaints at once with the new
-            ' colour.
+            ' OnPaint skips the base call for Nothing, so passing Nothing repaints at once with
+            ' the new colour.
             Me.OnPaint(Nothing)
         End Set
     End Property
@@ -77,6 +77,8 @@ Public Class LORVATROMaskedTime
         graphicObj.FillRectangle(myBrush, rectangulo7)
         ' Matches the inner box to the fill so it blends into the background.
         TextBox.BackColor = myColor
+        graphicObj.Dispose()
+        myBrush.Dispose()
     End Sub
 
     Public Property Ratio() As Integer
@@ -89,12 +91,13 @@ Public Class LORVATROMaskedTime
     End Property
 
     Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
+        If e IsNot Nothing Then MyBase.OnPaint(e)
         ' pRatio is passed to a Byte parameter, so Ratio must stay within 0 to 255 or painting
         ' throws an overflow.
         Call DrawElipse(pColor, pRatio, 0)
     End Sub
 
-    Private Sub TextBox_Enter(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TextBox_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox.Enter
         Me.Active = True
     End Sub
     Public Property Active() As Boolean
@@ -115,13 +118,14 @@ Public Class LORVATROMaskedTime
         End Set
     End Property
 
-    Private Sub TextBox_Leave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TextBox_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox.Leave
         Call UnActive()
     End Sub
 
     Private Sub UnActive()
         If Not Me.DesignMode Then
             pActive = False
+            pColor = EPOcolors.background(EPOcolors.enm.unactive)
             Me.TextBox.BackColor = EPOcolors.background(EPOcolors.enm.unactive)
             Call DrawElipse(EPOcolors.background(EPOcolors.enm.unactive), pRatio, 0)
         End If
@@ -131,6 +135,7 @@ Public Class LORVATROMaskedTime
         TextBox.Text = Me.Text
         ' Handlers receive Nothing as the sender.
         RaiseEvent OnTextChangedLORVATRO(Nothing, e)
+        MyBase.OnTextChanged(e)
     End Sub
 
     Private Sub EPOtextbox_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load

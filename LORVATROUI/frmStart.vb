@@ -13,6 +13,7 @@ Public Class frmStart
     End Sub
 
     Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
+        MyBase.OnPaint(e)
         DrawCustomShape(30, 0, Me.Width - 31, 30, backColorControls)
     End Sub
 
@@ -40,6 +41,8 @@ Public Class frmStart
         g.FillPie(myBrush, x2 - (y2 - y1), y1 - 1 - (y2 - y1), (y2 - y1) * 2, (y2 - y1) * 2 + 1, 0, 90)
         g.FillRectangle(myBrush, x1, y1, x2 - x1, y2 - y1)
         g.FillPie(myBrush, x1 - (y2 - y1), y1 - 1 - (y2 - y1), (y2 - y1) * 2, (y2 - y1) * 2 + 1, 90, 90)
+        myBrush.Dispose()
+        g.Dispose()
 
     End Sub
 
