@@ -57,7 +57,7 @@ Public Class ProtocolThread
         ' after the window closes.
         System.Threading.Thread.CurrentThread.IsBackground = True
         Dim sMethod As String
-        Dim IsBinary As Boolean
+        Dim success As Boolean
         Dim c As New HTTP
         ' The method name is the enum name without its first letter, so ePOST gives "POST".
         sMethod = Me.pMethod.ToString.Substring(1)
@@ -75,22 +75,22 @@ Public Class ProtocolThread
         pProxyPass = LORVATRO.config.options.returnValue("savetxtproxyPass", Var.SharedVariables.WorkingDirectory)
         Dim pProxyHost As String
         pProxyHost = LORVATRO.config.options.returnValue("savetxtfireHost", Var.SharedVariables.WorkingDirectory)
-        Dim strHeader As String = "", nLenHeader As Integer = 0
+        Dim httpText As String = "", httpCode As Integer = 0
         ' PUT uploads the file at pFileName. Every other method sends pData as the body. Only
-        ' SendData fills strHeader, so after a PUT the callback gets "".
+        ' SendData fills httpText, so after a PUT the callback gets "".
         If pMethod <> eMethod.ePUT Then
-            str = c.SendData(pUrl, pUserName, pPassword, pTimeOut, aLORVATRO_R, sMethod, pLORVATRO_H, pData, IsBinary, pCertificateFile, pIsText, bUseFireWall, pProxyHost, pProxyUser, pProxyPass, strHeader, nLenHeader)
+            str = c.SendData(pUrl, pUserName, pPassword, pTimeOut, aLORVATRO_R, sMethod, pLORVATRO_H, pData, success, pCertificateFile, pIsText, bUseFireWall, pProxyHost, pProxyUser, pProxyPass, httpText, httpCode)
             If (str IsNot Nothing) Then siz = str.Length
         Else
 
-            str = c.SendFile(pUrl, pUserName, pPassword, pTimeOut, aLORVATRO_R, sMethod, pLORVATRO_H, pFileName, IsBinary, pCertificateFile, bUseFireWall, pProxyHost, pProxyUser, pProxyPass)
+            str = c.SendFile(pUrl, pUserName, pPassword, pTimeOut, aLORVATRO_R, sMethod, pLORVATRO_H, pFileName, success, pCertificateFile, bUseFireWall, pProxyHost, pProxyUser, pProxyPass)
             If (str IsNot Nothing) Then siz = str.Length
         End If
 
 
         ' BeginInvoke does not wait for the callback. The argument order must match
         ' CallBackProtocol. The thread name tells the window which request finished.
-        m_sender.BeginInvoke(CallBackMethod, str, siz, pCharSet, aLORVATRO_R, Nothing, Threading.Thread.CurrentThread.Name, pStartDate, pCreateNEw, strHeader)
+        m_sender.BeginInvoke(CallBackMethod, str, siz, pCharSet, aLORVATRO_R, Nothing, Threading.Thread.CurrentThread.Name, pStartDate, pCreateNEw, httpText)
     End Sub
 
     Public Sub BeginProcessingGET()
@@ -135,7 +135,7 @@ Public Class ProtocolThread
         Dim Request As System.Net.WebRequest = Nothing
         System.Threading.Thread.CurrentThread.IsBackground = True
         Dim sMethod As String
-        Dim IsBinary As Boolean
+        Dim success As Boolean
         Dim c As New HTTP
         sMethod = Me.pMethod.ToString.Substring(1)
         Dim pProxyUser As String
@@ -150,8 +150,8 @@ Public Class ProtocolThread
         pProxyPass = LORVATRO.config.options.returnValue("savetxtproxyPass", Var.SharedVariables.WorkingDirectory)
         Dim pProxyHost As String
         pProxyHost = LORVATRO.config.options.returnValue("savetxtfireHost", Var.SharedVariables.WorkingDirectory)
-        Dim strHeader As String, nLenHeader As Integer
-        str = c.SendData(pUrl, pUserName, pPassword, pTimeOut, aLORVATRO_R, sMethod, pLORVATRO_H, pData, IsBinary, pCertificateFile, pIsText, bUseFireWall, pProxyHost, pProxyUser, pProxyPass, strHeader, nLenHeader)
+        Dim httpText As String, httpCode As Integer
+        str = c.SendData(pUrl, pUserName, pPassword, pTimeOut, aLORVATRO_R, sMethod, pLORVATRO_H, pData, success, pCertificateFile, pIsText, bUseFireWall, pProxyHost, pProxyUser, pProxyPass, httpText, httpCode)
         siz = str.Length
 
         m_sender.BeginInvoke(CallBackMethod, str, siz, pCharSet, aLORVATRO_R, Nothing, Threading.Thread.CurrentThread.Name, pStartDate, pCreateNEw)

@@ -12,7 +12,7 @@ Public Class frmCharset
             Me.pC = value
         End Set
     End Property
-    Private Sub EpObutton1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnOK.myClick
+    Private Sub btnOK_myClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnOK.myClick
         Me.Close()
     End Sub
     Private Sub comCharset_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)

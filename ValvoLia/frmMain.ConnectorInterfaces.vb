@@ -116,7 +116,7 @@ Partial Public Class frmMain
         Dim errString As String
         Dim content As String
 
-        Dim rtxtSend As TagControlClass = New TagControlClass
+        Dim tccSend As TagControlClass = New TagControlClass
         Dim sendCurrentFileName As String
         Dim savePostXML As Boolean = False
 
@@ -125,7 +125,7 @@ Partial Public Class frmMain
         Try  'get original XML
 
             Try
-                rtxtSend = tabControlSend.SelectedTab.Tag
+                tccSend = tabControlSend.SelectedTab.Tag
             Catch ex As Exception
                 errString = ""
                 MessageBox.Show("Please open LORVATRO Connector IF xml file in the request.", msgboxLORVATRO.dlg.Ok)
@@ -133,13 +133,13 @@ Partial Public Class frmMain
 
             ' CType of a Nothing tag gives Nothing, which is handled just below. A tag of any
             ' other type throws and ends in the outer catch.
-            rtxtSend = CType(tabControlSend.SelectedTab.Tag, TagControlClass)
-            If rtxtSend Is Nothing Then
+            tccSend = CType(tabControlSend.SelectedTab.Tag, TagControlClass)
+            If tccSend Is Nothing Then
                 errString = ""
                 MessageBox.Show("Please open LORVATRO Connector IF xml file in the request.", msgboxLORVATRO.dlg.Ok)
                 Return
             End If
-            sendCurrentFileName = rtxtSend.FileName
+            sendCurrentFileName = tccSend.FileName
             ' Content is read from the file on disk, not from the editor, after SaveRequestAll is
             ' called.
             If sendCurrentFileName IsNot Nothing Then
@@ -169,7 +169,7 @@ Partial Public Class frmMain
         CreateWSDLfromEXC()
     End Sub
 
-    Private Sub ToolStripMenuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItemXSD.Click
+    Private Sub ToolStripMenuItemXSD_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItemXSD.Click
         CreateWsdl()
     End Sub
 
@@ -427,7 +427,7 @@ Partial Public Class frmMain
         Dim certificateFile As String
 
         Dim result1 As String
-        Dim HttpOpt As Boolean
+        Dim bUseFireWall As Boolean
         Dim proxyUser As String
         Dim proxyPass As String
         Dim firehost As String
@@ -446,9 +446,9 @@ Partial Public Class frmMain
         Try
             ' Convert.ToBoolean throws on an empty or non-boolean setting, and that case is
             ' treated as no firewall.
-            HttpOpt = Convert.ToBoolean(LORVATRO.config.options.returnValue("saveChboxUseFireWall", Var.SharedVariables.WorkingDirectory))
+            bUseFireWall = Convert.ToBoolean(LORVATRO.config.options.returnValue("saveChboxUseFireWall", Var.SharedVariables.WorkingDirectory))
         Catch
-            HttpOpt = False
+            bUseFireWall = False
         End Try
 
         proxyPass = LORVATRO.config.options.returnValue("savetxtproxyPass", Var.SharedVariables.WorkingDirectory)
@@ -458,7 +458,7 @@ Partial Public Class frmMain
             certificateFile = txtCertificate.FileName
         End If
 
-        result = httpClient.GetData(txtURL.Text, txtUsername.Text, txtPassword.Text, CInt(numTimeout.Text), aLORVATRO_R, imethod, aLORVATRO_H, TimeoutSpecified, certificateFile, HttpOpt, firehost, proxyUser, proxyPass)
+        result = httpClient.GetData(txtURL.Text, txtUsername.Text, txtPassword.Text, CInt(numTimeout.Text), aLORVATRO_R, imethod, aLORVATRO_H, TimeoutSpecified, certificateFile, bUseFireWall, firehost, proxyUser, proxyPass)
 
         iCountResponse = result.Length
         result1 = CreateEPOFMIFWSDLNew(result, True, False)

@@ -152,12 +152,12 @@ Partial Public Class frmMain
 #End Region
 
 #Region "Toolstrip Menu Events"
-    Private Overloads Sub ToolStripMenuItem15_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItemCreateWSDL.Click        'Create WSDL
+    Private Overloads Sub ToolStripMenuItemCreateWSDL_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItemCreateWSDL.Click        'Create WSDL
         CreateWsdl()
     End Sub
 
 
-    Private Sub ToolStripMenuItem17_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuGet.Click        'Get
+    Private Sub ToolStripMenuGet_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuGet.Click        'Get
         Try
             Me.Cursor = Cursors.WaitCursor
             pLastUri = txtURL.Text
@@ -286,11 +286,11 @@ Partial Public Class frmMain
         End Try
     End Sub
 
-    Private Sub ToolStripMenuItem19_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItemWSDLImport.Click        'CreateWSDL from existing file
+    Private Sub ToolStripMenuItemWSDLImport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItemWSDLImport.Click        'CreateWSDL from existing file
         ImportWSDLfile("", True)
     End Sub
 
-    Private Sub ToolStripMenuItem20_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItemResponse.Click        'Create WSDL From Response
+    Private Sub ToolStripMenuItemResponse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItemResponse.Click        'Create WSDL From Response
         Try
             Dim sFileName As String = System.Guid.NewGuid.ToString
             ' WorkingDirectory is joined without a separator, so it must end with one. The file

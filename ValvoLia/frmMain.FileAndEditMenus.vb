@@ -28,8 +28,8 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub saveResponse(Optional ByVal SaveAs As Boolean = False)
         Dim CloseAfter As Boolean
-        Dim FileName As String, pictNameCache As String
-        Dim InstallFolder As String
+        Dim FileName As String, newFileName As String
+        Dim initialPath As String
         Dim DisplayName As String
         Try
             Try
@@ -55,14 +55,14 @@ Partial Public Class frmMain
                     'if save 
                     If UCase(FileName) = "CLEAR" Or FileName = "" Then
                         'NEW file. need a name of the file 
-                        pictNameCache = "Request_" & System.Guid.NewGuid.ToString
+                        newFileName = "Request_" & System.Guid.NewGuid.ToString
                         ' WorkingDirectory is joined without a separator, so it must end with one.
                         ' For example, "C:\Work\" and LogDirectory "Logs" give
                         ' "C:\Work\XML\Logs\Request_<guid>.xml".
-                        pictNameCache = "XML\" & Me.LogDirectory & "\" & pictNameCache & ".xml"
-                        pictNameCache = Var.SharedVariables.WorkingDirectory & pictNameCache
+                        newFileName = "XML\" & Me.LogDirectory & "\" & newFileName & ".xml"
+                        newFileName = Var.SharedVariables.WorkingDirectory & newFileName
                         Me.tabControlReceived.SelectedTab.Tag = TagStruct
-                        FileName = pictNameCache
+                        FileName = newFileName
 
 
                     End If
@@ -71,12 +71,12 @@ Partial Public Class frmMain
                     Try
                         ' A failed lookup is treated like an empty setting, so the last folder
                         ' picked in the dialog is used instead.
-                        InstallFolder = LORVATRO.config.options.returnValue("savetxtXMLLabel", Me.LocalSetting)
+                        initialPath = LORVATRO.config.options.returnValue("savetxtXMLLabel", Me.LocalSetting)
                     Catch
-                        InstallFolder = ""
+                        initialPath = ""
                     End Try
-                    If InstallFolder.Length = 0 Then
-                        InstallFolder = Me.OpenConfigurationFileDialogLastPath
+                    If initialPath.Length = 0 Then
+                        initialPath = Me.OpenConfigurationFileDialogLastPath
                     End If
 
                     'Detect the content 
@@ -94,7 +94,7 @@ Partial Public Class frmMain
                     If ctrl.eXMLType = enmContentType.wsdl Then SaveType = dlgType.wsdl
                     If ctrl.eXMLType = enmContentType.xsd Then SaveType = dlgType.xsd
 
-                    FileName = DLGsave(SaveType, InstallFolder, "")
+                    FileName = DLGsave(SaveType, initialPath, "")
 
                     ' When DLGsave returns Nothing, nothing is written and the remembered folder
                     ' stays unchanged.
@@ -315,7 +315,7 @@ nextTest:
     ''' </summary>
     Private Sub SaveResponseOnly()
         Dim CloseAfter As Boolean
-        Dim FileName As String, pictNameCache As String
+        Dim FileName As String, newFileName As String
         Dim DisplayName As String
         Try
             Try
@@ -338,19 +338,19 @@ nextTest:
                 If FileName = "" Then FileName = "CLEAR"
                 If UCase(FileName) = "CLEAR" Then
                     'NEW file. need a name of the file 
-                    pictNameCache = "Response_" & System.Guid.NewGuid.ToString
-                    pictNameCache = "XML\" & Me.LogDirectory & "\" & pictNameCache & ".xml"
-                    pictNameCache = Var.SharedVariables.WorkingDirectory & pictNameCache
+                    newFileName = "Response_" & System.Guid.NewGuid.ToString
+                    newFileName = "XML\" & Me.LogDirectory & "\" & newFileName & ".xml"
+                    newFileName = Var.SharedVariables.WorkingDirectory & newFileName
 
                     ' The generated path is stored in the Tag before the write, so later saves
                     ' reuse this file instead of making a new GUID name each time. The path stays
                     ' in the Tag even if the write fails.
-                    TagStruct.FileName = pictNameCache
+                    TagStruct.FileName = newFileName
                     TagStruct.DisplayName = Me.tabControlReceived.SelectedTab.Name
                     Me.tabControlReceived.SelectedTab.Tag = TagStruct
 
 
-                    FileName = pictNameCache
+                    FileName = newFileName
                 End If
 
                 Try

@@ -540,9 +540,9 @@ Partial Public Class frmMain
         TagText = DirectCast(tabControlSend.TabPages(1).Tag, TagControlClass)
 
         Dim FileName As String = TagText.FileName
-        Dim ErrorResponse As Boolean
-        Dim RespTime As Integer
-        Dim RespSize As String
+        Dim success As Boolean
+        Dim httpCode As Integer
+        Dim httpText As String
         Dim fs As IO.StreamReader = Nothing
 
         Dim IsTextFile As Boolean = Utils.FindFileTypeIsText(FileName)
@@ -572,7 +572,7 @@ Partial Public Class frmMain
 
         ' The response header list is cleared because SendData fills it for this call only.
         aLORVATRO_R.Clear()
-        Dim sResp As String = lorvatroHTTP.SendData(sURL, txtUsername.Text, txtPassword.Text, numTimeout.Text, aLORVATRO_R, comMethod.Text, aLORVATRO_H, sBody, ErrorResponse, Nothing, IsTextFile, xuseFireWall, fireHost, proxyUserName, proxyUserPass, RespSize, RespTime)
+        Dim sResp As String = lorvatroHTTP.SendData(sURL, txtUsername.Text, txtPassword.Text, numTimeout.Text, aLORVATRO_R, comMethod.Text, aLORVATRO_H, sBody, success, Nothing, IsTextFile, xuseFireWall, fireHost, proxyUserName, proxyUserPass, httpText, httpCode)
         MakeHeaders_R_Look()
 
         ' An OPTIONS answer carries its result mainly in headers such as Allow, so they are
@@ -587,7 +587,7 @@ Partial Public Class frmMain
         End If
 
 
-        CreateNewReceivedTab(sResp, RespSize, Nothing, aLORVATRO_R)
+        CreateNewReceivedTab(sResp, httpText, Nothing, aLORVATRO_R)
 
 
     End Sub
@@ -620,7 +620,7 @@ Partial Public Class frmMain
         Return que
     End Function
     Private Sub toolCreateWSDLfile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles toolCreateWSDLfile.Click
-        ToolStripMenuItem15_Click(Nothing, Nothing)
+        ToolStripMenuItemCreateWSDL_Click(Nothing, Nothing)
     End Sub
 
     Private Sub CheckForTheLatestVersionToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)

@@ -364,10 +364,10 @@ Partial Public Class frmMain
         Dim QueryString As String
         Dim base64String As String
         Dim JSONPcallback As String
-        Dim myQueryString As String
+        Dim JSONPrequest As String
         Dim UriSelf As New Uri(txtURL.Text)
-        myQueryString = options.returnValue("savetxtJSONPRequest", WorkingDirectory)
-        If myQueryString Is Nothing Or myQueryString.Length = 0 Then myQueryString = "request"
+        JSONPrequest = options.returnValue("savetxtJSONPRequest", WorkingDirectory)
+        If JSONPrequest Is Nothing Or JSONPrequest.Length = 0 Then JSONPrequest = "request"
         JSONPcallback = options.returnValue("savetxtJSONPCallback", WorkingDirectory)
         If JSONPcallback Is Nothing Or JSONPcallback.Length = 0 Then JSONPcallback = "callback"
 
@@ -406,15 +406,15 @@ Partial Public Class frmMain
                 ' in a query string.
                 base64String = WELRETRO.SHAREDFUNCTION.LoadBase64File(tccSend.FileName)
                 base64String = UrlEncode(base64String)
-                If QueryString.IndexOf(myQueryString) > -1 Then
-                    Dim i As Integer = QueryString.IndexOf(myQueryString)
+                If QueryString.IndexOf(JSONPrequest) > -1 Then
+                    Dim i As Integer = QueryString.IndexOf(JSONPrequest)
                     QueryString = QueryString.Substring(0, i)
-                    QueryString = QueryString & myQueryString & "=" & base64String & "&callback=" & JSONPcallback
+                    QueryString = QueryString & JSONPrequest & "=" & base64String & "&callback=" & JSONPcallback
                 Else
                     If QueryString.EndsWith("?") Then
-                        QueryString = QueryString & myQueryString & "=" & base64String
+                        QueryString = QueryString & JSONPrequest & "=" & base64String
                     Else
-                        QueryString = QueryString & "&" & myQueryString & "=" & base64String
+                        QueryString = QueryString & "&" & JSONPrequest & "=" & base64String
                     End If
                 End If
 

@@ -324,20 +324,20 @@ Partial Public Class frmMain
 
         Dim sTXT As String = ""
         Dim sFileName As String
-        Dim _XmlEditor As String
+        Dim initialPath As String
 
         Try
             'najde XLMEDitor nastaveny z prehladavana a ulozi ako pociatocny
-            _XmlEditor = LORVATRO.config.options.returnValue("savetxtXMLLabel", Me.LocalSetting)
+            initialPath = LORVATRO.config.options.returnValue("savetxtXMLLabel", Me.LocalSetting)
         Catch
-            _XmlEditor = ""
+            initialPath = ""
         End Try
 
         ' The option value wins. The session folder is used only when the option is missing or
         ' empty.
-        If _XmlEditor.Length = 0 Then _XmlEditor = Me.OpenConfigurationFileDialogLastPath
+        If initialPath.Length = 0 Then initialPath = Me.OpenConfigurationFileDialogLastPath
 
-        sFileName = Me.DLGopen(dlgType.xml, _XmlEditor)
+        sFileName = Me.DLGopen(dlgType.xml, initialPath)
 
         If Not sFileName Is Nothing Then
             ' Both Nothing and an empty string mean the dialog was cancelled.
@@ -512,7 +512,7 @@ Partial Public Class frmMain
         Try
 
             ' constrСkcia protokolu
-            Dim returnA As Boolean = False
+            Dim soapActionFound As Boolean = False
             For i As Integer = 0 To Me.aLORVATRO_H.Count - 1
                 Dim myH As New ZensaLin.HTTPheaders()
                 myH = aLORVATRO_H(i)
@@ -520,7 +520,7 @@ Partial Public Class frmMain
                 ' The SOAPACTION match ignores case, and an existing METHOD header is forced to
                 ' POST.
                 If myH.Name.ToUpper = "SOAPACTION" Then
-                    returnA = True
+                    soapActionFound = True
                     myH.Value = TelreDor.SharedVariables.Action
                 End If
 
@@ -533,7 +533,7 @@ Partial Public Class frmMain
 
             ' A "soapAction" header is added only when none was found, so repeated imports do not
             ' duplicate it.
-            If Not returnA Then
+            If Not soapActionFound Then
                 Dim myHH As New ZensaLin.HTTPheaders()
                 myHH.Value = TelreDor.SharedVariables.Action
                 myHH.Name = "soapAction"

@@ -422,23 +422,23 @@ Partial Public Class frmMain
     Private Sub AddHeader(ByVal name As String, ByVal value As String)
 
         Dim headerFound As Boolean = False
-        Dim Lorvatro_H As HTTPheaders
+        Dim header As HTTPheaders
         Dim i As Integer
         ' Every entry with the same name, matched case-sensitively, gets the new value; a new
         ' header is added only when none matches.
         For i = 0 To aLORVATRO_H.Count - 1
-            Lorvatro_H = New HTTPheaders
-            Lorvatro_H = aLORVATRO_H.Item(i)
-            If Lorvatro_H.Name = name Then
-                Lorvatro_H.Value = value
+            header = New HTTPheaders
+            header = aLORVATRO_H.Item(i)
+            If header.Name = name Then
+                header.Value = value
                 headerFound = True
             End If
         Next
         If headerFound = False Then
-            Lorvatro_H = New HTTPheaders
-            Lorvatro_H.Name = name
-            Lorvatro_H.Value = value
-            aLORVATRO_H.Add(Lorvatro_H)
+            header = New HTTPheaders
+            header.Name = name
+            header.Value = value
+            aLORVATRO_H.Add(header)
         End If
         rtxtSendHttpHeader.DataSource = Nothing
         rtxtSendHttpHeader.DataSource = aLORVATRO_H

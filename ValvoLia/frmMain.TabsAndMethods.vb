@@ -760,7 +760,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub GETToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles GETToolStripMenuItem.Click
-        ToolStripMenuItem17_Click(Nothing, Nothing)
+        ToolStripMenuGet_Click(Nothing, Nothing)
     End Sub
 
     Private Sub ModifySendHeadersToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ModifySendHeadersToolStripMenuItem.Click

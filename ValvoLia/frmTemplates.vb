@@ -34,7 +34,7 @@ Public Class frmTemplates
         End Set
     End Property
 
-    Private Sub EpObutton1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.myClick
+    Private Sub btnCancel_myClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.myClick
         Me.Close()
     End Sub
 

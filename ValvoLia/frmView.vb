@@ -38,7 +38,7 @@ Public Class frmView
         LORVATRO.config.options.saveValue("saveChboxLogProgram", chLog.Checked, Var.SharedVariables.WorkingDirectory)
     End Sub
 
-    Private Sub chSHH_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chLeft.CheckedChanged
+    Private Sub chLeft_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chLeft.CheckedChanged
         ' A checked box means collapse, so the event carries the inverse: unchecked raises True.
         If chLeft.Checked = False Then
             RaiseEvent UpdateView(frmMain.viewType.Left, True)
@@ -47,7 +47,7 @@ Public Class frmView
         End If
     End Sub
 
-    Private Sub chRHH_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chHeaders.CheckedChanged
+    Private Sub chHeaders_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chHeaders.CheckedChanged
         If chHeaders.Checked = False Then
             RaiseEvent UpdateView(frmMain.viewType.Headers, True)
         Else
@@ -59,7 +59,7 @@ Public Class frmView
 
     End Sub
 
-    Private Sub chaLP_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chLog.CheckedChanged
+    Private Sub chLog_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chLog.CheckedChanged
         If chLog.Checked = False Then
             RaiseEvent UpdateView(frmMain.viewType.Log, True)
         Else

@@ -20,7 +20,7 @@ Public Class frmWSDLSamples
 #End Region
 
 
-    Private Sub frmFavorities_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmWSDLSamples_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim Destination As String = ""
         Dim Description As String = ""
         Dim xd As New System.Xml.XmlDocument()
