@@ -26,7 +26,7 @@ Public Class frmFeedBack
     Private Sub btnSend_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSend.myClick
         Dim Txt As String
         Dim strResulttmp As String
-        Dim ss As Boolean
+        Dim bSuccess As Boolean
 
         Try
 
@@ -51,8 +51,8 @@ Public Class frmFeedBack
 
             ' Any exception from composing or posting, and a post that reports failure, lands in
             ' the Catch, which shows the error and opens the mail client instead.
-            strResulttmp = Post.SendData("http://www.vendor.example/myXMLTransmitter.php", "", "", 10, Txt, ss)
-            If Not ss Then Throw New Exception(strResulttmp)
+            strResulttmp = Post.SendData("http://www.vendor.example/myXMLTransmitter.php", "", "", 10, Txt, bSuccess)
+            If Not bSuccess Then Throw New Exception(strResulttmp)
 
         Catch
 

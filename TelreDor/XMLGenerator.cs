@@ -83,7 +83,7 @@ namespace TelreDor
 				//
 				// and adding the element value
 
-				bool MarkmHaveChild=false ;
+				bool hasChildElement=false ;
 				//首先检查节点的属性(XmlSchemaAttribute)，以决定生成本节点
 				//记住所有生成的节点必须都是闭合的
 				if(node.Nodes.Count > 0)  //Element节点下有子节点
@@ -113,7 +113,7 @@ namespace TelreDor
 							//属性子节点已在上面处理
 							if(!(childData.baseObj is XmlSchemaAttribute))
 							{
-								MarkmHaveChild=true ;
+								hasChildElement=true ;
 								WriteNode(writer, treenode);
 							}
 						
@@ -121,7 +121,7 @@ namespace TelreDor
 					}
 				}
 				//No sub-node
-				if(!MarkmHaveChild)
+				if(!hasChildElement)
 					writer.WriteString(clientData.Type);
 				//关闭本节点
 				writer.WriteEndElement();

@@ -153,19 +153,19 @@ namespace TelreDor
 							XmlAttribute tnsAttr = myXSD.Node.Attributes["targetNamespace"];
 							bool sameNamespace = tnsAttr != null && tnsAttr.Value == myXSD.OperationNamespace;
 							XmlElement impElem = xOutputWSDL.CreateElement (myXSD.Node.Prefix, sameNamespace ? "include" : "import", myXSD.Node.NamespaceURI);
-							XmlAttribute nameAttr = xOutputWSDL.CreateAttribute ("","schemaLocation","");
+							XmlAttribute locationAttr = xOutputWSDL.CreateAttribute ("","schemaLocation","");
 							
-							nameAttr.Value = myXSD.FileNameXSD;
+							locationAttr.Value = myXSD.FileNameXSD;
 							// The file name is the operation name, so "GetQuote" gives
 							// "GetQuote.xsd".
-							nameAttr.Value = myXSD.OperationName + ".xsd";
+							locationAttr.Value = myXSD.OperationName + ".xsd";
 
 							XmlAttribute nsAttr = xOutputWSDL.CreateAttribute ("","namespace","");
 
 							nsAttr.Value = myXSD.OperationNamespace;
 							if (!sameNamespace) impElem.Attributes.Append (nsAttr);
 						
-							impElem.Attributes.Append (nameAttr);
+							impElem.Attributes.Append (locationAttr);
 
 
 							// Schema positions recorded in aLocations stay valid because only

@@ -26,8 +26,8 @@ namespace TelreDor
 
 		//Propiedades.
 		#region Propiedades
-		private ArrayList aRemoveIndex = new ArrayList() ;
-		private ArrayList aStayIndex = new ArrayList() ;
+		private ArrayList pRemovedNodes = new ArrayList() ;
+		private ArrayList pStayNodes = new ArrayList() ;
 		
 		// Propiedad para almacenar en un fichero
 		private string pFileNameXSD ;
@@ -55,11 +55,11 @@ namespace TelreDor
 		{
 			get
 			{
-				return aStayIndex;
+				return pStayNodes;
 			}
 			set
 			{
-				aStayIndex = value;
+				pStayNodes = value;
 			}
 		}
 
@@ -67,11 +67,11 @@ namespace TelreDor
 		{
 			get
 			{
-				return aRemoveIndex;
+				return pRemovedNodes;
 			}
 			set
 			{
-				aRemoveIndex = value;
+				pRemovedNodes = value;
 			}
 		}
 
@@ -149,18 +149,18 @@ namespace TelreDor
 							XmlAttribute nameAttr = xDoc.LastChild.ChildNodes[i].Attributes == null ? null : xDoc.LastChild.ChildNodes[i].Attributes["name"];
 							if (nameAttr != null && (nameAttr.Value == this.OperationName || nameAttr.Value == this.OperationName + "Response"))
 							{
-								aRemoveIndex.Add (xDoc.LastChild.ChildNodes[i]);
+								pRemovedNodes.Add (xDoc.LastChild.ChildNodes[i]);
 							}
 							else
 							{
-								aStayIndex.Add (xDoc.LastChild.ChildNodes[i]) ;
+								pStayNodes.Add (xDoc.LastChild.ChildNodes[i]) ;
 							}
 						}
 
 						//Borramos el nodo donde esta la definicion del objeto
-						for (int i = 0 ; i <= aRemoveIndex.Count - 1 ; i++)
+						for (int i = 0 ; i <= pRemovedNodes.Count - 1 ; i++)
 						{
-							xDoc.LastChild.RemoveChild((XmlNode)aRemoveIndex[i]);
+							xDoc.LastChild.RemoveChild((XmlNode)pRemovedNodes[i]);
 						}
 						
 						//insertamos el atributo del namespace

@@ -13,25 +13,25 @@ namespace VELVAFEN
         public string GenerateRequestEXCFM(string Pattern, string URI, string UserName, string Password, int Timeout, string Certificate,string sapClient, string sapLanguage, string soapAction)
         {
             // Generate SOAP envelope
-            System.Collections.ArrayList ExtraHeaders = new ArrayList();
-            // Only ExtraHeaders2 receives the SAP headers. ExtraHeaders is passed to the call
+            System.Collections.ArrayList aHeaderResponse = new ArrayList();
+            // Only aHeaderSource receives the SAP headers. aHeaderResponse is passed to the call
             // empty.
-            System.Collections.ArrayList ExtraHeaders2 = new ArrayList();
+            System.Collections.ArrayList aHeaderSource = new ArrayList();
 
             ZensaLin.HTTPheaders HTTPh = new ZensaLin.HTTPheaders();
             HTTPh.Name = "sap-client";
             HTTPh.Value = sapClient;
-            ExtraHeaders2.Add(HTTPh);
+            aHeaderSource.Add(HTTPh);
 
             HTTPh = new ZensaLin.HTTPheaders();
             HTTPh.Name = "sap-language";
             HTTPh.Value = sapLanguage;
-            ExtraHeaders2.Add(HTTPh);
+            aHeaderSource.Add(HTTPh);
 
             HTTPh = new ZensaLin.HTTPheaders();
             HTTPh.Name = "soapAction";
             HTTPh.Value = soapAction;
-            ExtraHeaders2.Add(HTTPh);
+            aHeaderSource.Add(HTTPh);
 
 
             string SOAP = "<?xml version='1.0' encoding='utf-8'?>";
@@ -59,15 +59,15 @@ namespace VELVAFEN
             // Generate and send HTTP request
             string rError = "";
             int iHTTPStatus = 0;
-            string rHTTPStatus;
+            string rResponse;
 
-            bool blnGenerate = true;
+            bool bSuccess = true;
             ZensaLin.HTTP HTTPActions = new ZensaLin.HTTP();
 
-            // blnGenerate is passed by ref, as are rError and iHTTPStatus; only the returned
+            // bSuccess is passed by ref, as are rError and iHTTPStatus; only the returned
             // string reaches the caller.
-            rHTTPStatus = HTTPActions.SendData(URI, UserName, Password, Timeout, ExtraHeaders, "POST", ExtraHeaders2, SOAP, ref blnGenerate, Certificate, true, false, "", "", "", ref rError, ref iHTTPStatus);
-            return rHTTPStatus;
+            rResponse = HTTPActions.SendData(URI, UserName, Password, Timeout, aHeaderResponse, "POST", aHeaderSource, SOAP, ref bSuccess, Certificate, true, false, "", "", "", ref rError, ref iHTTPStatus);
+            return rResponse;
         }
 
 
@@ -79,35 +79,35 @@ namespace VELVAFEN
         public string GenerateRequestEXCFMSimple(string URI, string UserName, string Password, int Timeout, string Certificate, string sapClient, string sapLanguage, string soapAction)
         {
             // Generate request headers
-            ArrayList ExtraHeaders = new ArrayList();
-            ArrayList ExtraHeaders2 = new ArrayList();
+            ArrayList aHeaderResponse = new ArrayList();
+            ArrayList aHeaderSource = new ArrayList();
 
             HTTPheaders HTTPh = new HTTPheaders();
             HTTPh.Name = "sap-client";
             HTTPh.Value = sapClient;
-            ExtraHeaders2.Add(HTTPh);
+            aHeaderSource.Add(HTTPh);
 
             HTTPh = new HTTPheaders();
             HTTPh.Name = "sap-language";
             HTTPh.Value = sapLanguage;
-            ExtraHeaders2.Add(HTTPh);
+            aHeaderSource.Add(HTTPh);
 
             HTTPh = new HTTPheaders();
             HTTPh.Name = "soapAction";
             HTTPh.Value = soapAction;
-            ExtraHeaders2.Add(HTTPh);
+            aHeaderSource.Add(HTTPh);
 
-            string rHTTPStatus;
+            string rResponse;
 
-            bool blnGenerate = true;
+            bool bSuccess = true;
             HTTP HTTPActions = new HTTP();
 
-            rHTTPStatus = HTTPActions.GetData(URI, UserName, Password, Timeout, ExtraHeaders, "GET", ExtraHeaders2, blnGenerate,
+            rResponse = HTTPActions.GetData(URI, UserName, Password, Timeout, aHeaderResponse, "GET", aHeaderSource, bSuccess,
                                               Certificate, false, "", "", "");
 
 
-            rHTTPStatus = EPOJSON.Utilities.RemoveValues(rHTTPStatus);
-            return rHTTPStatus;
+            rResponse = EPOJSON.Utilities.RemoveValues(rResponse);
+            return rResponse;
         }
 
 

@@ -585,8 +585,8 @@ namespace VELVAFEN
             this.btnNext2.UseBackColorSame = false;
             this.btnNext2.UseRectangle = true;
             this.btnNext2.useResolution = false;
-            this.btnNext2.myClick += new LORVATRO.UI.EPObutton.myClickEventHandler(this.epObutton2_myClick);
-            this.btnNext2.Load += new System.EventHandler(this.epObutton2_Load);
+            this.btnNext2.myClick += new LORVATRO.UI.EPObutton.myClickEventHandler(this.btnNext2_myClick);
+            this.btnNext2.Load += new System.EventHandler(this.btnNext2_Load);
             // 
             // epOlabel10
             // 
@@ -1088,7 +1088,7 @@ namespace VELVAFEN
             }
         }
 
-        private void epObutton2_myClick(object sender, EventArgs e)
+        private void btnNext2_myClick(object sender, EventArgs e)
         {
             NextAction();
         }
@@ -1431,7 +1431,7 @@ namespace VELVAFEN
 
         }
 
-        private void epObutton2_Load(object sender, EventArgs e)
+        private void btnNext2_Load(object sender, EventArgs e)
         {
 
         }

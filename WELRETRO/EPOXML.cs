@@ -21,24 +21,24 @@ namespace WELRETRO
         {
             try
             {
-                XmlDocument myObj1 = new XmlDocument();
+                XmlDocument xmlDoc = new XmlDocument();
 
-                myObj1.LoadXml(Input1);
+                xmlDoc.LoadXml(Input1);
 
-                XmlNode myNode2 = null;
+                XmlNode node = null;
 
                 if (IsIn == true)
                 {
-                    myNode2 = myObj1.LastChild.FirstChild.FirstChild;
+                    node = xmlDoc.LastChild.FirstChild.FirstChild;
                 }
                 else
                 {
-                    myNode2 = myObj1.LastChild.FirstChild;
+                    node = xmlDoc.LastChild.FirstChild;
                 }
 
-                this.CLEARVALUES(myNode2);
+                this.CLEARVALUES(node);
 
-                return (myNode2.InnerXml);
+                return (node.InnerXml);
             }
             catch (Exception ex)
             {
@@ -53,43 +53,43 @@ namespace WELRETRO
         public String NAMESPACEINTOELEMENTS(String Input)
         {
             String Input2 = Input;
-            XmlDocument myObj1 = new XmlDocument();
-            XmlNode myNode2 = null;
-            ArrayList arr1 = new ArrayList();
+            XmlDocument xmlDoc = new XmlDocument();
+            XmlNode node = null;
+            ArrayList names = new ArrayList();
 
-            myObj1.LoadXml(Input);
+            xmlDoc.LoadXml(Input);
 
             // With an XML declaration first, the root element is the last child; otherwise it is
             // the first.
-            if (myObj1.FirstChild.NodeType == XmlNodeType.XmlDeclaration)
+            if (xmlDoc.FirstChild.NodeType == XmlNodeType.XmlDeclaration)
             {
-                myNode2 = myObj1.LastChild;
+                node = xmlDoc.LastChild;
             }
             else
             {
-                myNode2 = myObj1.FirstChild;
+                node = xmlDoc.FirstChild;
             }
 
-            this.NAMESPACEINTOELEMENTS(myNode2, arr1);
+            this.NAMESPACEINTOELEMENTS(node, names);
             
-            if (arr1.Count > 0)
+            if (names.Count > 0)
             {
                 // Both checks are plain substring tests on the raw text, not namespace lookups.
                 if (Input2.IndexOf("xmlns:xsd") > -1 && Input2.IndexOf("<schema") > -1)
                 {
                     // The root itself is never visited by the walk, so "schema" is added here to
                     // make sure its tags are prefixed as well.
-                    if (arr1.IndexOf("schema") == -1)
+                    if (names.IndexOf("schema") == -1)
                     {
-                        arr1.Add("schema");
+                        names.Add("schema");
                     }
-                    for (int i = 0; i <= arr1.Count - 1; i++)
+                    for (int i = 0; i <= names.Count - 1; i++)
                     {
                         // Replacement is by text prefix, so "<element" also matches "<elementFoo",
                         // and a name can be prefixed twice if it is also the start of another
                         // collected name.
-                        Input2 = Input2.Replace("<" + arr1[i].ToString(), "<xsd:" + arr1[i].ToString());
-                        Input2 = Input2.Replace("</" + arr1[i].ToString(), "</xsd:" + arr1[i].ToString());
+                        Input2 = Input2.Replace("<" + names[i].ToString(), "<xsd:" + names[i].ToString());
+                        Input2 = Input2.Replace("</" + names[i].ToString(), "</xsd:" + names[i].ToString());
                     }
                 }
                 else
@@ -146,16 +146,16 @@ namespace WELRETRO
         /// </summary>
         public String NAMEINTOVALUES(String Input)
         {
-            XmlDocument myObj1 = new XmlDocument();
-            XmlNode myNode2 = null;
+            XmlDocument xmlDoc = new XmlDocument();
+            XmlNode node = null;
 
-            myObj1.LoadXml(Input);
+            xmlDoc.LoadXml(Input);
 
-            myNode2 = myObj1.LastChild.FirstChild;
+            node = xmlDoc.LastChild.FirstChild;
 
-            this.NAMEINTOVALUES(myNode2);
+            this.NAMEINTOVALUES(node);
 
-            return (myObj1.InnerXml);
+            return (xmlDoc.InnerXml);
         }
 
         /// <summary>
@@ -209,92 +209,92 @@ namespace WELRETRO
             {
                 //Read the WSDL file
                 StreamReader sr = new StreamReader(InputWSDLFile);
-                String s1 = sr.ReadToEnd();
+                String wsdl = sr.ReadToEnd();
                 sr.Close();
 
                 Hashtable h1 = new Hashtable();
-                XmlDocument myObj1 = new XmlDocument();
-                myObj1.LoadXml(s1);
+                XmlDocument xmlDoc = new XmlDocument();
+                xmlDoc.LoadXml(wsdl);
                 // Fills h1 with imported file name to schema text, starting under the first child
                 // of the last top-level node.
-                this.LoopElements(myObj1.LastChild.FirstChild, InputWSDLFile, h1);
-                String s2, s3;
-                bool bool2 = true;
-                int i = 0, sub = 0, FLength = 0;
+                this.LoopElements(xmlDoc.LastChild.FirstChild, InputWSDLFile, h1);
+                String fileName, schema;
+                bool searching = true;
+                int i = 0, sub = 0, closeIndex = 0;
 
-                bool bool1;
+                bool importFound;
                 foreach (string strKey in h1.Keys)
                 {
-                    s2 = strKey;
-                    s3 = h1[strKey].ToString();
-                    bool2 = true;
+                    fileName = strKey;
+                    schema = h1[strKey].ToString();
+                    searching = true;
                     i = 0;
-                    while (bool2)
+                    while (searching)
                     {
                         // Each pass searches the whole text for the file name and replaces the
                         // enclosing import element, until no further match is found.
-                        if (s1.IndexOf(s2, i) > -1)
+                        if (wsdl.IndexOf(fileName, i) > -1)
                         {
-                            i = s1.IndexOf(s2, i + 1);
-                            FLength = s1.IndexOf("/>", i + 1);
+                            i = wsdl.IndexOf(fileName, i + 1);
+                            closeIndex = wsdl.IndexOf("/>", i + 1);
 
-                            bool1 = false;
+                            importFound = false;
                             // Scans backwards from the match for the letters of "import" and sets
                             // sub to the index just before "rt". Scanning stops at index 10, which
                             // leaves sub unchanged.
-                            for (int j = i; bool1 == false; )
+                            for (int j = i; importFound == false; )
                             {
                                 if (j > 10)
                                 {
                                     j = j - 1;
-                                    if (s1.Substring(j, 1) == "t" && s1.Substring(j - 1, 1) == "r")
+                                    if (wsdl.Substring(j, 1) == "t" && wsdl.Substring(j - 1, 1) == "r")
                                     {
-                                        if (s1.Substring(j - 2, 1) == "o" && s1.Substring(j - 3, 1) == "p" && s1.Substring(j - 4, 1) == "m" && s1.Substring(j - 5, 1) == "i")
+                                        if (wsdl.Substring(j - 2, 1) == "o" && wsdl.Substring(j - 3, 1) == "p" && wsdl.Substring(j - 4, 1) == "m" && wsdl.Substring(j - 5, 1) == "i")
                                         {
-                                            bool1 = true;
+                                            importFound = true;
                                             sub = j - 1;
                                         }
                                     }
                                 }
                                 else
                                 {
-                                    bool1 = true;
+                                    importFound = true;
                                 }
                             }
 
-                            if (i > -1 && i < (s1.Length - 1))
+                            if (i > -1 && i < (wsdl.Length - 1))
                             {
-                                s3 = this.NAMESPACEINTOELEMENTS(s3);
-                                bool2 = true;
+                                schema = this.NAMESPACEINTOELEMENTS(schema);
+                                searching = true;
 
                                 // Drops everything up to and including "?>", so the XML
                                 // declaration is not pasted into the middle of the WSDL.
-                                int FirstLine = s3.IndexOf("?>");
+                                int FirstLine = schema.IndexOf("?>");
                                 if (FirstLine > -1)
                                 {
-                                    s3 = s3.Substring(FirstLine + 2);
+                                    schema = schema.Substring(FirstLine + 2);
                                 }
 
                                 // Cuts from the "<" of the import tag through the closing "/>"
                                 // (sub - 5 reaches back over "<impo"), then inserts the schema at
                                 // sub. The cut text is re-indexed after Remove.
-                                s1 = s1.Remove(sub - 5, FLength - sub + 7);
-                                s1 = s1.Insert(sub, s3);
+                                wsdl = wsdl.Remove(sub - 5, closeIndex - sub + 7);
+                                wsdl = wsdl.Insert(sub, schema);
                             }
                             else
                             {
-                                bool2 = false;
+                                searching = false;
                             }
                         }
                         else
                         {
-                            bool2 = false;
+                            searching = false;
                         }
                     }
                 }
 
                 StreamWriter sw = new StreamWriter(InputWSDLFile);
-                sw.Write(s1);
+                sw.Write(wsdl);
                 sw.Close();
 
                 return (true);
@@ -375,15 +375,15 @@ namespace WELRETRO
 
         public String CLEARVALUESTRING(String Input)
         {
-            XmlDocument myObj1 = new XmlDocument();
-            XmlNode myNode2 = null;
-            myObj1.LoadXml(Input);
+            XmlDocument xmlDoc = new XmlDocument();
+            XmlNode node = null;
+            xmlDoc.LoadXml(Input);
 
-            myNode2 = myObj1.LastChild.FirstChild;
+            node = xmlDoc.LastChild.FirstChild;
 
-            CLEARVALUES(myNode2);
+            CLEARVALUES(node);
 
-            return (myObj1.InnerXml);
+            return (xmlDoc.InnerXml);
         }
 
         /// <summary>
@@ -474,22 +474,22 @@ namespace WELRETRO
         /// </summary>
         public String ADDPREFIX(String Prefix, String Namespace, String FileName)
         {
-            XmlDocument myObj1 = new XmlDocument();
+            XmlDocument xmlDoc = new XmlDocument();
             // Maps each qualified name, including the root's, to "Prefix:LocalName".
             Hashtable h = new Hashtable();
-            myObj1.Load(FileName);
+            xmlDoc.Load(FileName);
 
-            if (myObj1.LastChild.NamespaceURI == Namespace)
+            if (xmlDoc.LastChild.NamespaceURI == Namespace)
             {
-                if (h.ContainsKey(myObj1.LastChild.Name) == false)
+                if (h.ContainsKey(xmlDoc.LastChild.Name) == false)
                 {
-                    h.Add(myObj1.LastChild.Name, Prefix + ":" + myObj1.LastChild.LocalName);
+                    h.Add(xmlDoc.LastChild.Name, Prefix + ":" + xmlDoc.LastChild.LocalName);
                 }
             }
 
-            this.AddPrefixIntoElements(myObj1.LastChild, Namespace, Prefix, h);
+            this.AddPrefixIntoElements(xmlDoc.LastChild, Namespace, Prefix, h);
 
-            String s = myObj1.InnerXml;
+            String s = xmlDoc.InnerXml;
 
             foreach (String p in h.Keys)
             {
@@ -501,7 +501,7 @@ namespace WELRETRO
             // When the prefix is not declared, the schema tag gets an xmlns declaration for the
             // XML Schema namespace. The second Replace matches the output of the first, so the
             // declaration can appear twice.
-            if (myObj1.LastChild.GetNamespaceOfPrefix(Prefix) != Namespace)
+            if (xmlDoc.LastChild.GetNamespaceOfPrefix(Prefix) != Namespace)
             {
                 s = s.Replace("<schema", "<" + Prefix + ":" + "schema xmlns:" + Prefix + "=\"" + "http://www.w3.org/2001/XMLSchema\"");
                 s = s.Replace("<" + Prefix + ":" + "schema", "<" + Prefix + ":" + "schema xmlns:" + Prefix + "=\"" + "http://www.w3.org/2001/XMLSchema\"");
@@ -555,15 +555,15 @@ namespace WELRETRO
         //Replace String Interface
         public String REMOVEXMLELEMENT(String ElementLocalName, String FileName)
         {
-            XmlDocument myObj1 = new XmlDocument();
-            XmlNode myNode2 = null;
+            XmlDocument xmlDoc = new XmlDocument();
+            XmlNode node = null;
 
-            myObj1.Load(FileName);
-            myNode2 = myObj1.LastChild.FirstChild;
+            xmlDoc.Load(FileName);
+            node = xmlDoc.LastChild.FirstChild;
 
-            this.REMOVEELEMENT(myNode2, ElementLocalName, myObj1);
+            this.REMOVEELEMENT(node, ElementLocalName, xmlDoc);
 
-            return (myObj1.InnerXml);
+            return (xmlDoc.InnerXml);
 
         }
 
@@ -589,13 +589,13 @@ namespace WELRETRO
                         if (input.ChildNodes[i].LocalName == ElementLocalName)
                         {
 
-                            String s1 = input.ChildNodes[i].Attributes["namespace"].Value.ToString();
-                            String s2 = input.ChildNodes[i].GetPrefixOfNamespace(s1);
+                            String ns = input.ChildNodes[i].Attributes["namespace"].Value.ToString();
+                            String prefix = input.ChildNodes[i].GetPrefixOfNamespace(ns);
 
-                            XmlNode xa4 = xmlDoc.CreateNode(XmlNodeType.Attribute, s2, s1);
-                            xa4.Value = s1;
+                            XmlNode nsAttribute = xmlDoc.CreateNode(XmlNodeType.Attribute, prefix, ns);
+                            nsAttribute.Value = ns;
 
-                            input.Attributes.SetNamedItem(xa4);
+                            input.Attributes.SetNamedItem(nsAttribute);
 
                             input.RemoveChild(input.ChildNodes[i]);
                         }
