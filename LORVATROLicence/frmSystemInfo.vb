@@ -1,6 +1,5 @@
 Public Class frmSystemInfo
 
-    Dim array As New ArrayList
     Public Sub New()
         MyBase.New()
         Me.InitializeComponent()

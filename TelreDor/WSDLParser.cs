@@ -262,24 +262,23 @@ namespace TelreDor
         {
             TreeNode TRoper = new TreeNode(oper.Name ,8,8);
 
-            // These initial values are replaced by the out arguments of GetOperationFormat.
-            SoapBindingStyle style = SoapBindingStyle.Default;
-            SoapBindingUse inputUse = SoapBindingUse.Default;
-            SoapBindingUse outputUse = SoapBindingUse.Default;
+            SoapBindingStyle style;
+            SoapBindingUse inputUse;
+            SoapBindingUse outputUse;
             
-            SoapBindingUse inputHeaderUse = SoapBindingUse.Default;
-            SoapBindingUse outputHeaderUse = SoapBindingUse.Default;
+            SoapBindingUse inputHeaderUse;
+            SoapBindingUse outputHeaderUse;
 
-            string inputMessage = string.Empty;
-            string outputMessage = string.Empty;
+            string inputMessage;
+            string outputMessage;
 
-            string inputMessageHeader=string.Empty;
-            string outputMessageHeader = string.Empty;
+            string inputMessageHeader;
+            string outputMessageHeader;
 
-            TreeNode requestNode = new TreeNode();
-            TreeNode responseNode =new TreeNode();
-            TreeNode requestNodeHeader = new TreeNode();
-            TreeNode responseNodeHeader = new TreeNode();
+            TreeNode requestNode;
+            TreeNode responseNode;
+            TreeNode requestNodeHeader;
+            TreeNode responseNodeHeader;
             
            TreeNode faultNodes = new TreeNode("Faults");
 
@@ -518,8 +517,7 @@ namespace TelreDor
         // Returns the xml declaration that starts a Soap envelope
         private static string SoapEnvelopeStart()
         {
-            string envelope = "<?xml version=\"1.0\" encoding=\"UTF-8\"?>";
-            return envelope;
+            return "<?xml version=\"1.0\" encoding=\"UTF-8\"?>";
         }
 
         public static string TargetNamespace

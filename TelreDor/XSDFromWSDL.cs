@@ -86,14 +86,14 @@ namespace TelreDor
 						}
 					}
 					
-					ArrayList aNodeFouds = new ArrayList();
+					ArrayList aStayNodes;
 
 
 					for (int i=0;i<=al.Count-1;i++)
 					{
 						myXSD = (XSDschema)al[i];
-						aNodeFouds = myXSD.aStayNodes;
-						for (int k=0;k<=aNodeFouds.Count-1;k++)
+						aStayNodes = myXSD.aStayNodes;
+						for (int k=0;k<=aStayNodes.Count-1;k++)
 						{
 
 							for (int j=0;j<=xOutputWSDL.LastChild.ChildNodes.Count-1;j++)
@@ -108,7 +108,7 @@ namespace TelreDor
 												for (int m=0;m<=xOutputWSDL.LastChild.ChildNodes[j].ChildNodes[l].ChildNodes.Count-1;m++)
 												{
 													
-													NodeFound = (XmlNode)aNodeFouds[k];
+													NodeFound = (XmlNode)aStayNodes[k];
 													
 													if (xOutputWSDL.LastChild.ChildNodes[j].ChildNodes[l].ChildNodes[m].Attributes != null && xOutputWSDL.LastChild.ChildNodes[j].ChildNodes[l].ChildNodes[m].Attributes["name"] != null && NodeFound.Attributes != null && NodeFound.Attributes["name"] != null && xOutputWSDL.LastChild.ChildNodes[j].ChildNodes[l].ChildNodes[m].Attributes["name"].Value == NodeFound.Attributes["name"].Value)
 													{
@@ -155,7 +155,6 @@ namespace TelreDor
 							XmlElement impElem = xOutputWSDL.CreateElement (myXSD.Node.Prefix, sameNamespace ? "include" : "import", myXSD.Node.NamespaceURI);
 							XmlAttribute locationAttr = xOutputWSDL.CreateAttribute ("","schemaLocation","");
 							
-							locationAttr.Value = myXSD.FileNameXSD;
 							// The file name is the operation name, so "GetQuote" gives
 							// "GetQuote.xsd".
 							locationAttr.Value = myXSD.OperationName + ".xsd";

@@ -28,7 +28,7 @@ namespace TelreDor
         public bool CreateComplexTypeBasic(XmlNode ComplexNode, ref ArrayList a)
         {
                
-            myWSDLComplexType tempComplex=new myWSDLComplexType();
+            myWSDLComplexType tempComplex;
             bool found=false;
         
             // Name, class name and schema type name all take the node's local name, so two sample

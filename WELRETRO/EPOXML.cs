@@ -166,8 +166,6 @@ namespace WELRETRO
         public XmlNode NAMEINTOVALUES(XmlNode input)
         {
             int Count1;
-            String d;
-            d = "";
             try
             {
                 Count1 = input.ChildNodes.Count;
@@ -393,8 +391,6 @@ namespace WELRETRO
         public XmlNode CLEARVALUES(XmlNode input)
         {
             int Count1;
-            String d;
-            d = "";
             try
             {
                 Count1 = input.ChildNodes.Count;
@@ -405,7 +401,7 @@ namespace WELRETRO
                     {
                         if (input.ChildNodes[i].HasChildNodes == true && input.ChildNodes[i].ChildNodes[0].Name == "#text")
                         {
-                            input.ChildNodes[i].InnerText = d;
+                            input.ChildNodes[i].InnerText = "";
                         }
                         else
                         {
@@ -434,8 +430,6 @@ namespace WELRETRO
         public XmlNode REMOVECR(XmlNode input)
         {
             int Count1;
-            String d;
-            d = "";
             try
             {
                 Count1 = input.ChildNodes.Count;
@@ -446,7 +440,7 @@ namespace WELRETRO
                     {
                         if (input.ChildNodes[i].HasChildNodes == true && input.ChildNodes[i].ChildNodes[0].Name != "#text")
                         {
-                            input.ChildNodes[i].InnerText = d;
+                            input.ChildNodes[i].InnerText = "";
                         }
                         else
                         {
@@ -626,8 +620,6 @@ namespace WELRETRO
         {
             XmlDocument xmlDoc = new XmlDocument();
             xmlDoc.Load(xsdFileName);
-
-            XmlNode xmlNode = xmlDoc.LastChild.FirstChild;
 
             // ToString returns the type name here, so this comparison does not test NodeType.
             if (xmlDoc.FirstChild.ToString() == "XmlDeclaration")

@@ -249,7 +249,6 @@ namespace ZensaLin
                 }
                 X509Certificate certificate;
                 certificate = X509Certificate.CreateFromCertFile(CertificateFile);
-                string publickey = certificate.GetPublicKeyString();
                 webRequest.ClientCertificates.Add(certificate);
             }
 
@@ -462,7 +461,6 @@ namespace ZensaLin
                 }
                 X509Certificate certificate;
                 certificate = X509Certificate.CreateFromCertFile(CertificateFile);
-                string publickey = certificate.GetPublicKeyString();
                 webRequest.ClientCertificates.Add(certificate);
             }
 
@@ -801,7 +799,7 @@ namespace ZensaLin
 
                 NetworkCredential ns = new NetworkCredential(UserName, Password);    
                 
-                WebHeaderCollection headers = new WebHeaderCollection();   // headers requested of server
+                WebHeaderCollection headers;   // headers requested of server
                 WebHeaderCollection rheaders = new WebHeaderCollection();
 
                 HTTPheaders HTTPheader;
@@ -820,11 +818,9 @@ namespace ZensaLin
                     HTTPheader.Value = headers.Get(n);
                     aHeaderResponse.Add(HTTPheader);
                 }
-                string Text = null;
-                
                 Success = true;
                 
-                return Text;
+                return null;
             }
             catch (Exception e)
             {
@@ -842,7 +838,7 @@ namespace ZensaLin
                 
                 NetworkCredential ns = new NetworkCredential(UserName, Password);    
                 
-                WebHeaderCollection headers = new WebHeaderCollection();   // headers requested of server
+                WebHeaderCollection headers;   // headers requested of server
                 WebHeaderCollection rheaders = new WebHeaderCollection();
 
                 aHeaderResponse.Clear();
