@@ -98,7 +98,7 @@ namespace TelreDor
 							//表示针对该节点下的属性子节点
 							if(childData.baseObj is XmlSchemaAttribute)
 							{
-								writer.WriteAttributeString(treenode.Text,((childData as SchemaParser.NodeData)).Type);
+								writer.WriteAttributeString(treenode.Text,childData.Type);
 							}
 						
 						}	

@@ -583,7 +583,7 @@ namespace WELRETRO
                         if (input.ChildNodes[i].LocalName == ElementLocalName)
                         {
 
-                            String ns = input.ChildNodes[i].Attributes["namespace"].Value.ToString();
+                            String ns = input.ChildNodes[i].Attributes["namespace"].Value;
                             String prefix = input.ChildNodes[i].GetPrefixOfNamespace(ns);
 
                             XmlNode nsAttribute = xmlDoc.CreateNode(XmlNodeType.Attribute, prefix, ns);
