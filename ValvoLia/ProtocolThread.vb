@@ -52,7 +52,6 @@ Public Class ProtocolThread
     Public Sub BeginProcessingPOST()
         Dim str As String = ""
         Dim siz As Integer = 0
-        Dim Request As System.Net.WebRequest = Nothing
         ' Marked as a background thread so an unfinished request does not keep the process alive
         ' after the window closes.
         System.Threading.Thread.CurrentThread.IsBackground = True
@@ -120,7 +119,6 @@ Public Class ProtocolThread
         ' the text as "Name : Value" lines.
         If pMethod = eMethod.eOPTIONS Or pMethod = eMethod.eHEAD Then
             For A As Integer = 0 To aLORVATRO_R.Count - 1
-                pHTTPHeaders = New HTTPheaders
                 pHTTPHeaders = DirectCast(aLORVATRO_R(A), HTTPheaders)
                 str += pHTTPHeaders.Name & " : " & pHTTPHeaders.Value & vbCrLf
             Next
@@ -132,7 +130,6 @@ Public Class ProtocolThread
     Public Sub BeginProcessingPOSTftp()
         Dim str As String = ""
         Dim siz As Integer = 0
-        Dim Request As System.Net.WebRequest = Nothing
         System.Threading.Thread.CurrentThread.IsBackground = True
         Dim sMethod As String
         Dim success As Boolean

@@ -39,7 +39,6 @@ Public Class frmHeaders
             Dim newArrayList As New ArrayList
             Dim header As ZensaLin.HTTPheaders
             For i As Integer = 0 To aF.Count - 1
-                header = New ZensaLin.HTTPheaders
                 header = aF.Item(i)
                 If Trim(header.Name).Length = 0 Or Trim(header.Value).Length = 0 Then
                 Else

@@ -116,7 +116,7 @@ Partial Public Class frmMain
         Dim errString As String
         Dim content As String
 
-        Dim tccSend As TagControlClass = New TagControlClass
+        Dim tccSend As TagControlClass
         Dim sendCurrentFileName As String
         Dim savePostXML As Boolean = False
 
@@ -272,7 +272,6 @@ Partial Public Class frmMain
                 ' once, the last one wins. A failure here is caught by the inner Try, so the
                 ' wizard still opens with whatever fields were already set.
                 For n = 0 To aLORVATRO_H.Count - 1
-                    aHeaderTMP = New ZensaLin.HTTPheaders
                     aHeaderTMP = aLORVATRO_H(n)
                     If aHeaderTMP.Name.ToUpper = "SOAPACTION" Then
                         dexc.SoapAction = aHeaderTMP.Value
@@ -381,7 +380,6 @@ Partial Public Class frmMain
 
         Dim n As Integer
         For n = 0 To aLORVATRO_H.Count - 1
-            aHeaderTMP = New ZensaLin.HTTPheaders
             aHeaderTMP = aLORVATRO_H(n)
             If aHeaderTMP.Name.ToUpper = "SOAPACTION" Then
                 dexc.SoapAction = aHeaderTMP.Value
@@ -659,7 +657,6 @@ Partial Public Class frmMain
             'Check if soapaction present then delete it and check content type if present change it to json else add it 
 
             For i = aLORVATRO_H.Count - 1 To 0 Step -1
-                oOriginalHeader = New ZensaLin.HTTPheaders
                 oOriginalHeader = aLORVATRO_H(i)
 
                 If oOriginalHeader.Name.ToUpper = "SOAPACTION" Then

@@ -93,16 +93,13 @@ Partial Public Class frmMain
             prBar.Value = 0
             Method = eMethod.ePOST
             MakeHeaders_R_clear()
-            Dim current As Date
 
             If Repeat() Then
                 For i = 0 To Convert.ToInt16(Me.numRepeat.Text) - 1
-                    current = Now()
                     Send(True, True, i = 0)
                 Next
 
             Else
-                current = Now()
                 Send(True, True, True)
             End If
         Catch
@@ -153,7 +150,7 @@ Partial Public Class frmMain
         Dim Response As String
         Dim Status As Integer
         Dim StatusText As String
-        Dim tb As New TagControlClass
+        Dim tb As TagControlClass
         Me.Cursor = Cursors.WaitCursor
 
         RemoveHttpHeaders()
@@ -450,8 +447,7 @@ Partial Public Class frmMain
             ' Content-Type are overwritten, and any missing SOAPAction or Content-Type is
             ' appended.
             For ih = 0 To aLORVATRO_H.Count - 1
-                Dim POBJ_H As New ZensaLin.HTTPheaders
-                POBJ_H = CType(aLORVATRO_H(ih), ZensaLin.HTTPheaders)
+                Dim POBJ_H As ZensaLin.HTTPheaders = CType(aLORVATRO_H(ih), ZensaLin.HTTPheaders)
                 If POBJ_H.Name.ToUpper = "SOAPACTION" Then
                     IsFindSOAPAction = True
                     POBJ_H.Value = SoapAction
@@ -637,8 +633,7 @@ Partial Public Class frmMain
             Dim IsFindSOAPAction As Boolean = False
             ' Only SOAPACTION and METHOD are adjusted here; Content-Type is left as it is.
             For ih = 0 To aLORVATRO_H.Count - 1
-                Dim POBJ_H As New ZensaLin.HTTPheaders
-                POBJ_H = CType(aLORVATRO_H(ih), ZensaLin.HTTPheaders)
+                Dim POBJ_H As ZensaLin.HTTPheaders = CType(aLORVATRO_H(ih), ZensaLin.HTTPheaders)
                 If POBJ_H.Name.ToUpper = "SOAPACTION" Then
                     IsFindSOAPAction = True
                     POBJ_H.Value = SoapAction

@@ -328,8 +328,7 @@ Partial Public Class frmMain
         Try
 
 
-            Dim tct As New LORVATRO.UI.TagControlClass
-            tct = CType(tabControlSend.SelectedTab.Tag, LORVATRO.UI.TagControlClass)
+            Dim tct As LORVATRO.UI.TagControlClass = CType(tabControlSend.SelectedTab.Tag, LORVATRO.UI.TagControlClass)
             ' Nothing is replaced by an empty string so the tests below can call IndexOf.
             If tct.FileNameConfig Is Nothing Then tct.FileNameConfig = ""
             If tct.FileName Is Nothing Then tct.FileName = ""
@@ -397,10 +396,7 @@ Partial Public Class frmMain
     Private Sub CreateWSDLfromEXC()
         Dim sTargetUri As String
         Dim bRequiredCertificate As Boolean = False
-        Dim sEPOWSDLPath As String
         Dim sTag As String
-
-        Dim tct As New LORVATRO.UI.TagControlClass
 
         Me.Cursor = Cursors.WaitCursor
 
@@ -416,7 +412,6 @@ Partial Public Class frmMain
                     LORVATRO.UI.MessageBox.Show("Please open LORVATRO Connector IF xml file in the response.", LORVATRO.UI.msgboxLORVATRO.dlg.IconError)
                     Exit Try
                 End If
-                sEPOWSDLPath = tct.FileName
                 CreateEPOFMIFWSDL(sTag, False)
             Else
                 LORVATRO.UI.MessageBox.Show("Please open LORVATRO Connector IF xml file in the response.", LORVATRO.UI.msgboxLORVATRO.dlg.IconError)
@@ -438,10 +433,8 @@ Partial Public Class frmMain
     Private Sub CreateWSDLfromEXCNew(ByVal IsTalvoZo As Boolean, ByVal UseXSD As Boolean)
         Dim sTargetUri As String
         Dim bRequiredCertificate As Boolean = False
-        Dim sEPOWSDLPath As String
         Dim sTag As String
         Dim sResponse As String = ""
-        Dim tct As New LORVATRO.UI.TagControlClass
 
         Me.Cursor = Cursors.WaitCursor
 
@@ -454,7 +447,6 @@ Partial Public Class frmMain
                     LORVATRO.UI.MessageBox.Show("Please open LORVATRO Connector IF xml file in the response.", LORVATRO.UI.msgboxLORVATRO.dlg.IconError)
                     Exit Try
                 End If
-                sEPOWSDLPath = tct.FileName
                 sResponse = CreateEPOFMIFWSDLNew(sTag, IsTalvoZo, UseXSD)
             Else
                 LORVATRO.UI.MessageBox.Show("Please open LORVATRO Connector IF xml file in the response.", LORVATRO.UI.msgboxLORVATRO.dlg.IconError)
@@ -696,9 +688,7 @@ Partial Public Class frmMain
             ' the end.
             For i As Integer = 0 To aLORVATRO_H.Count - 1
 
-                Dim LorvatroHttpHeader As New HTTPheaders
-
-                LorvatroHttpHeader = CType(aLORVATRO_H(i), HTTPheaders)
+                Dim LorvatroHttpHeader As HTTPheaders = CType(aLORVATRO_H(i), HTTPheaders)
                 If LorvatroHttpHeader.Name.ToUpper = "SOAPACTION" Then
                     aLORVATRO_H.Remove(LorvatroHttpHeader)
                     Exit For
@@ -738,8 +728,7 @@ Partial Public Class frmMain
         HandleFirstTabs()
         Try
 
-            Dim tct As New LORVATRO.UI.TagControlClass
-            tct = CType(tabControlReceived.SelectedTab.Tag, LORVATRO.UI.TagControlClass)
+            Dim tct As LORVATRO.UI.TagControlClass = CType(tabControlReceived.SelectedTab.Tag, LORVATRO.UI.TagControlClass)
             ' The tooltip shows the file name stored on the selected tab's TagControlClass.
             ttLORVATRO.SetToolTip(tabControlReceived, tct.FileName)
         Catch ex As Exception

@@ -40,7 +40,7 @@ Partial Public Class frmMain
                 DisplayName = Me.tabControlReceived.SelectedTab.Text
 
                 'it is a path or CLEAR string 
-                Dim TagStruct As New TagControlClass
+                Dim TagStruct As TagControlClass
                 ' A Tag of another type makes DirectCast throw, and a Tag of Nothing makes reading
                 ' FileName throw, so both cases fall back to "CLEAR".
                 Try
@@ -173,9 +173,8 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub CloseAllRequestButThis() Handles ToolStripMenuItem15.Click
-        Dim TabCurrent As New TabPage
-        Dim TabToCheck As New TabPage
-        TabToCheck = Me.tabControlSend.SelectedTab
+        Dim TabCurrent As TabPage
+        Dim TabToCheck As TabPage = Me.tabControlSend.SelectedTab
         For Each TabCurrent In Me.tabControlSend.TabPages.Cast(Of TabPage)().ToArray()
             If TabCurrent.Name <> TabToCheck.Name Then
                 Me.tabControlSend.TabPages.Remove(TabCurrent)
@@ -324,7 +323,7 @@ nextTest:
                 DisplayName = Me.tabControlReceived.SelectedTab.Text
 
                 'it is a path or CLEAR string 
-                Dim TagStruct As New TagControlClass
+                Dim TagStruct As TagControlClass
                 Try
                     TagStruct = DirectCast(Me.tabControlReceived.SelectedTab.Tag, TagControlClass)
                     FileName = TagStruct.FileName

@@ -61,8 +61,7 @@ Partial Public Class frmMain
 
             ' If the tab carries no TagControlClass, the cast fails, sFileName stays Nothing
             ' and no editor is opened.
-            Dim TagText As New TagControlClass
-            TagText = DirectCast(tabControlSend.SelectedTab.Tag, TagControlClass)
+            Dim TagText As TagControlClass = DirectCast(tabControlSend.SelectedTab.Tag, TagControlClass)
             sFileName = TagText.FileName
 
         Catch ex As Exception
@@ -216,8 +215,7 @@ Partial Public Class frmMain
     Private Sub tabControlSend_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tabControlSend.SelectedIndexChanged
         HandleFirstTabs()
         Try
-            Dim TagText As New TagControlClass
-            TagText = DirectCast(tabControlSend.SelectedTab.Tag, TagControlClass)
+            Dim TagText As TagControlClass = DirectCast(tabControlSend.SelectedTab.Tag, TagControlClass)
             ' Tabs without a TagControlClass tag simply keep the previous tooltip.
             ttLORVATRO.SetToolTip(tabControlSend, TagText.FileName)
 
@@ -264,7 +262,7 @@ Partial Public Class frmMain
         End If
 
         If System.IO.File.Exists(sConfig) Then
-            Dim aDS As New DataSet
+            Dim aDS As DataSet
             Try
                 aDS = GetTable(sConfig)
             Catch
@@ -315,8 +313,7 @@ Partial Public Class frmMain
 
             End With
             If aDS.Tables.Contains("HEADERS") Then
-                Dim tmp As New DataTable
-                tmp = aDS.Tables("HEADERS")
+                Dim tmp As DataTable = aDS.Tables("HEADERS")
 
 
                 ' The grid is unbound before the shared header list is cleared and refilled,
@@ -356,8 +353,6 @@ Partial Public Class frmMain
 
         ' The returned path ends with a backslash, because callers append a file name
         ' directly.
-        Dim pPath As String = DataPath & "\LORVATROConsulting"
-
         DataPath = DataPath & "\LORVATROConsulting\ValvoLia\XML\"
 
         Return DataPath
@@ -535,7 +530,7 @@ Partial Public Class frmMain
 
     Private Sub btnPUT_myClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
-        Dim TagText As New TagControlClass
+        Dim TagText As TagControlClass
         ' The request body always comes from the tab at index 1, whichever tab is selected.
         TagText = DirectCast(tabControlSend.TabPages(1).Tag, TagControlClass)
 
@@ -579,8 +574,7 @@ Partial Public Class frmMain
         ' appended to the body text as "Name : Value" lines.
         If comMethod.Text = "OPTIONS" Then
             For I As Integer = 0 To aLORVATRO_R.Count - 1
-                Dim HTTPhead As New HTTPheaders
-                HTTPhead = aLORVATRO_R.Item(I)
+                Dim HTTPhead As HTTPheaders = aLORVATRO_R.Item(I)
                 sResp = sResp & HTTPhead.Name & " : " & HTTPhead.Value & ControlChars.CrLf
             Next
 
@@ -609,8 +603,7 @@ Partial Public Class frmMain
         ' The header name is compared case-insensitively, and the first match wins. The result
         ' is empty when no SOAPAction header exists.
         For I As Integer = 0 To aLORVATRO_H.Count - 1
-            Dim HTTPhead As New HTTPheaders
-            HTTPhead = aLORVATRO_H.Item(I)
+            Dim HTTPhead As HTTPheaders = aLORVATRO_H.Item(I)
             If HTTPhead.Name.ToUpper = "SOAPACTION" Then
                 que = HTTPhead.Value
                 Exit For

@@ -44,8 +44,7 @@ Partial Public Class frmMain
             OpenPrograms(fileXML)
             CloseReceived()
 
-            ds = New DataSet
-            Dim tb1 As New DataTable
+            Dim tb1 As DataTable
             saveFile = False
 
 
@@ -232,7 +231,7 @@ Partial Public Class frmMain
                             x.FileNameXML = CStr(row(UCase("tab_" & cTab.ToString & "FileNameXML")))
                         ElseIf cl.ToString = "tab_" & cTab.ToString & "FileNameXMLConfig" Then
 
-                            Dim tcc As New LORVATRO.UI.TagControlClass
+                            Dim tcc As LORVATRO.UI.TagControlClass
                             Dim FileNameXMLConfig As String
 
                             FileNameXMLConfig = CStr(row(UCase("tab_" & cTab.ToString & "FileNameXMLConfig")))
@@ -387,8 +386,7 @@ Partial Public Class frmMain
             ' Headers are replaced only when the file has a HEADERS table. Otherwise the
             ' previously loaded headers stay.
             If ds.Tables.Contains("HEADERS") Then
-                Dim x As New DataTable
-                x = ds.Tables("HEADERS")
+                Dim x As DataTable = ds.Tables("HEADERS")
 
                 ' The grid is unbound while the list is cleared and refilled, then rebound at the
                 ' end so it shows the new contents.
@@ -433,7 +431,7 @@ Partial Public Class frmMain
 
 
             Try
-                Dim tcc As New LORVATRO.UI.TagControlClass
+                Dim tcc As LORVATRO.UI.TagControlClass
                 ' A selected tab whose Tag is not a TagControlClass throws here, and the error is
                 ' only logged.
                 tcc = tabControlSend.SelectedTab.Tag ' ibjekt provider	na selected tabeli

@@ -156,8 +156,7 @@ Partial Public Class frmMain
         '-- Check if elem was opend
 
         For id = 0 To tabControlSend.TabCount - 1
-            Dim XMLTagSender As New LORVATRO.UI.TagControlClass
-            XMLTagSender = CType(tabControlSend.TabPages(id).Tag, LORVATRO.UI.TagControlClass)
+            Dim XMLTagSender As LORVATRO.UI.TagControlClass = CType(tabControlSend.TabPages(id).Tag, LORVATRO.UI.TagControlClass)
             If Not XMLTagSender Is Nothing Then
                 ' Paths are compared as exact strings. A match exits before the wait cursor is
                 ' set, so the cursor needs no reset.
@@ -611,8 +610,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub removeXML()
-        Dim _temp As New EPOtabPage
-        _temp = CType(tabControlSend.SelectedTab, Object)
+        Dim _temp As EPOtabPage = tabControlSend.SelectedTab
         'What kind of TabPage should be removed
 
 

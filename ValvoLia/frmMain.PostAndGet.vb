@@ -180,7 +180,6 @@ Partial Public Class frmMain
         ' In other modes the request is still saved and the received headers cleared, but nothing
         ' is sent.
         If Mode = eMode.HTTP_POST_GET Or Mode = eMode.SOAP Then
-            Dim x As DateTime = Now
             Send(False, False, bStore)
         End If
     End Sub
@@ -246,7 +245,7 @@ Partial Public Class frmMain
 
     Private Function LoadItem(ByVal FileName As String, ByRef Destination As String, ByRef Description As String) As Boolean
         Dim LorvatroConfigurationFile As New DataSet
-        Dim config As New DataTable
+        Dim config As DataTable
         Dim row As DataRow
 
         Try

@@ -72,7 +72,6 @@ Partial Public Class frmMain
 
             Dim i As Integer
 
-            Dim guGuid As Guid
             Dim _ColumnName As String
             Dim _Name As String
             Dim tc As TagControlClass
@@ -81,9 +80,9 @@ Partial Public Class frmMain
             Dim pagecontrol As LORVATROSourceControl
             Dim tPage As XMLEPOTab
 
-            ' NewGuid is shared and only reached through the empty guGuid variable. fileName is
-            ' ByRef, so the caller gets back the generated "config\config_<guid>.xml" path.
-            If fileName = "" Then fileName = Var.SharedVariables.WorkingDirectory & "config\config_" & guGuid.NewGuid().ToString & ".xml"
+            ' fileName is ByRef, so the caller gets back the generated
+            ' "config\config_<guid>.xml" path.
+            If fileName = "" Then fileName = Var.SharedVariables.WorkingDirectory & "config\config_" & Guid.NewGuid().ToString & ".xml"
 
             table.TableName = "Configuration"
             dataSet.DataSetName = "Store"
@@ -151,7 +150,6 @@ Partial Public Class frmMain
                     For i = 1 To Me.tabControlSend.TabPages.Count - 1
                         _ColumnName = Me.tabControlSend.TabPages(i).Name
                         .Columns.Add(_ColumnName)
-                        tc = New TagControlClass()
                         ' The Tag must hold a TagControlClass. If it is Nothing, tc.FileName
                         ' throws and the outer handler stops the loop.
                         tc = Me.tabControlSend.TabPages(i).Tag
@@ -207,7 +205,7 @@ Partial Public Class frmMain
                             ' A fresh GUID is used on every save, so each save writes new response
                             ' files under WorkingDirectory\XML\<LogDirectory>\ and older ones are
                             ' left in place.
-                            _Name = "Response_" & guGuid.NewGuid().ToString
+                            _Name = "Response_" & Guid.NewGuid().ToString
                             'uses random number for creation new file name as the request a response.
                             _Name = Var.SharedVariables.WorkingDirectory & "XML\" & Me.LogDirectory & "\" & _Name & ".xml"
 
@@ -217,9 +215,7 @@ Partial Public Class frmMain
 
                             'uloz obsah zalozky
                             Try
-                                tPage = New XMLEPOTab()
                                 pagecontrol = New LORVATROSourceControl
-                                pagecontrol.eTabType = enmTabType.ReceivedControl
                                 ' Controls(0) must exist. If it does not, the inner handler logs
                                 ' an alert and the column added above keeps only the file name.
                                 pagecontrol = Me.tabControlReceived.TabPages.Item(i).Controls.Item(0)
@@ -267,7 +263,7 @@ Partial Public Class frmMain
 
             'store configuration options application - including lokal directories.
 
-            Dim OptionsTable As DataTable = New DataTable
+            Dim OptionsTable As DataTable
             ' Only row 0 of the options table is copied. If GetTable1 returns no rows, Rows(0)
             ' throws, and the outermost handler ends the save without writing the file and passes
             ' the error on to the caller.
@@ -353,8 +349,6 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles btnOpenConfig.myClick
-        Dim colLORVATROOpen As New ArrayList
-        Dim colLORVATROAllTab As New ArrayList
 
         Try
 
@@ -514,8 +508,7 @@ Partial Public Class frmMain
             ' constrСkcia protokolu
             Dim soapActionFound As Boolean = False
             For i As Integer = 0 To Me.aLORVATRO_H.Count - 1
-                Dim myH As New ZensaLin.HTTPheaders()
-                myH = aLORVATRO_H(i)
+                Dim myH As ZensaLin.HTTPheaders = aLORVATRO_H(i)
 
                 ' The SOAPACTION match ignores case, and an existing METHOD header is forced to
                 ' POST.
@@ -682,7 +675,6 @@ Partial Public Class frmMain
                 Try
                     dl = False
                     For i As Integer = 0 To Me.aLORVATRO_H.Count - 1
-                        h = New ZensaLin.HTTPheaders()
                         h = aLORVATRO_H(i)
                         ' Only a header named exactly "ContentLength" is updated, since this
                         ' comparison is case-sensitive.

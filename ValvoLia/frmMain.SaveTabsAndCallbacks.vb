@@ -25,14 +25,13 @@ Partial Public Class frmMain
         Dim fName As String
         Dim i As Integer
         Dim tString As String
-        Dim myTag As New TagControlClass
+        Dim myTag As TagControlClass
         Try
             For i = 0 To tabControlReceived.TabPages.Count - 1
                 If tabControlReceived.TabPages(i).Name <> received_tab__0.Name Then
                     Try
                         bRemoveFileAfterOpen = False
                         tString = tabControlReceived.TabPages(i).Text
-                        myTag = New TagControlClass
                         ' A tag that is missing or not a TagControlClass makes the cast or the
                         ' FileName read throw, and the tab is then treated as "CLEAR".
                         Try
@@ -102,7 +101,6 @@ Partial Public Class frmMain
         End Try
         Dim dlgKind As dlgType
         Dim dr As LORVATRO.UI.LORVATROSourceControl
-        Dim tabN As TabPage
         Try
             ' An empty option falls back to the folder of the last successful save.
             If initialPath.Length = 0 Then initialPath = OpenConfigurationFileDialogLastPath
@@ -120,7 +118,6 @@ Partial Public Class frmMain
             If Not newFileName Is Nothing AndAlso newFileName.Length > 0 Then
                 ' Only a non-empty chosen name updates the remembered folder.
                 OpenConfigurationFileDialogLastPath = Path.GetDirectoryName(newFileName)
-                tabN = New TabPage
                 Try
                     dr.SaveSTREAM1(newFileName)
                     AddInfoText("Response was writen to to file :" + newFileName, Now, Now, "true")
@@ -255,7 +252,7 @@ Partial Public Class frmMain
         Dim bRemoveFileAfterOpen As Boolean
         Dim fName As String
         Dim tString As String
-        Dim myTag As New TagControlClass
+        Dim myTag As TagControlClass
         Dim strname As String
         Dim eSource As LORVATROSourceControl
         Try
@@ -264,7 +261,6 @@ Partial Public Class frmMain
                 Try
                     bRemoveFileAfterOpen = False
                     tString = tabControlSend.SelectedTab.Text
-                    myTag = New TagControlClass
                     Try
                         myTag = CType(tabControlSend.SelectedTab.Tag, TagControlClass)
                         fName = myTag.FileName
@@ -423,10 +419,7 @@ Partial Public Class frmMain
             '1. Add headers for recieved message
             aLORVATRO_R = pLORVATRO_R
             Me.MakeHeaders_R_Look()
-            Dim toDate As Date
             'Show request in tabs
-            toDate = Now
-            Dim bothtabs As Boolean = False
             Dim nTABS As Integer = tabControlReceived.TabCount
             'Create new Tab
             Dim myTab As LORVATRO.UI.EPOtabPage
@@ -472,7 +465,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub CreateNewReceivedTab(ByVal text As String, ByVal httpText As String, ByVal NameTab As String, Optional ByVal pLORVATRO_R As System.Collections.ArrayList = Nothing)
-        Dim h As New ZensaLin.HTTPheaders
+        Dim h As ZensaLin.HTTPheaders
         Dim count As Integer = Me.tabControlReceived.TabPages.Count
         Dim myTab As LORVATRO.UI.EPOtabPage
         myTab = New LORVATRO.UI.EPOtabPage
@@ -528,7 +521,6 @@ Partial Public Class frmMain
         myTextbox.Text = text
         If Not pLORVATRO_R Is Nothing Then
             For i = 0 To pLORVATRO_R.Count - 1
-                h = New ZensaLin.HTTPheaders()
                 h = CType(pLORVATRO_R(i), ZensaLin.HTTPheaders)
                 ' The header name is compared case-insensitively, but "xml" and "json" are
                 ' searched case-sensitively in the value, and each Content-Type entry in the list
@@ -622,7 +614,6 @@ Partial Public Class frmMain
         Dim filename As String
         Dim count As Integer
         Dim initialPath As String
-        Dim myinfo As cnet.LORVATROInfo
         Dim tot As String = ""
         Try
             initialPath = options.returnValue("savetxtLog", LocalSetting)
@@ -632,7 +623,6 @@ Partial Public Class frmMain
         filename = Me.DLGsave(dlgType.txt, initialPath, "log_program_" & Now.ToLongDateString & ".txt")
         ' A Nothing file name ends the export without writing anything.
         If filename Is Nothing Then Exit Sub
-        myinfo = New cnet.LORVATROInfo()
         tot = ""
         For count = 0 To lstInfo.Items.Count - 1
 

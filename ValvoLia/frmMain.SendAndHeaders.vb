@@ -231,15 +231,13 @@ Partial Public Class frmMain
                     ' The share counts every page, page 0 included: with 4 pages, 3 files are sent
                     ' and each gets Round(100 / 4) = 25.
                     prBarValue = Math.Round(100 / tabControlSend.TabPages.Count, 0)
-                    Dim MyCtl As New TagControlClass()
-                    MyCtl = CType(tabControlSend.TabPages(iii).Tag, TagControlClass)
+                    Dim MyCtl As TagControlClass = CType(tabControlSend.TabPages(iii).Tag, TagControlClass)
                     myFile = MyCtl.FileName
                     SendFile(myFile, iii - 1, createTabs, bStore)
                 Next
             Else
                 prBarValue = 100
-                Dim MyCtl As New TagControlClass()
-                MyCtl = CType(tabControlSend.SelectedTab.Tag, TagControlClass)
+                Dim MyCtl As TagControlClass = CType(tabControlSend.SelectedTab.Tag, TagControlClass)
                 ' A page without a Tag, or with a Tag that has no FileName, holds a request that
                 ' was never saved.
                 If MyCtl Is Nothing Then
@@ -427,7 +425,6 @@ Partial Public Class frmMain
         ' Every entry with the same name, matched case-sensitively, gets the new value; a new
         ' header is added only when none matches.
         For i = 0 To aLORVATRO_H.Count - 1
-            header = New HTTPheaders
             header = aLORVATRO_H.Item(i)
             If header.Name = name Then
                 header.Value = value

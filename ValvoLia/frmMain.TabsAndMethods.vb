@@ -411,7 +411,6 @@ Partial Public Class frmMain
                 ' A header whose name is "METHOD" in any case gets the chosen method text; all
                 ' other headers are written back unchanged.
                 For I As Integer = 0 To aLORVATRO_H.Count - 1
-                    myHeaders = New ZensaLin.HTTPheaders
                     myHeaders = CType(aLORVATRO_H.Item(I), ZensaLin.HTTPheaders)
 
 
@@ -487,8 +486,7 @@ Partial Public Class frmMain
 
                 ' The configuration tied to the tab that is now selected is reloaded, so the
                 ' header and URL state follow the visible request.
-                Dim tcc As New LORVATRO.UI.TagControlClass
-                tcc = tabControlSend.SelectedTab.Tag
+                Dim tcc As LORVATRO.UI.TagControlClass = tabControlSend.SelectedTab.Tag
                 If tcc.FileNameConfig <> "" Then
                     LoadFromConfigurationFile(tcc.FileNameConfig)
 
@@ -513,8 +511,7 @@ Partial Public Class frmMain
             ' The response file is deleted before the tab is disposed, while its Tag can still be
             ' read. A failed delete is only logged and the tab is removed anyway.
             Try
-                Dim tcc As New LORVATRO.UI.TagControlClass
-                tcc = tabControlReceived.SelectedTab.Tag
+                Dim tcc As LORVATRO.UI.TagControlClass = tabControlReceived.SelectedTab.Tag
                 System.IO.File.Delete(tcc.FileName)
             Catch ex As Exception
                 Debug.WriteLine(Err.Description)
@@ -801,7 +798,6 @@ Partial Public Class frmMain
         FileName = Me.DLGsave(dlgType.txt, FileName, "log_program_" & Now.ToLongDateString & ".txt")
         If FileName Is Nothing Then Exit Sub
 
-        Dim xx As LORVATROInfo = New LORVATROInfo
 
         toWrite = ""
         Dim xx1 As System.IO.StreamWriter

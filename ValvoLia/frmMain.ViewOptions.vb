@@ -16,7 +16,6 @@ Partial Public Class frmMain
         Dim proxyPass As String
         Dim proxyUser As String
         Dim useFireWall As Boolean
-        Dim LORVATRO_WSDL As New TelreDor.CreateWSDL
         Dim soap As Boolean = False
         http = New ZensaLin.HTTP
 
@@ -358,8 +357,8 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub TimerChange_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimerChange.Tick
 
-        Dim selectTabSend As New TabPage 'obtenemos la pestana q teniamos activa en el sendTabControl
-        Dim selectTabReceive As New TabPage
+        Dim selectTabSend As TabPage 'obtenemos la pestana q teniamos activa en el sendTabControl
+        Dim selectTabReceive As TabPage
         Dim textEditor As LORVATRO.UI.LORVATROSourceControl
         Dim textEditorReceive As LORVATRO.UI.LORVATROSourceControl
 

@@ -21,9 +21,6 @@ Public Class frmWSDLSamples
 
 
     Private Sub frmWSDLSamples_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim Destination As String = ""
-        Dim Description As String = ""
-        Dim xd As New System.Xml.XmlDocument()
         Dim SSL As Boolean = False
 
         Dim aParams As New ArrayList
@@ -115,7 +112,7 @@ Public Class frmWSDLSamples
 
     Private Function LoadItem(ByVal FileName As String, ByRef Destination As String, ByRef Description As String) As Boolean
         Dim setData As New DataSet
-        Dim dt As New DataTable
+        Dim dt As DataTable
         Dim dr As DataRow
 
         Try
