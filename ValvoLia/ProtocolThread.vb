@@ -168,7 +168,7 @@ Public Class ProtocolThread
         Try
             'Get result
             Dim dirPath = uriAdd.AbsolutePath
-            If (uriAdd.Segments(uriAdd.Segments.Length - 1).ToString.IndexOf(".") <> -1) Then
+            If (uriAdd.Segments(uriAdd.Segments.Length - 1).IndexOf(".") <> -1) Then
                 dirPath = ""
                 For I As Integer = 0 To uriAdd.Segments.Length - 2
                     dirPath += uriAdd.Segments(I)

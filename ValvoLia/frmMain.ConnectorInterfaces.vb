@@ -261,11 +261,11 @@ Partial Public Class frmMain
 
 
                 dexc.URL = urlAddress
-                dexc.User = txtUsername.Text 'DEV note make sure that you set username and password from controls
+                dexc.User = txtUsername.Text
                 dexc.Password = txtPassword.Text
                 ' The timeout is handed over as text, already limited to 1 to 15032 by
                 ' numTimeout_TextChanged.
-                dexc.Timeout = numTimeout.Text.ToString
+                dexc.Timeout = numTimeout.Text
 
                 Dim n As Integer
                 ' Header names are compared case-insensitively. If a header appears more than
@@ -372,9 +372,9 @@ Partial Public Class frmMain
         Dim dexc As VELVAFEN.frmEXC = New VELVAFEN.frmEXC
 
         dexc.URL = txtURL.Text
-        dexc.User = txtUsername.Text 'DEV note make sure that you set username and password from controls
+        dexc.User = txtUsername.Text
         dexc.Password = txtPassword.Text
-        dexc.Timeout = numTimeout.Text.ToString
+        dexc.Timeout = numTimeout.Text
 
         Dim aHeaderTMP As ZensaLin.HTTPheaders
 

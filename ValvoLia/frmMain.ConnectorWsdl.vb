@@ -398,8 +398,8 @@ Partial Public Class frmMain
             Dim DQ As Char = Chr(&H22)
             ' These match empty namespace attributes, which are stripped from the generated WSDL
             ' below.
-            Dim ns1 As String = "xmlns:tns=" & Chr(&H22) & Chr(&H22)
-            Dim ns2 As String = "targetNamespace=" & Chr(&H22) & Chr(&H22)
+            Dim ns1 As String = "xmlns:tns=" & DQ & DQ
+            Dim ns2 As String = "targetNamespace=" & DQ & DQ
 
             ' reparse XML to WSDL pattern
             Request = objWsdlBuilder.ReparseXMLtoWSDLPattern(Request, True)
@@ -607,8 +607,8 @@ Partial Public Class frmMain
 
             'header namespace replace
             Dim DQ As Char = Chr(&H22)
-            Dim ns1 As String = "xmlns:tns=" & Chr(&H22) & Chr(&H22)
-            Dim ns2 As String = "targetNamespace=" & Chr(&H22) & Chr(&H22)
+            Dim ns1 As String = "xmlns:tns=" & DQ & DQ
+            Dim ns2 As String = "targetNamespace=" & DQ & DQ
 
             ' reparse XML to WSDL pattern
             Request = objWsdlBuilder.ReparseXMLtoWSDLPattern(Request, True)

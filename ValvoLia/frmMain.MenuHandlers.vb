@@ -399,12 +399,12 @@ Partial Public Class frmMain
             ' gives .txt. A new GUID names every file, so earlier responses are never
             ' overwritten.
             If ResponseText.ToUpper.IndexOf("<?XML VERSION") > -1 Then
-                fName = GetWorkingDirectory() & FileName.ToString & ".xml"
+                fName = GetWorkingDirectory() & FileName & ".xml"
             Else
                 If ResponseText.ToUpper.IndexOf("<BODY>") > -1 AndAlso ResponseText.ToUpper.IndexOf("<HEAD>") > -1 Then
-                    fName = GetWorkingDirectory() & FileName.ToString & ".html"
+                    fName = GetWorkingDirectory() & FileName & ".html"
                 Else
-                    fName = GetWorkingDirectory() & FileName.ToString & ".txt"
+                    fName = GetWorkingDirectory() & FileName & ".txt"
                 End If
             End If
 

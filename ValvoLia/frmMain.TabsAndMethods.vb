@@ -106,7 +106,7 @@ Partial Public Class frmMain
                 If myText Is Nothing Then source1.Text = ""
                 If Not myText Is Nothing Then
 
-                    source1.Text = myText.ToString()
+                    source1.Text = myText
 
                     source1.FormatXML1(FormatSpecial)
                 End If
@@ -165,7 +165,7 @@ Partial Public Class frmMain
                 If myText Is Nothing Then source1.Text = ""
                 If Not myText Is Nothing Then
 
-                    source1.Text = myText.ToString()
+                    source1.Text = myText
 
                     source1.FormatXML1(FormatSpecial)
                 End If

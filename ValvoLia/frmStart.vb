@@ -15,7 +15,7 @@ Public Class frmStart
         ' the labels painted and makes only the form's background see-through.
         Me.BackColor = Color.FromArgb(222, 222, 222)
         Me.TransparencyKey = Color.FromArgb(222, 222, 222)
-        lblVersion.Text = CStr(Var.SharedVariables.VersionMajor & "." & Var.SharedVariables.VersionMinor & "." & Var.SharedVariables.Build)
+        lblVersion.Text = Var.SharedVariables.VersionMajor & "." & Var.SharedVariables.VersionMinor & "." & Var.SharedVariables.Build
         ' Handles pending messages so the splash paints before Load returns.
         Application.DoEvents()
     End Sub
