@@ -273,7 +273,7 @@ Public Class EPObutton
         bCanOpen = False
         RaiseEvent myClick(sender, e)
     End Sub
-    Private Sub UserControl3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Click
+    Private Sub EPObutton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Click
         bCanOpen = False
         RaiseEvent myClick(sender, e)
     End Sub

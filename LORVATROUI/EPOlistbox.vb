@@ -48,7 +48,7 @@ Partial Public Class EPOlistbox
     ''' <summary>
     ''' Each repaint redraws the rounded frame with the current colour and pRatio.
     ''' </summary>
-    Private Sub group_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
+    Private Sub EPOlistbox_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         Me.DrawElipse(pColor, pRatio)
     End Sub
 

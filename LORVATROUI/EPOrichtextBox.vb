@@ -75,7 +75,7 @@ Public Class EPOrichtextBox
     ''' pass the test in rtx_TextChanged raise it.
     ''' </summary>
     Public Shared Event TextChangedLORVATRO As TextChangedLORVATROEventHandler
-    Private Sub EPOtextbox_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rtx.Enter
+    Private Sub rtx_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rtx.Enter
 
     End Sub
 
@@ -87,7 +87,7 @@ Public Class EPOrichtextBox
 
     End Sub
 
-    Private Sub EPOtextbox_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rtx.Leave
+    Private Sub rtx_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rtx.Leave
         pActive = False
         rtx.BackColor = EPOcolors.background(EPOcolors.enm.unactive)
         ChangeColors()
@@ -95,7 +95,7 @@ Public Class EPOrichtextBox
         DrawElipse(EPOcolors.background(EPOcolors.enm.unactive), pRatio)
     End Sub
 
-    Private Sub LORVATRORichtextBox_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles rtx.KeyDown
+    Private Sub rtx_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles rtx.KeyDown
 
         If e.KeyCode = Keys.F3 Then
             showFind()
@@ -334,7 +334,7 @@ salir:
     Private Sub CreateColor(ByVal myPattern As String, ByVal myColor As Color, ByVal myBold As Boolean)
         'Creates a color for a pattern
         Dim myStart As Integer = 0
-        Dim myLate As Integer = 0
+        Dim matchLength As Integer = 0
 
         Dim auxText As String = rtx.Text
         While myStart > -1
@@ -344,19 +344,19 @@ salir:
             End If
             auxText = rtx.Text.Substring(myStart)
             Dim rgx As Regex = New Regex(myPattern)
-            Dim tokens As String = System.Text.RegularExpressions.Regex.Match(auxText, myPattern).Value
-            myStart = rtx.Find(tokens, myStart, RichTextBoxFinds.MatchCase)
-            myLate = tokens.Length
+            Dim myMatch As String = System.Text.RegularExpressions.Regex.Match(auxText, myPattern).Value
+            myStart = rtx.Find(myMatch, myStart, RichTextBoxFinds.MatchCase)
+            matchLength = myMatch.Length
             If (myStart = -1) Then
                 Exit Sub
             End If
-            rtx.Select(myStart, myLate)
+            rtx.Select(myStart, matchLength)
             rtx.SelectionColor = myColor
             If (myBold = True) Then
                 rtx.SelectionFont = New Font("Arial", 8, FontStyle.Bold)
             End If
-            myStart = myStart + (myLate + 1)
-            If myLate > rtx.Text.Length Then
+            myStart = myStart + (matchLength + 1)
+            If matchLength > rtx.Text.Length Then
                 myStart = -1
             End If
         End While
@@ -528,7 +528,7 @@ salir:
 
         Dim brushColor2 As New SolidBrush(Color.White)
         Dim brushColor3 As New SolidBrush(Color.Black)
-        Dim pcolor As IntPtr = New IntPtr()
+        Dim hwnd As IntPtr = New IntPtr()
         Dim fWidth As Double
         ' Corner diameter example: height 416 with ratio 3 gives 12.48 px. An inset with
         ' depression 4 gives 16.64 px. The doubles are converted to Integer when the Rectangles
@@ -537,9 +537,9 @@ salir:
         Dim X As Double = Me.Width - fWidth
         Dim Y As Double = Me.Height - fWidth
         Dim depresioninY As Double = Me.Height * depression / 100
-        pcolor = Me.Handle
+        hwnd = Me.Handle
         ' Drawing goes straight to the window handle, so the next repaint of that area covers it.
-        Dim g As Graphics = Graphics.FromHwnd(pcolor)
+        Dim g As Graphics = Graphics.FromHwnd(hwnd)
         Dim rect1 As New Rectangle(0 + depresioninY, 0 + depresioninY, fWidth, fWidth)
         ' Four corner circles plus three rectangles together fill the rounded panel.
         g.FillPie(brushColor, rect1, 0, 360)

@@ -197,7 +197,7 @@ Partial Public Class EPOrichtextBoxXML2
 
 #Region "EPOtextbox"
 
-    Private Sub EPOtextbox_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rtx.Enter
+    Private Sub rtx_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rtx.Enter
 
     End Sub
 
@@ -205,7 +205,7 @@ Partial Public Class EPOrichtextBoxXML2
 
     End Sub
 
-    Private Sub EPOtextbox_Leave(sender As Object, e As EventArgs) Handles rtx.Leave
+    Private Sub rtx_Leave(sender As Object, e As EventArgs) Handles rtx.Leave
         ' Leaving the box marks it inactive and repaints the frame in the inactive background.
         pActive = False
         rtx.BackColor = EPOcolors.background(EPOcolors.enm.unactive)
@@ -213,7 +213,7 @@ Partial Public Class EPOrichtextBoxXML2
         DrawElipse(EPOcolors.background(EPOcolors.enm.unactive), CByte(pRatio), 0)
     End Sub
 
-    Private Sub LORVATRORichtextBox_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles rtx.KeyDown
+    Private Sub rtx_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles rtx.KeyDown
         If e.KeyCode = Keys.F3 Then
             ShowFind(Me.Name, rtx.Name, False)
         ElseIf Windows.Forms.Control.ModifierKeys = Keys.Control And e.KeyCode = Keys.Space Then
@@ -612,7 +612,7 @@ Partial Public Class EPOrichtextBoxXML2
         ' When RaiseEventTextChanged is True, all updates are skipped: line numbers, source
         ' detection and the event.
         If bInitialite = False Then
-            Dim tmp = UCase(Me.Name)
+            Dim upperName = UCase(Me.Name)
             ChangePosition()
             updateNumberLabel()
             rtx.DetectUrls = False
@@ -620,7 +620,7 @@ Partial Public Class EPOrichtextBoxXML2
             ' The event is Shared, so subscribers receive it from every instance. It is raised
             ' only for controls named RTXTSEND... or EPORICHTEXTBOX1, compared upper-cased so
             ' the case of the name does not matter.
-            If tmp.StartsWith("RTXTSEND") Or tmp = "EPORICHTEXTBOX1" Then
+            If upperName.StartsWith("RTXTSEND") Or upperName = "EPORICHTEXTBOX1" Then
                 RaiseEvent TextChangedLORVATRO(e, rtx.Text)
             End If
         End If

@@ -789,13 +789,13 @@ Partial Public Class EPOrichtextBoxXML2
     End Sub
 
     Private Sub SaveSelectedBase64IntoFileToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveSelectedBase64IntoFileToolStripMenuItem.Click
-        Dim OFD As New SaveFileDialog
-        OFD.AddExtension = True
-        If OFD.ShowDialog <> Windows.Forms.DialogResult.OK Then
+        Dim saveDialog As New SaveFileDialog
+        saveDialog.AddExtension = True
+        If saveDialog.ShowDialog <> Windows.Forms.DialogResult.OK Then
         Else
             ' The selected Base64 text is decoded and written to the chosen file. Cancelling does
             ' nothing.
-            WELRETRO.SHAREDFUNCTION.SAVEBASE64TOFILE(rtx.SelectedText, OFD.FileName)
+            WELRETRO.SHAREDFUNCTION.SAVEBASE64TOFILE(rtx.SelectedText, saveDialog.FileName)
         End If
     End Sub
 

@@ -72,7 +72,7 @@ Partial Public Class EPOrichtextBoxXML2
         Me.SplitContainer2.Panel2Collapsed = True
     End Sub
 
-    Private Sub EPOrichtextBox_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub EPOrichtextBoxXML2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Me.BackColor = EPOcolors.backColorControls
         Me.SplitContainer3.Panel2Collapsed = True

@@ -202,7 +202,7 @@ Public Class EPOtextbox
         DrawElipse(pColor, CType(pRatio, Byte), 0)
     End Sub
 
-    Private Sub TextBox1_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TextBox.MouseMove
+    Private Sub TextBox_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TextBox.MouseMove
     End Sub
     Private Sub TextBox_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox.Enter
     End Sub

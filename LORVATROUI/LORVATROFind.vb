@@ -18,7 +18,7 @@ Public Class LORVATROFind
 
     Public Event myFileNameChanged(ByVal sender As Object, ByVal e As System.EventArgs)
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFind.Click
+    Private Sub btnFind_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFind.Click
         ' pType starts at OpenFolder, the enum's zero value, until Type is set.
         If Type = eAction.OpenFile Then
             OpenFileDialog()
@@ -106,30 +106,30 @@ Public Class LORVATROFind
     End Property
 
     Private Sub SaveFileDialog()
-        Dim myWebBrowse As New SaveFileDialog
+        Dim dlg As New SaveFileDialog
 
-        myWebBrowse.CheckFileExists = False
-        myWebBrowse.CheckPathExists = True
-        myWebBrowse.AddExtension = True
+        dlg.CheckFileExists = False
+        dlg.CheckPathExists = True
+        dlg.AddExtension = True
 
-        myWebBrowse.DefaultExt = pDefaultExt.TrimStart("*"c, "."c)
+        dlg.DefaultExt = pDefaultExt.TrimStart("*"c, "."c)
         ' With the default "*.xsd", this gives "files (*.xsd)|*.xsd|All files (*.*)|*.*". A
         ' DefaultExt containing "|" would break the pattern pairs that the Filter property
         ' requires.
-        myWebBrowse.Filter = "files (" & pDefaultExt & ")|" & pDefaultExt & "|All files (*.*)|*.*"
+        dlg.Filter = "files (" & pDefaultExt & ")|" & pDefaultExt & "|All files (*.*)|*.*"
 
         If Not InitDir Is Nothing Then
-            myWebBrowse.InitialDirectory = InitDir
+            dlg.InitialDirectory = InitDir
         End If
 
         ' Cancel leaves the current path and text untouched.
-        If Not (myWebBrowse.ShowDialog() = Windows.Forms.DialogResult.OK) Then
+        If Not (dlg.ShowDialog() = Windows.Forms.DialogResult.OK) Then
             Exit Sub
         End If
 
         ' The FileName setter already writes the text box, and setting the same text again does
         ' not raise TextChanged.
-        FileName = myWebBrowse.FileName
+        FileName = dlg.FileName
         txtFind.Text = FileName
     End Sub
 
@@ -146,28 +146,28 @@ Public Class LORVATROFind
         End If
     End Sub
     Private Sub OpenFileDialog()
-        Dim myWebBrowse As New OpenFileDialog
+        Dim dlg As New OpenFileDialog
 
-        myWebBrowse.CheckFileExists = True
-        myWebBrowse.CheckPathExists = True
-        myWebBrowse.AddExtension = True
+        dlg.CheckFileExists = True
+        dlg.CheckPathExists = True
+        dlg.AddExtension = True
 
-        myWebBrowse.DefaultExt = pDefaultExt
-        myWebBrowse.Filter = "files (" & pDefaultExt & ")|" & pDefaultExt & "|All files (*.*)|*.*"
+        dlg.DefaultExt = pDefaultExt
+        dlg.Filter = "files (" & pDefaultExt & ")|" & pDefaultExt & "|All files (*.*)|*.*"
         If Not InitDir Is Nothing Then
-            myWebBrowse.InitialDirectory = InitDir
+            dlg.InitialDirectory = InitDir
         End If
 
-        If Not (myWebBrowse.ShowDialog() = Windows.Forms.DialogResult.OK) Then
+        If Not (dlg.ShowDialog() = Windows.Forms.DialogResult.OK) Then
             Exit Sub
         End If
 
         ' When the chosen file is missing, a message is shown and the current path stays as it
         ' was.
-        If Not System.IO.File.Exists(myWebBrowse.FileName) Then
+        If Not System.IO.File.Exists(dlg.FileName) Then
             Dim ss As New msgboxLORVATRO(msgboxLORVATRO.dlg.err, "File doesn´t exists.", "File is missing", "", "")
         Else
-            FileName = myWebBrowse.FileName
+            FileName = dlg.FileName
             txtFind.Text = FileName
         End If
 
@@ -212,11 +212,11 @@ Public Class LORVATROFind
             pInitDir = value
         End Set
     End Property
-    Private Sub EPOtextbox_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtFind.Enter
+    Private Sub txtFind_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtFind.Enter
         txtFind.BackColor = EPOcolors.background(EPOcolors.enm.active)
         DrawElipse(EPOcolors.background(EPOcolors.enm.active), pRatio)
     End Sub
-    Private Sub EPOtextbox_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtFind.Leave
+    Private Sub txtFind_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtFind.Leave
         txtFind.BackColor = EPOcolors.background(EPOcolors.enm.unactive)
         DrawElipse(EPOcolors.background(EPOcolors.enm.unactive), pRatio)
     End Sub
@@ -229,7 +229,7 @@ Public Class LORVATROFind
         End Set
     End Property
 
-    Private Sub EPOtxtFind_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove
+    Private Sub LORVATROFind_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove
         If Me.BackColor.GetHashCode.Equals(EPOcolors.background(EPOcolors.enm.active).GetHashCode) Then Exit Sub
 
     End Sub

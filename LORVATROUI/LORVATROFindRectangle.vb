@@ -23,7 +23,7 @@ Public Class LORVATROFindRectangle
     ''' Type defaults to OpenFolder, the first enum member, until it is set; a value outside the
     ''' enum does nothing.
     ''' </summary>
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFind.Click
+    Private Sub btnFind_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFind.Click
         If Type = eAction.OpenFile Then
             OpenFileDialog()
         ElseIf Type = eAction.OpenFolder Then
@@ -133,15 +133,15 @@ Public Class LORVATROFindRectangle
         End Set
     End Property
 
-    Private Sub EPOtextbox_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtFind.Enter
+    Private Sub txtFind_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtFind.Enter
 
     End Sub
 
-    Private Sub EPOtextbox_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtFind.Leave
+    Private Sub txtFind_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtFind.Leave
 
     End Sub
 
-    Private Sub EPOtxtFind_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove
+    Private Sub LORVATROFindRectangle_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove
         If Me.BackColor.GetHashCode <> EPOcolors.background(EPOcolors.enm.active).GetHashCode Then
 
         End If

@@ -158,7 +158,7 @@ Partial Public Class LORVATROMaskedTextBoxRC
 
     End Sub
 
-    Private Sub EPOtextbox_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub LORVATROMaskedTextBoxRC_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         TextBox.Text = Me.Text
 
         TextBox.BackColor = pColor
@@ -206,7 +206,7 @@ Partial Public Class LORVATROMaskedTextBoxRC
     End Property
 
 
-    Private Sub MaskedTextBox1_MaskInputRejected(ByVal sender As Object, ByVal e As System.Windows.Forms.MaskInputRejectedEventArgs) Handles TextBox.MaskInputRejected
+    Private Sub TextBox_MaskInputRejected(ByVal sender As Object, ByVal e As System.Windows.Forms.MaskInputRejectedEventArgs) Handles TextBox.MaskInputRejected
 
     End Sub
 

@@ -133,7 +133,7 @@ Public Class LORVATROMaskedTextBoxSuma
         MyBase.OnTextChanged(e)
     End Sub
 
-    Private Sub EPOtextbox_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub LORVATROMaskedTextBoxSuma_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         TextBox.Text = Me.Text
         TextBox.BackColor = pColor
         Dim rect As New Point
@@ -177,7 +177,7 @@ Public Class LORVATROMaskedTextBoxSuma
         End Set
     End Property
 
-    Private Sub MaskedTextBox1_MaskInputRejected(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MaskInputRejectedEventArgs) Handles TextBox.MaskInputRejected
+    Private Sub TextBox_MaskInputRejected(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MaskInputRejectedEventArgs) Handles TextBox.MaskInputRejected
 
     End Sub
 End Class

@@ -133,7 +133,7 @@ Public Class LORVATROMaskedTextBoxTel
         MyBase.OnTextChanged(e)
     End Sub
 
-    Private Sub EPOtextbox_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub LORVATROMaskedTextBoxTel_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         TextBox.Text = Me.Text
         TextBox.BackColor = pColor
         Dim rect As New Point
@@ -174,7 +174,7 @@ Public Class LORVATROMaskedTextBoxTel
         End Set
     End Property
 
-    Private Sub MaskedTextBox1_MaskInputRejected(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MaskInputRejectedEventArgs) Handles TextBox.MaskInputRejected
+    Private Sub TextBox_MaskInputRejected(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MaskInputRejectedEventArgs) Handles TextBox.MaskInputRejected
 
     End Sub
 End Class

@@ -138,7 +138,7 @@ Public Class LORVATROMaskedTime
         MyBase.OnTextChanged(e)
     End Sub
 
-    Private Sub EPOtextbox_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub LORVATROMaskedTime_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         TextBox.Text = Me.Text
         TextBox.BackColor = pColor
         Dim myDimension As New Point
@@ -178,6 +178,6 @@ Public Class LORVATROMaskedTime
         End Set
     End Property
 
-    Private Sub MaskedTextBox1_MaskInputRejected(ByVal sender As Object, ByVal e As MaskInputRejectedEventArgs) Handles TextBox.MaskInputRejected
+    Private Sub TextBox_MaskInputRejected(ByVal sender As Object, ByVal e As MaskInputRejectedEventArgs) Handles TextBox.MaskInputRejected
     End Sub
 End Class

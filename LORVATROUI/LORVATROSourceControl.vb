@@ -393,17 +393,17 @@ Public Class LORVATROSourceControl
 
     Public Function Save1() As String
         Dim savefile As New SaveFileDialog
-        Dim lastdotxml As String = ""
+        Dim defaultFileName As String = ""
         If Me.FileNameCaption.Length = 0 Then
             savefile.DefaultExt = "*.xml"
         Else
-            lastdotxml = Me.FileNameCaption
+            defaultFileName = Me.FileNameCaption
         End If
         ' Example: caption "order....xml" with type json becomes "order.xml" and then
         ' "order.json". The extension always follows eXMLType.
-        lastdotxml = lastdotxml.Replace("....", ".")
-        lastdotxml = Path.GetFileNameWithoutExtension(lastdotxml) & "." & Me.eXMLType.ToString()
-        savefile.FileName = lastdotxml
+        defaultFileName = defaultFileName.Replace("....", ".")
+        defaultFileName = Path.GetFileNameWithoutExtension(defaultFileName) & "." & Me.eXMLType.ToString()
+        savefile.FileName = defaultFileName
         savefile.Filter = "XML files (*.xml)|*.xml;|JSON files (*.json)|*.json;|Text files (*.txt)|*.txt;|Html files (*.html)|*.html;|Wsdl files (*.wsdl)|*.wsdl;|Xsd files (*.xsd)|*.xsd;|All files (*.*)|*.*"
         savefile.DefaultExt = "." & Me.eXMLType.ToString()
         ' FilterIndex is 1-based and follows the order of the filter list above.
@@ -509,36 +509,36 @@ Public Class LORVATROSourceControl
 
             ' Writes default options when the file is absent.
             If Not IO.File.Exists(newfile) Then
-                Dim tempc As String
-                Dim comments As String
-                tempc = """"
-                comments = "<?xml version=" & tempc & "1.0" & tempc & " standalone=" & tempc & "yes" & tempc & "?>"
-                comments = comments & "<OPTIONS>"
-                comments = comments & "  <SAVE />"
-                comments = comments & "     <saveMode>1</saveMode>"
-                comments = comments & "     <savetxtfireHost />"
-                comments = comments & "     <savetxtproxyPass />"
-                comments = comments & "     <Label9 />"
-                comments = comments & "     <saveChboxUseFireWall>False</saveChboxUseFireWall>"
-                comments = comments & "     <Label7>False</Label7>"
-                comments = comments & "     <Label8>False</Label8>"
-                comments = comments & "     <savetxtproxyUser />"
-                comments = comments & "     <savechboxShowResponseExcel>False</savechboxShowResponseExcel>"
-                comments = comments & "     <savechboxShowResponse>True</savechboxShowResponse>"
-                comments = comments & "     <btnCancel>True</btnCancel>"
-                comments = comments & "     <btnSave>True</btnSave>"
-                comments = comments & "     <Panel2>True</Panel2>"
-                comments = comments & "     <savechboxAsk>False</savechboxAsk>"
-                comments = comments & "     <savechboxStorePassword>True</savechboxStorePassword>"
-                comments = comments & "     <GroupBoxProxyServer>False</GroupBoxProxyServer>"
-                comments = comments & "     <savetxtlastURL>http://www.vendor.example</savetxtlastURL>"
-                comments = comments & "     <savetxtPort>80</savetxtPort>"
-                comments = comments & "     <savetxtPassword />"
-                comments = comments & "     <savetxtLogin />"
-                comments = comments & "    <saveMode>0</saveMode>"
-                comments = comments & "</OPTIONS>"
+                Dim quote As String
+                Dim optionsXml As String
+                quote = """"
+                optionsXml = "<?xml version=" & quote & "1.0" & quote & " standalone=" & quote & "yes" & quote & "?>"
+                optionsXml = optionsXml & "<OPTIONS>"
+                optionsXml = optionsXml & "  <SAVE />"
+                optionsXml = optionsXml & "     <saveMode>1</saveMode>"
+                optionsXml = optionsXml & "     <savetxtfireHost />"
+                optionsXml = optionsXml & "     <savetxtproxyPass />"
+                optionsXml = optionsXml & "     <Label9 />"
+                optionsXml = optionsXml & "     <saveChboxUseFireWall>False</saveChboxUseFireWall>"
+                optionsXml = optionsXml & "     <Label7>False</Label7>"
+                optionsXml = optionsXml & "     <Label8>False</Label8>"
+                optionsXml = optionsXml & "     <savetxtproxyUser />"
+                optionsXml = optionsXml & "     <savechboxShowResponseExcel>False</savechboxShowResponseExcel>"
+                optionsXml = optionsXml & "     <savechboxShowResponse>True</savechboxShowResponse>"
+                optionsXml = optionsXml & "     <btnCancel>True</btnCancel>"
+                optionsXml = optionsXml & "     <btnSave>True</btnSave>"
+                optionsXml = optionsXml & "     <Panel2>True</Panel2>"
+                optionsXml = optionsXml & "     <savechboxAsk>False</savechboxAsk>"
+                optionsXml = optionsXml & "     <savechboxStorePassword>True</savechboxStorePassword>"
+                optionsXml = optionsXml & "     <GroupBoxProxyServer>False</GroupBoxProxyServer>"
+                optionsXml = optionsXml & "     <savetxtlastURL>http://www.vendor.example</savetxtlastURL>"
+                optionsXml = optionsXml & "     <savetxtPort>80</savetxtPort>"
+                optionsXml = optionsXml & "     <savetxtPassword />"
+                optionsXml = optionsXml & "     <savetxtLogin />"
+                optionsXml = optionsXml & "    <saveMode>0</saveMode>"
+                optionsXml = optionsXml & "</OPTIONS>"
                 Dim sw As IO.StreamWriter = New IO.StreamWriter(newfile)
-                sw.Write(comments)
+                sw.Write(optionsXml)
                 sw.Close()
             End If
 
@@ -575,14 +575,14 @@ Public Class LORVATROSourceControl
         ' Every other type gets one, since Encoding.UTF8 emits a BOM.
         If Me.enmType = enmContentType.xml Then
             If Not bShowBOM Then
-                Dim utf8Bom As UTF8Encoding = New UTF8Encoding(False)
-                sw = New StreamWriter(fileName, False, utf8Bom)
+                Dim utf8NoBom As UTF8Encoding = New UTF8Encoding(False)
+                sw = New StreamWriter(fileName, False, utf8NoBom)
             Else
                 sw = New StreamWriter(fileName, False, System.Text.Encoding.UTF8)
             End If
         ElseIf Me.enmType = enmContentType.json Then
-            Dim utf8Bom As UTF8Encoding = New UTF8Encoding(False)
-            sw = New StreamWriter(fileName, False, utf8Bom)
+            Dim utf8NoBom As UTF8Encoding = New UTF8Encoding(False)
+            sw = New StreamWriter(fileName, False, utf8NoBom)
         Else
             sw = New StreamWriter(fileName, False, System.Text.Encoding.UTF8)
         End If
@@ -1229,14 +1229,14 @@ jump:
             End If
 
 
-            Dim allExtension As String
-            allExtension = IO.Path.GetFileNameWithoutExtension(file.FileName)
+            Dim targetBaseName As String
+            targetBaseName = IO.Path.GetFileNameWithoutExtension(file.FileName)
             Dim f As String
             ' Before generating, deletes every file in the target folder whose base name equals
             ' the target's or starts with it plus "_app", whatever its extension. For "order.xsd"
             ' this includes "order.xml" and "order_app1.xsd".
             For Each f In Directory.GetFiles(IO.Path.GetDirectoryName(file.FileName))
-                If IO.Path.GetFileNameWithoutExtension(f).StartsWith(allExtension & "_app") Or allExtension = IO.Path.GetFileNameWithoutExtension(f) Then
+                If IO.Path.GetFileNameWithoutExtension(f).StartsWith(targetBaseName & "_app") Or targetBaseName = IO.Path.GetFileNameWithoutExtension(f) Then
                     IO.File.Delete(f)
                 End If
             Next

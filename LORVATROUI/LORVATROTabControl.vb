@@ -12,9 +12,9 @@ Imports LORVATRO.UI.EPOcolors
 Public Class LORVATROTabControl
 
     Dim contextMenuLORVATRO As New ContextMenuStrip
-    Private c0 As ToolStripItem
-    Private c1 As ToolStripItem
-    Private c2 As ToolStripItem
+    Private closeItem As ToolStripItem
+    Private closeAllItem As ToolStripItem
+    Private closeAllButThisItem As ToolStripItem
     Private c3 As ToolStripItem
     Private c4 As ToolStripItem
     Private c4s As ToolStripSeparator
@@ -49,22 +49,22 @@ Public Class LORVATROTabControl
 
         contextMenuLORVATRO.Name = "ContextMenu"
 
-        c0 = contextMenuLORVATRO.Items.Add("Close")
-        c1 = contextMenuLORVATRO.Items.Add("Close all")
-        c2 = contextMenuLORVATRO.Items.Add("Close all BUT this")
+        closeItem = contextMenuLORVATRO.Items.Add("Close")
+        closeAllItem = contextMenuLORVATRO.Items.Add("Close all")
+        closeAllButThisItem = contextMenuLORVATRO.Items.Add("Close all BUT this")
 
         cXML = New ToolStripMenuItem
 
-        AddHandler c0.Click, AddressOf c0_Click
-        AddHandler c1.Click, AddressOf c1_Click
-        AddHandler c2.Click, AddressOf c2_Click
+        AddHandler closeItem.Click, AddressOf closeItem_Click
+        AddHandler closeAllItem.Click, AddressOf closeAllItem_Click
+        AddHandler closeAllButThisItem.Click, AddressOf closeAllButThisItem_Click
 
         ' The menu opens on a right-click anywhere on the control and always acts on the selected
         ' tab, which may not be the tab under the pointer.
         Me.ContextMenuStrip = contextMenuLORVATRO
     End Sub
 
-    Private Sub c0_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub closeItem_Click(ByVal sender As Object, ByVal e As EventArgs)
         Dim page As New TabPage
         page = Me.SelectedTab
 
@@ -79,7 +79,7 @@ Public Class LORVATROTabControl
         End If
     End Sub
 
-    Private Sub c1_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub closeAllItem_Click(ByVal sender As Object, ByVal e As EventArgs)
 
         Dim page As New TabPage
         Dim current_page As New TabPage
@@ -92,7 +92,7 @@ Public Class LORVATROTabControl
         Next
     End Sub
 
-    Private Sub c2_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub closeAllButThisItem_Click(ByVal sender As Object, ByVal e As EventArgs)
 
         Dim page As New TabPage
         Dim current_page As New TabPage

@@ -32,7 +32,7 @@ Public Class LorvatroItemStart
     ''' <summary>
     ''' Every item reports a fixed 18 by 18 pixel size, whatever its Text or font.
     ''' </summary>
-    Private Sub mnuFileSayHi_MeasureItem(ByVal sender As Object, ByVal e As System.Windows.Forms.MeasureItemEventArgs) Handles Me.MeasureItem
+    Private Sub LorvatroItemStart_MeasureItem(ByVal sender As Object, ByVal e As System.Windows.Forms.MeasureItemEventArgs) Handles Me.MeasureItem
         Dim drawFont As Font = New Font(FONT_NAME, FONT_SIZE, FontStyle.Regular)
         Dim size As SizeF = e.Graphics.MeasureString(Text, drawFont)
         drawFont.Dispose()
@@ -41,7 +41,7 @@ Public Class LorvatroItemStart
         e.ItemHeight = 18
     End Sub
 
-    Private Sub mnuFileSayHi_DrawItem(ByVal sender As Object, ByVal e As System.Windows.Forms.DrawItemEventArgs) Handles Me.DrawItem
+    Private Sub LorvatroItemStart_DrawItem(ByVal sender As Object, ByVal e As System.Windows.Forms.DrawItemEventArgs) Handles Me.DrawItem
         Dim drawFont As Font = New Font(FONT_NAME, FONT_SIZE, FontStyle.Regular)
         Dim drawBrush As New SolidBrush(EPOcolors.backColorControls)
 

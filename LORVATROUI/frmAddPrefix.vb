@@ -16,7 +16,7 @@ Public Class frmAddPrefix
         Me.Close()
     End Sub
 
-    Private Sub txtName_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPrefix.Load
+    Private Sub txtPrefix_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPrefix.Load
 
     End Sub
 End Class

@@ -16,7 +16,7 @@ Public Class frmChangeTabName
         Me.Close()
     End Sub
 
-    Private Sub txtName_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtTabName.Load
+    Private Sub txtTabName_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtTabName.Load
 
     End Sub
 End Class

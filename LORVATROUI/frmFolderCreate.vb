@@ -22,7 +22,7 @@ Public Class frmFolderCreate
         End Set
     End Property
 
-    Private Sub frmFind_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
+    Private Sub frmFolderCreate_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         If e.KeyCode = Keys.Enter Then
             ' Enter takes the Create path; sender and args are Nothing, so that handler must not
             ' use them.

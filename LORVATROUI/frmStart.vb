@@ -46,7 +46,7 @@ Public Class frmStart
 
     End Sub
 
-    Private Sub frmUI_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmStart_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.BackColor = backColorControls
     End Sub
 End Class

@@ -31,11 +31,11 @@ Public Class frmOptionsXMLTransmitterPRO
         Dim ds As System.Data.DataSet
         Dim dt As System.Data.DataTable
         Dim ctrl, ctrl2 As Object
-        Dim bol As Boolean
+        Dim changed As Boolean
         Dim res As String
 
         ds = options.GetTable(file)
-        bol = False
+        changed = False
         res = Nothing
         dt = ds.Tables(0)
         ' Only controls placed directly in a Panel and named "save…" are written. Each name
@@ -63,11 +63,11 @@ Public Class frmOptionsXMLTransmitterPRO
                             If Not dt.Columns.Contains(ctrl2.name) Then
                                 dt.Columns.Add(ctrl2.name)
                                 dt.Rows(0).Item(ctrl2.name) = res
-                                bol = True
+                                changed = True
                             Else
                                 If dt.Rows(0).Item(ctrl2.name) <> res Then
                                     dt.Rows(0).Item(ctrl2.name) = res
-                                    bol = True
+                                    changed = True
                                 End If
                             End If
                         End If
@@ -75,7 +75,7 @@ Public Class frmOptionsXMLTransmitterPRO
                 Next
             End If
         Next
-        If bol Then
+        If changed Then
             ' Nothing is written unless a value changed, and the target is always options.xml in
             ' the working directory, whatever file was read.
             ds.WriteXml(WorkingDirectory & "config\options.xml")

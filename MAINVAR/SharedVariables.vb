@@ -403,31 +403,31 @@ Public Class SharedVariables
         Dim strParser As String = ""
         Dim i As Integer
         Dim j As Integer
-        Dim bFirst As Boolean = False
+        Dim insideBrackets As Boolean = False
         For i = 0 To pArgument.Length - 1
             If pArgument(i) = "[" Then
-                bFirst = True
+                insideBrackets = True
                 ' j counts every "[" seen, so a "[" inside a group moves the collected text into
                 ' the next slot.
                 j = j + 1
             End If
             If pArgument(i) = "]" Then
-                bFirst = False
+                insideBrackets = False
             End If
-            If bFirst Then
+            If insideBrackets Then
                 ' The opening "[" is collected but the closing "]" is not, so "[RUN]" yields
                 ' "[RUN". The receiving setters strip the bracket.
                 strParser = strParser & pArgument(i)
             End If
-            If bFirst = False And j = 1 And strParser <> "" Then
+            If insideBrackets = False And j = 1 And strParser <> "" Then
                 StartParameter = strParser
                 strParser = ""
             End If
-            If bFirst = False And j = 2 And strParser <> "" Then
+            If insideBrackets = False And j = 2 And strParser <> "" Then
                 SendFileOriginal = strParser
                 strParser = ""
             End If
-            If bFirst = False And j = 3 And strParser <> "" Then
+            If insideBrackets = False And j = 3 And strParser <> "" Then
                 SendFile = strParser
                 strParser = ""
                 Exit For

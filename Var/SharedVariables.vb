@@ -322,7 +322,7 @@ Public Class SharedVariables
         Dim dsPreset As New DataSet
         Try
             Dim sw As IO.StreamWriter
-            Dim ups As String
+            Dim quote As String
             Dim filename As String
             ' file is either the full options path or a folder ending in "\", e.g. "C:\Data\"
             ' becomes "C:\Data\config\options.xml".
@@ -335,9 +335,9 @@ Public Class SharedVariables
             ' A missing options file is written with default values before it is read, so first
             ' use reads the defaults.
             If Not IO.File.Exists(filename) Then
-                ups = Chr(34)
+                quote = Chr(34)
                 Dim optxml As String
-                optxml = "<?xml version=" & ups & "1.0" & ups & " standalone=" & ups & "yes" & ups & "?>"
+                optxml = "<?xml version=" & quote & "1.0" & quote & " standalone=" & quote & "yes" & quote & "?>"
                 optxml = optxml + "<OPTIONS>"
                 optxml = optxml + "  <SAVE />"
                 optxml = optxml + "     <saveMode>1</saveMode>"
@@ -436,38 +436,38 @@ Public Class SharedVariables
     ''' </summary>
     Private Shared Function Parse() As Boolean
         Dim countpar, countallpar As Integer
-        Dim eneter As Boolean
+        Dim insideBrackets As Boolean
         ' countpar counts opening brackets, so a second "[" before a "]" moves the whole part to
         ' the next slot, e.g. "[a[b]" sets SendFileOriginal to "ab".
-        Dim sub1paramater As String = "" : eneter = False : countpar = 0
+        Dim sub1paramater As String = "" : insideBrackets = False : countpar = 0
 
         For countallpar = 0 To pArgument.Length - 1
-            ' The opening bracket itself is also collected, because eneter is set before the
+            ' The opening bracket itself is also collected, because insideBrackets is set before the
             ' append below; the setters strip it again.
             If pArgument.Chars(countallpar) = "[" Then
-                eneter = True
+                insideBrackets = True
                 countpar = countpar + 1
             End If
             If pArgument.Chars(countallpar) = "]" Then
-                eneter = False
+                insideBrackets = False
             End If
             ' Characters are only collected between a "[" and the next "]"; a last bracket that is
             ' never closed is never assigned.
-            If eneter Then
+            If insideBrackets Then
                 sub1paramater = sub1paramater & pArgument.Chars(countallpar)
             End If
             ' A part is handed over once its closing "]" is seen. An empty "[]" still holds "["
             ' here, so it sets the value to "".
-            If Not eneter And countpar = 1 And Not sub1paramater = "" Then
+            If Not insideBrackets And countpar = 1 And Not sub1paramater = "" Then
                 StartParameter = sub1paramater
                 sub1paramater = ""
             End If
-            If Not eneter And countpar = 2 And Not sub1paramater = "" Then
+            If Not insideBrackets And countpar = 2 And Not sub1paramater = "" Then
                 SendFileOriginal = sub1paramater
                 sub1paramater = ""
             End If
             ' Anything after the third part is ignored.
-            If Not eneter And countpar = 3 And Not sub1paramater = "" Then
+            If Not insideBrackets And countpar = 3 And Not sub1paramater = "" Then
                 SendFile = sub1paramater
                 sub1paramater = ""
                 Exit For
