@@ -61,8 +61,6 @@ Partial Public Class EPOlistbox
         Dim hWnd As New System.IntPtr
 
         Dim brush As New SolidBrush(myColor)
-        Dim c As New SolidBrush(Color.White)
-        Dim cb As New SolidBrush(Color.Black)
         Dim depressionPixels, xIn, yIn As Double
 
 
@@ -102,7 +100,5 @@ Partial Public Class EPOlistbox
         g.FillRectangle(brush, rel3)
         g.Dispose()
         brush.Dispose()
-        c.Dispose()
-        cb.Dispose()
     End Sub
 End Class

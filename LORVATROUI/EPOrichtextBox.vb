@@ -343,7 +343,6 @@ salir:
                 Exit Sub
             End If
             auxText = rtx.Text.Substring(myStart)
-            Dim rgx As Regex = New Regex(myPattern)
             Dim myMatch As String = System.Text.RegularExpressions.Regex.Match(auxText, myPattern).Value
             myStart = rtx.Find(myMatch, myStart, RichTextBoxFinds.MatchCase)
             matchLength = myMatch.Length
@@ -526,8 +525,6 @@ salir:
 
         Dim brushColor As New SolidBrush(myColor)
 
-        Dim brushColor2 As New SolidBrush(Color.White)
-        Dim brushColor3 As New SolidBrush(Color.Black)
         Dim hwnd As IntPtr = New IntPtr()
         Dim fWidth As Double
         ' Corner diameter example: height 416 with ratio 3 gives 12.48 px. An inset with
@@ -562,8 +559,6 @@ salir:
         Dim myrect3 As New Rectangle((fWidth / 2) + depresioninY, (Y + (fWidth / 2)) - depresioninY, X - (2 * depresioninY), (fWidth / 2))
         g.FillRectangle(brushColor, myrect3)
         brushColor.Dispose()
-        brushColor2.Dispose()
-        brushColor3.Dispose()
         g.Dispose()
 
     End Sub

@@ -648,7 +648,6 @@ Partial Public Class EPOrichtextBoxXML2
             End If
 
             bufStr = Me.rtx.Text.Substring(startPos)
-            Dim tagmatch As New Regex(myPattern)
 
             ' The regex is matched on the remainder of the text, and the matched text is then
             ' located again with a case-sensitive Find from the same start. After colouring,

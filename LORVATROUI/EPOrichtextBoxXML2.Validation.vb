@@ -468,7 +468,6 @@ Partial Public Class EPOrichtextBoxXML2
             ' program folder.
             Dim StrExePath As String = System.Environment.CurrentDirectory & C_StrExeName
             Dim oProcess As New System.Diagnostics.Process
-            Dim fd As New FolderBrowserDialog
             Dim currentLocation As String = System.Environment.CurrentDirectory
             Dim fdxsd As New SaveFileDialog
             Dim response As DialogResult

@@ -12,13 +12,9 @@ Partial Public Class EPOrichtextBoxXML2
 
         Dim g As System.Drawing.Graphics
         Dim tmpBrush As System.Drawing.SolidBrush
-        Dim tmpBrushW As System.Drawing.SolidBrush
-        Dim tmpBrushX As System.Drawing.SolidBrush
         Dim formHandle = New IntPtr
 
         tmpBrush = New System.Drawing.SolidBrush(myColor)
-        tmpBrushW = New System.Drawing.SolidBrush(Drawing.Color.White)
-        tmpBrushX = New System.Drawing.SolidBrush(Drawing.Color.Black)
 
         ' ratio and depression are percentages of the control height. With a height of 40 and
         ' ratio 90, the corner circle diameter is 36; on a width of 200 the variable width becomes
@@ -58,8 +54,6 @@ Partial Public Class EPOrichtextBoxXML2
 
         g.Dispose()
         tmpBrush.Dispose()
-        tmpBrushW.Dispose()
-        tmpBrushX.Dispose()
     End Sub
 
     Private Sub rtx_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles rtx.MouseMove

@@ -38,7 +38,6 @@ Public Class EPOtextbox
         ' Runs after InitializeComponent, so it replaces the Gray BackColor set by the
         ' designer.
         Me.BackColor = EPOcolors.backColorControls
-        Dim unaColor As System.Drawing.Color
     End Sub
 
     Public Property Color() As Color
@@ -51,7 +50,6 @@ Public Class EPOtextbox
             ' OnPaint skips the base call for Nothing, so Nothing is accepted and the shape is
             ' redrawn at once.
             OnPaint(Nothing)
-            Dim unaColor As System.Drawing.Color
         End Set
     End Property
 
@@ -129,7 +127,6 @@ Public Class EPOtextbox
 
         ' Keeps the text area the same colour as the shape just filled.
         TextBox.BackColor = myColor
-        Dim unaColor As System.Drawing.Color
     End Sub
 
 
@@ -231,7 +228,6 @@ Public Class EPOtextbox
     End Property
 
     Public Sub DrawRectangle(ByVal draw As Boolean)
-        Dim unaColor As System.Drawing.Color
 
         ' Both branches draw the same way; only pActive chooses between Color and the active
         ' colour.
@@ -280,7 +276,6 @@ Public Class EPOtextbox
             Me.TextBox.Font = New Font(Me.TextBox.Font.Name, (Me.TextBox.Font.Size / resolution), System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, System.Convert.ToByte(238))
             Me.Location = newPoint
         End If
-        Dim other As System.Drawing.Point
     End Sub
     ''' <summary>
     ''' Stored only; the inner TextBox keeps BorderStyle.None.

@@ -46,8 +46,6 @@ Public Class LORVATROFind
 
         Dim hnd As IntPtr = Nothing
         Dim fillb As New SolidBrush(myColor)
-        Dim whiteFront As New SolidBrush(Color.White)
-        Dim blackFront As New SolidBrush(Color.Black)
         ' For example, a height of 20 with ratio 60 gives a 12 pixel diameter. Rectangle takes
         ' integers, so fractional values are rounded on the way in.
         Dim eSize = Me.Height * ratio / 100
@@ -92,8 +90,6 @@ Public Class LORVATROFind
 
         g.Dispose()
         fillb.Dispose()
-        whiteFront.Dispose()
-        blackFront.Dispose()
 
     End Sub
     Public Property Ratio() As Integer

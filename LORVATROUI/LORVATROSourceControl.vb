@@ -1208,7 +1208,6 @@ jump:
             Dim filelist() As String
             Dim ShortFileName As String
             Dim allText As String
-            Dim fbd As New FolderBrowserDialog
 
             Dim file As SaveFileDialog = New SaveFileDialog
             Dim testXML As String

@@ -53,8 +53,6 @@ Public Class LORVATROTabControl
         closeAllItem = contextMenuLORVATRO.Items.Add("Close all")
         closeAllButThisItem = contextMenuLORVATRO.Items.Add("Close all BUT this")
 
-        cXML = New ToolStripMenuItem
-
         AddHandler closeItem.Click, AddressOf closeItem_Click
         AddHandler closeAllItem.Click, AddressOf closeAllItem_Click
         AddHandler closeAllButThisItem.Click, AddressOf closeAllButThisItem_Click
@@ -65,8 +63,7 @@ Public Class LORVATROTabControl
     End Sub
 
     Private Sub closeItem_Click(ByVal sender As Object, ByVal e As EventArgs)
-        Dim page As New TabPage
-        page = Me.SelectedTab
+        Dim page As TabPage = Me.SelectedTab
 
         ' Pages named "received_tab__0" and "tab__0" are never closed by any menu action.
         If Not page.Name = "received_tab__0" And Not page.Name = "tab__0" Then
@@ -81,9 +78,7 @@ Public Class LORVATROTabControl
 
     Private Sub closeAllItem_Click(ByVal sender As Object, ByVal e As EventArgs)
 
-        Dim page As New TabPage
-        Dim current_page As New TabPage
-        current_page = Me.SelectedTab
+        Dim page As TabPage
 
         For Each page In Me.TabPages
             If Not page.Name = "received_tab__0" And Not page.Name = "tab__0" Then
@@ -94,9 +89,8 @@ Public Class LORVATROTabControl
 
     Private Sub closeAllButThisItem_Click(ByVal sender As Object, ByVal e As EventArgs)
 
-        Dim page As New TabPage
-        Dim current_page As New TabPage
-        current_page = Me.SelectedTab
+        Dim page As TabPage
+        Dim current_page As TabPage = Me.SelectedTab
 
         For Each page In Me.TabPages
             ' Pages are compared by Name, so any page sharing the selected page's name is also
@@ -117,8 +111,7 @@ Public Class LORVATROTabControl
             ' Expects the editor to be the page's first control and the Tag to be a
             ' TagControlClass.
             Dim rtb As EPOrichtextBoxXML2 = CType(Me.SelectedTab.Controls(0), EPOrichtextBoxXML2)
-            Dim p As New TagControlClass
-            p = CType(Me.SelectedTab.Tag, TagControlClass)
+            Dim p As TagControlClass = CType(Me.SelectedTab.Tag, TagControlClass)
             Dim fileName As String = p.FileName
             rtb.Save1(fileName)
             ' The trailing "*" is removed only after Save1 returns without throwing.
@@ -133,8 +126,7 @@ Public Class LORVATROTabControl
         Try
 
             Dim rtb As EPOrichtextBoxXML2 = CType(Me.SelectedTab.Controls(0), EPOrichtextBoxXML2)
-            Dim p As New TagControlClass
-            p = CType(Me.SelectedTab.Tag, TagControlClass)
+            Dim p As TagControlClass = CType(Me.SelectedTab.Tag, TagControlClass)
             Dim fileName As String = p.FileName
             fileName = DLGsaveFile(rtb.eXMLType, fileName)
             ' Nothing means the dialog was cancelled. Nothing is written and the tab stays open.
@@ -241,7 +233,6 @@ Public Class LORVATROTabControl
                 ' The old entry for this page name is removed first. Otherwise Hashtable.Add below
                 ' would throw on the duplicate key.
                 For Each tabControllItem In HashTab.Keys
-                    Me.cTab = New cTab
                     Me.cTab = CType(HashTab(tabControllItem), LORVATRO.UI.cTab)
                     If TabPages(e.Index).Name = Me.cTab.TabName Then
                         HashTab.Remove(tabControllItem)
@@ -327,7 +318,6 @@ Public Class LORVATROTabControl
 
             If True Then
                 For Each tabControllItem In HashTab.Keys
-                    currentTab = New cTab
                     currentTab = CType(HashTab(tabControllItem), LORVATRO.UI.cTab)
 
                     If currentTab.IsTabIndex(e.X, e.Y) = True AndAlso Me.TabPages.ContainsKey(currentTab.TabName) Then

@@ -17,7 +17,6 @@ Public Class LORVATROUserControl
         Set(ByVal Color As Color)
             pColor = Color
             Me.BackColor = pColor
-            Dim unaColor As System.Drawing.Color
         End Set
     End Property
 

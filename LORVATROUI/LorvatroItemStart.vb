@@ -5,10 +5,6 @@ Public Class LorvatroItemStart
 
     Private components As System.ComponentModel.IContainer
 
-    Const FONT_NAME As String = "ARIAL"
-    Const FONT_SIZE As Single = 10
-    Const FONT_STYLE As FontStyle = FontStyle.Regular
-
     Public Sub New()
         MyBase.New()
         InitializeComponent()
@@ -33,16 +29,11 @@ Public Class LorvatroItemStart
     ''' Every item reports a fixed 18 by 18 pixel size, whatever its Text or font.
     ''' </summary>
     Private Sub LorvatroItemStart_MeasureItem(ByVal sender As Object, ByVal e As System.Windows.Forms.MeasureItemEventArgs) Handles Me.MeasureItem
-        Dim drawFont As Font = New Font(FONT_NAME, FONT_SIZE, FontStyle.Regular)
-        Dim size As SizeF = e.Graphics.MeasureString(Text, drawFont)
-        drawFont.Dispose()
-
         e.ItemWidth = 18
         e.ItemHeight = 18
     End Sub
 
     Private Sub LorvatroItemStart_DrawItem(ByVal sender As Object, ByVal e As System.Windows.Forms.DrawItemEventArgs) Handles Me.DrawItem
-        Dim drawFont As Font = New Font(FONT_NAME, FONT_SIZE, FontStyle.Regular)
         Dim drawBrush As New SolidBrush(EPOcolors.backColorControls)
 
         ' A 20-pixel-tall strip starting 23 pixels right of the item's left edge.
@@ -51,7 +42,6 @@ Public Class LorvatroItemStart
         ' Y-1 to Y+19, matching the strip's height.
         e.Graphics.FillPie(drawBrush, e.Bounds.X, e.Bounds.Y - 1, 40, 40, 0, -180)
         drawBrush.Dispose()
-        drawFont.Dispose()
     End Sub
 
 End Class

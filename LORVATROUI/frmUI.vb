@@ -142,11 +142,8 @@ Public Class frmUI
     Private Sub DrawElipse(ByVal e As PaintEventArgs, ByVal myColor As Color, Optional ByVal xratio As Byte = 90, Optional ByVal depression As Byte = 0, Optional ByVal ABSdepression As Byte = 0)
 
         Dim r As Double
-        Dim rectangle1 As IntPtr = New IntPtr
         Dim mybrush As SolidBrush
         mybrush = New SolidBrush(myColor)
-        Dim labelBrush As SolidBrush = New SolidBrush(Color.White)
-        Dim blackBrush As SolidBrush = New SolidBrush(Color.Black)
         ' Height 416 and xratio 10 give r = 41.6. With Width 1000, the circles start at (0, 374.4)
         ' and (958.4, 374.4) and reach the bottom edge at 416.
         r = (Me.Height * xratio) / 100
@@ -160,7 +157,7 @@ Public Class frmUI
             jer = ABSdepression
         End If
         ' A zero diameter paints nothing, which leaves the whole form transparent.
-        If r = 0 Then mybrush.Dispose() : labelBrush.Dispose() : blackBrush.Dispose() : Exit Sub
+        If r = 0 Then mybrush.Dispose() : Exit Sub
         ' Double values are rounded to Integer here, so edges can shift by one pixel.
         Dim rectangle2 As Rectangle = New Rectangle(0 + jer, zbyteky - jer, r, r)
         e.Graphics.FillPie(mybrush, rectangle2, 0, 360)
@@ -173,8 +170,6 @@ Public Class frmUI
         Dim rectangle5 As Rectangle = New Rectangle(r / 2 + jer, zbyteky + r / 2 - jer, zbytekx - (2 * jer), r / 2)
         e.Graphics.FillRectangle(mybrush, rectangle5)
         mybrush.Dispose()
-        labelBrush.Dispose()
-        blackBrush.Dispose()
     End Sub
 
     Public Sub EnableDoubleBuffering()

@@ -17,16 +17,12 @@ Public Class frmUImain
     Private Sub DrawElipse(ByVal myColor As Color, Optional ByVal xratio As Byte = 90, Optional ByVal depression As Byte = 0, Optional ByVal ABSdepression As Byte = 0)
 
         Dim myBrush As SolidBrush
-        Dim myBrush2 As SolidBrush
-        Dim blackBrush As SolidBrush
         Dim hwnd As New IntPtr
         Dim myGraphics As Graphics
         Dim ratio As Double
 
         'Brushes init
         myBrush = New SolidBrush(myColor)
-        myBrush2 = New SolidBrush(Color.White)
-        blackBrush = New SolidBrush(Color.Black)
 
         'Init
         ratio = (Me.Height * xratio) / 100
@@ -48,8 +44,6 @@ Public Class frmUImain
         If ratio = 0 Then
             myGraphics.Dispose()
             myBrush.Dispose()
-            myBrush2.Dispose()
-            blackBrush.Dispose()
             Exit Sub
         Else
             'Left Bottom Elipse
@@ -64,8 +58,6 @@ Public Class frmUImain
 
         myGraphics.Dispose()
         myBrush.Dispose()
-        myBrush2.Dispose()
-        blackBrush.Dispose()
 
     End Sub
 

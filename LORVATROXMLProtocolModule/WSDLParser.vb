@@ -368,7 +368,6 @@ Public Class WSDLParser
         Dim i As Integer
         Dim result As String = ""
         For i = 0 To a.Count - 1
-            Out = New cAtributes
             Out = a.Item(i)
             If UCase(Out.Operation) = UCase(operation) Then
                 result &= Out.Name.ToLower() & ":" & Out.Type.ToLower()

@@ -32,7 +32,7 @@ Public Class createSOAP
     ''' operation name and values are inserted without escaping.
     ''' </summary>
     Public Function SoapRequestBody() As String
-        Dim Parameter As New ArrayList
+        Dim Parameter As ArrayList
         Dim Out As cAtributes
         Dim i As Integer
         Dim result As String = "<?xml version=""1.0"" encoding=""UTF-8""?>"
@@ -46,7 +46,6 @@ Public Class createSOAP
         result &= "<" & pOperation & " xmlns=""" & targetNamespace & """>"
         Parameter = cParser.ServiceParameter(pOperation, WSDLParser.eType.input)
         For i = 0 To Parameter.Count - 1
-            Out = New cAtributes
             Out = Parameter.Item(i)
             result &= vbCrLf
             result &= "     <" & Out.Name & ">" & Out.Type & "</" & Out.Name & ">"

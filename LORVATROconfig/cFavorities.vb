@@ -58,7 +58,7 @@ Public Class cFavorities
         Try
             Dim ds As DataSet
             Dim dr As DataRow
-            Dim dt As New DataTable
+            Dim dt As DataTable
             ds = New DataSet()
             ' ReadXml needs the file made by CreateXML. If it is absent, the error is shown and
             ' False is returned.
@@ -83,7 +83,7 @@ Public Class cFavorities
         Try
             Dim ds As DataSet
             Dim dr As DataRow
-            Dim dt As New DataTable
+            Dim dt As DataTable
             ds = New DataSet()
             ds.ReadXml(fileXML)
             dt = ds.Tables("Favorities")

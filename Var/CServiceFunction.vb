@@ -12,8 +12,7 @@ Public Class CServiceFunction
     Public Shared Function Find(ByVal id As String, ByVal aService As ArrayList) As Var.cService.cHeader
         Dim i As Integer
         For i = 0 To aService.Count - 1
-            Dim sendHeader As New Var.cService.cHeader
-            sendHeader = aService(i)
+            Dim sendHeader As Var.cService.cHeader = aService(i)
             If id = sendHeader.ID Then
                 Return sendHeader
             End If
@@ -24,7 +23,7 @@ Public Class CServiceFunction
     Public Shared Function LoadServiceFolders(ByVal fname As String) As ArrayList
         Dim sendSet As New System.Data.DataSet
         Dim sendRow As System.Data.DataRow
-        Dim sendTable As New System.Data.DataTable
+        Dim sendTable As System.Data.DataTable
         LoadServiceFolders = New ArrayList
         sendSet.ReadXml(FileName(fname))
         sendTable = sendSet.Tables("Folders")

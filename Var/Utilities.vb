@@ -336,7 +336,7 @@ Public Class cService
         Public Function LoadfromXML() As Boolean
             Dim sendSet As New System.Data.DataSet
             Dim sendRow As System.Data.DataRow
-            Dim sendTable As New System.Data.DataTable
+            Dim sendTable As System.Data.DataTable
             ' A missing file, table or column throws, and only the first row is read. Without a
             ' schema, ReadXml infers string columns, so the assignments below rely on late-bound
             ' conversion, e.g. "8080" to Port.
@@ -624,7 +624,7 @@ Public Class cService
                 Throw New System.Exception("Folder can not be blank.")
             End If
             Dim f As New System.Data.DataSet
-            Dim tbl As New System.Data.DataTable
+            Dim tbl As System.Data.DataTable
             f.ReadXml(FileName(pNAme))
             tbl = f.Tables("Folders")
             Dim i As Integer

@@ -93,7 +93,6 @@ Namespace HTTP
             request.Timeout = TimeOut
 
             'HEADER
-            headers = New WebHeaderCollection
             headers = request.Headers
             For x = 0 To headers.AllKeys.Length - 1
                 str = ""
