@@ -115,7 +115,7 @@ Public Class EPObutton
         Dim myBaseEllipseSizeY As Double = Me.Width - myCirc
         'Height of the control minus the diameter of the circles.
         Dim myBaseRectangleSizeY As Double = Me.Height - myCirc
-        Dim p2 As Double = CDbl(depression)
+        Dim p2 As Double = depression
         myHandle = Me.Handle
         Dim myNewGraphics As Graphics = System.Drawing.Graphics.FromHwnd(myHandle)
 

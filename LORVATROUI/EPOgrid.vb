@@ -125,11 +125,11 @@ Partial Public Class EPOgrid
                 .AlternatingBackColor = Color.White
                 .BackColor = EPOcolors.backColorControls
                 .ForeColor = Color.Black
-                .GridLineColor = Color.FromArgb(163, 193, 228)
+                .GridLineColor = EPOcolors.backColorControlsDark
                 ' No grid lines are drawn, so rows are told apart only by the alternation of White
                 ' and backColorControls.
                 .GridLineStyle = DataGridLineStyle.None
-                .HeaderBackColor = Color.FromArgb(163, 193, 228)
+                .HeaderBackColor = EPOcolors.backColorControlsDark
                 .HeaderFont = New Font("Microsoft Sans Serif", 8, FontStyle.Bold)
                 .HeaderForeColor = Color.Black
                 .LinkColor = Color.Teal

@@ -999,7 +999,7 @@ jump:
             resultMessage = resultMessage & vbCrLf
         Catch ex1 As Exception
 
-            Me.resultMessage = CStr(ex1.Message & ":" & ex1.Source)
+            Me.resultMessage = ex1.Message & ":" & ex1.Source
         Finally
             xvr.Close()
             xtr.Close()

@@ -97,13 +97,13 @@ Public Class frmOptionXMLTransmitter
                         Try
                             ctrl.value = CDbl(drRow.Item(UCase(ctrl.name)))
                         Catch
-                            ctrl.value = CInt(0)
+                            ctrl.value = 0
                         End Try
                     ElseIf TypeOf ctrl Is EPOcheckbox Then
                         Try
                             ctrl.checked = drRow.Item(UCase(ctrl.name))
                         Catch
-                            ctrl.checked = CInt(0)
+                            ctrl.checked = 0
                         End Try
                     ElseIf TypeOf ctrl Is LORVATROFind Then
                         Try
