@@ -421,7 +421,6 @@ Partial Public Class EPOrichtextBoxXML2
                 ' True lets StreamReader detect the encoding from a byte order mark.
                 tr = New StreamReader(txtXSLT.Text, True)
                 msg = tr.ReadToEnd()
-                tr.Close()
                 Dim frmRes As New frmResult(msg, txtXSLT.Text)
                 frmRes.TopMost = True
                 ' Saving the stylesheet in the editor window reapplies the transformation through

@@ -674,16 +674,10 @@ Partial Public Class frmMain
             ver2 = skt
             ver1 = SharedVariables.VersionMajor & "." & SharedVariables.VersionMinor & "." & SharedVariables.Build
 
-            Dim HXverStr As String
-            Dim BXverStr As String
             ' The versions are compared part by part as integers, so "3.10.1" is newer than
             ' "3.9.12". A version part that is not numeric makes CInt throw,
             ' which the Catch turns into False.
-            HXverStr = ver2
-            BXverStr = ver1
-
-
-            If (CompareVersionParts(BXverStr, HXverStr) < 0) Then
+            If (CompareVersionParts(ver1, ver2) < 0) Then
                 CheckExistBoolean = True
             Else
                 CheckExistBoolean = False
