@@ -3,7 +3,10 @@
 ''' for single strings and for whole tables.
 ''' </summary>
 Public Class HtmlConverter
-    Public Shared Function ConvertToHTML_(ByVal text As String) As String
+    ''' <summary>
+    ''' Pass CheckEncrypt False when the text must not be encrypted here, as the table routine does.
+    ''' </summary>
+    Public Shared Function ConvertToHTML_(ByVal text As String, Optional ByVal CheckEncrypt As Boolean = True) As String
         If text Is Nothing Then Return Nothing
 
         ' For Each walks the original string; reassigning text inside the loop does not change
@@ -19,7 +22,7 @@ Public Class HtmlConverter
         Next
 
         ' Encryption wraps the already encoded text, so reversing must decrypt before decoding.
-        If SharedVariables.UseEncryption Then text = EncryptEngine.ConvertToEncrypted(text)
+        If CheckEncrypt AndAlso SharedVariables.UseEncryption Then text = EncryptEngine.ConvertToEncrypted(text)
 
         Return text
     End Function
@@ -180,9 +183,10 @@ Public Class HtmlConverter
                             myTable.Rows(i)(j) = theText
                         End If
                     End If
-                    ' When encryption ran above, this check sees the encrypted value.
-                    If Not theText.IndexOf("&#") = -1 Then
-                        theText = ConvertToHTML_back(theText, False)
+                    ' Characters above 128 become codes; an encrypted value ("*...") has none.
+                    ' False leaves encryption to UseCode above.
+                    If theText.Length > 0 Then
+                        theText = ConvertToHTML_(theText, False)
                         myTable.Rows(i)(j) = theText
 
                     End If
