@@ -159,9 +159,8 @@ namespace WELRETRO
         }
 
         /// <summary>
-        /// A node whose first child is an element has all its content replaced by its local name.
-        /// Only nodes with a text first child are recursed into, and those have no element children
-        /// to change.
+        /// A node whose first child is text has that content replaced by its local name. Nodes whose
+        /// first child is an element are recursed into, so every leaf value gets its name.
         /// </summary>
         public XmlNode NAMEINTOVALUES(XmlNode input)
         {
@@ -174,7 +173,7 @@ namespace WELRETRO
                 {
                     if (input.ChildNodes[i].NodeType.ToString() != "XmlDeclaration")
                     {
-                        if (input.ChildNodes[i].HasChildNodes == true && input.ChildNodes[i].ChildNodes[0].Name != "#text")
+                        if (input.ChildNodes[i].HasChildNodes == true && input.ChildNodes[i].ChildNodes[0].Name == "#text")
                         {
                             input.ChildNodes[i].InnerText = input.ChildNodes[i].LocalName;
                         }
@@ -274,10 +273,10 @@ namespace WELRETRO
                                 }
 
                                 // Cuts from the "<" of the import tag through the closing "/>"
-                                // (sub - 5 reaches back over "<impo"), then inserts the schema at
-                                // sub. The cut text is re-indexed after Remove.
+                                // (sub - 5 reaches back over "<impo"), then inserts the schema
+                                // where the tag began.
                                 wsdl = wsdl.Remove(sub - 5, closeIndex - sub + 7);
-                                wsdl = wsdl.Insert(sub, schema);
+                                wsdl = wsdl.Insert(sub - 5, schema);
                             }
                             else
                             {
