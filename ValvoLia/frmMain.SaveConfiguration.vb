@@ -680,7 +680,7 @@ Partial Public Class frmMain
                         ' comparison is case-sensitive.
                         If h.Name = "ContentLength" Then
                             dl = True
-                            h.Value = CStr(Me.Text.Length)
+                            h.Value = CStr(CType(Me.tabControlSend.SelectedTab.Controls(0), LORVATROSourceControl).Text.Length)
                         End If
 
                         Me.aLORVATRO_H(i) = h
