@@ -42,10 +42,12 @@ Partial Public Class frmMain
                             fName = "CLEAR"
                         End Try
                         ' The tab is selected first because saveResponse is called without naming
-                        ' a tab.
+                        ' a tab. Its Save As writes this tab, or the user cancels it, so nothing
+                        ' more is written for it here.
                         If UCase(fName) = "CLEAR" Or fName.Length = 0 Then
                             tabControlReceived.SelectedTab = tabControlReceived.TabPages(i)
                             Me.saveResponse(True)
+                            Continue For
                         End If
                         'Response was changed
                         If tString.EndsWith("*") = True Or NeedStart = False Then
