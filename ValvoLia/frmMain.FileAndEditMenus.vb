@@ -134,7 +134,9 @@ Partial Public Class frmMain
 
                         If CloseAfter Then
                             ' The tab is removed before the reopen, so the newly opened tab shows
-                            ' what is actually on disk.
+                            ' what is actually on disk. The focus leaves its editor first: Mono's
+                            ' tab control fails to repaint while the removed page holds it.
+                            Me.tabControlReceived.Focus()
                             Me.tabControlReceived.TabPages.Remove(Me.tabControlReceived.SelectedTab)
                             Me.OpenResponseFile(FileName)
                         End If
