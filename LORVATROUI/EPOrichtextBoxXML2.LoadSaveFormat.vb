@@ -544,11 +544,12 @@ Partial Public Class EPOrichtextBoxXML2
         Dim strResult As String = ""
         Try
             doc.LoadXml(rtx.Text)
-            Dim MemoryStream As Stream = Nothing
+            Dim MemoryStream As Stream = New System.IO.MemoryStream
             doc.Save(MemoryStream)
-            Dim MyStreamWriter As StreamWriter = New StreamWriter(MemoryStream)
-            MyStreamWriter.Write(strResult)
-            MyStreamWriter.Close()
+            MemoryStream.Position = 0
+            Dim MyStreamReader As StreamReader = New StreamReader(MemoryStream)
+            strResult = MyStreamReader.ReadToEnd()
+            MyStreamReader.Close()
             Return strResult
         Catch
             System.Diagnostics.Debug.WriteLine(Err.Description)
@@ -558,15 +559,16 @@ Partial Public Class EPOrichtextBoxXML2
     Public Function FormatXMLMemory2() As String
 
         Dim doc As XmlDocument = New XmlDocument
-        If rtx.Text.Length = 0 Then Return False
+        If rtx2.Text.Length = 0 Then Return False
         Dim strResult As String = ""
         Try
             doc.LoadXml(rtx2.Text)
-            Dim MemoryStream As Stream = Nothing
+            Dim MemoryStream As Stream = New System.IO.MemoryStream
             doc.Save(MemoryStream)
-            Dim MyStreamWriter As StreamWriter = New StreamWriter(MemoryStream)
-            MyStreamWriter.Write(strResult)
-            MyStreamWriter.Close()
+            MemoryStream.Position = 0
+            Dim MyStreamReader As StreamReader = New StreamReader(MemoryStream)
+            strResult = MyStreamReader.ReadToEnd()
+            MyStreamReader.Close()
             Return strResult
         Catch
         End Try
