@@ -255,7 +255,7 @@ Public Class LORVATROSourceControl
         ' Preview works from a temporary copy of the current text, saved with the same encoding
         ' rules as a normal save.
         Dim tempfileName As String = Path.GetTempFileName()
-        Me.SaveSTREAM1(tempfileName)
+        Me.SaveSTREAM1(tempfileName, True)
         Dim m As New frmWebBrowser(tempfileName)
         m.ShowDialog()
 
@@ -553,7 +553,7 @@ Public Class LORVATROSourceControl
         Return ds
 
     End Function
-    Public Function SaveSTREAM1(ByVal fileName As String) As Boolean
+    Public Function SaveSTREAM1(ByVal fileName As String, Optional ByVal KeepModified As Boolean = False) As Boolean
         ' Exit Function here returns the default False.
         If fileName Is Nothing Then
             Exit Function
@@ -587,8 +587,8 @@ Public Class LORVATROSourceControl
             sw = New StreamWriter(fileName, False, System.Text.Encoding.UTF8)
         End If
 
-        ' Saving marks the document unmodified.
-        Me.pRtx.Scintilla.Modified = False
+        ' Saving marks the document unmodified; a temporary copy (KeepModified) leaves the flag.
+        If Not KeepModified Then Me.pRtx.Scintilla.Modified = False
 
         Try
             sw.Write(Me.pRtx.Scintilla.Text)
@@ -615,12 +615,15 @@ Public Class LORVATROSourceControl
             ' Round trip through a temporary file. XmlDocument.Save writes the parsed document
             ' indented, and LoadSTREAM1 puts it back, re-detects the type and clears Modified.
             ' Parse errors land in the Catch and leave the text unchanged. The temp name is not
-            ' "tmp.xml", so LoadSTREAM1 also stores it as the current file name.
+            ' "tmp.xml", so LoadSTREAM1 stores it as the current file name, and the document's
+            ' own name is put back.
             Dim FileName1 As String = Path.GetTempFileName()
-            Me.SaveSTREAM1(FileName1)
+            Dim docFileName As String = Me.pFileName1
+            Me.SaveSTREAM1(FileName1, True)
             xmlDOC.LoadXml(Me.pRtx.Scintilla.Text)
             xmlDOC.Save(FileName1)
             Me.LoadSTREAM1(FileName1)
+            Me.pFileName1 = docFileName
             If bFormatSpecial Then
                 Me.FormatSpecial()
             End If
@@ -962,7 +965,7 @@ jump:
     Public Sub ValidateXMLXSD()
 
         Dim FileName1 As String = Path.GetTempFileName()
-        Me.SaveSTREAM1(FileName1)
+        Me.SaveSTREAM1(FileName1, True)
 
         Dim DTDFile As String
         Dim test As MsgBoxResult
@@ -1027,7 +1030,7 @@ jump:
     ''' </summary>
     Public Sub ValidateXML()
         Dim FileName1 As String = Path.GetTempFileName()
-        Me.SaveSTREAM1(FileName1)
+        Me.SaveSTREAM1(FileName1, True)
         Dim test As String = CheckXMLSource(FileName1)
         If test.Length > 0 Then
             Dim f As New frmResult2(test)
@@ -1041,7 +1044,7 @@ jump:
 
     Public Function ValidateXMLMessage() As String
         Dim FileName1 As String = Path.GetTempFileName()
-        Me.SaveSTREAM1(FileName1)
+        Me.SaveSTREAM1(FileName1, True)
 
         Dim test As String = CheckXMLSource(FileName1)
         If test.Length > 0 Then
@@ -1195,7 +1198,7 @@ jump:
         ' creates the .xml file.
         FileName1 = FileName1.Replace(".tmp", ".xml")
 
-        Me.SaveSTREAM1(FileName1)
+        Me.SaveSTREAM1(FileName1, True)
         result = GenerateXSDfromXML(FileName1, Nothing)
         Return result
     End Function
