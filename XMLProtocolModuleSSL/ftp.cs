@@ -46,17 +46,16 @@ namespace XMLProtocolModuleSSL
 						line = reader.ReadLine();
 					}
 					// Drops the newline appended after the last line so Split yields no trailing empty
-					// entry. An empty listing makes LastIndexOf return -1 and the resulting exception
-					// is caught, so the method returns null.
-					result.Remove(result.ToString().LastIndexOf("\n"), 1);
+					// entry. An empty listing gives an empty list.
+					if (result.Length > 0) result.Remove(result.ToString().LastIndexOf("\n"), 1);
 					reader.Close();
 					response.Close();
-					return result.ToString().Split('\n');
+					return result.Length > 0 ? result.ToString().Split('\n') : new string[0];
 				}
 			}
 			catch (Exception ex)
 			{
-				// Any failure, including an empty listing, is reported only as null to the caller.
+				// Any failure is reported only as null to the caller.
 				Debug.WriteLine(ex.Message);
 				return null;
 			}

@@ -52,12 +52,12 @@ namespace ZensaLin
                         result.Append("\n");
                         line = reader.ReadLine();
                     }
-                    // to remove the trailing '\n'
-                    result.Remove(result.ToString().LastIndexOf("\n"), 1);
+                    // to remove the trailing '\n'; an empty listing gives an empty list
+                    if (result.Length > 0) result.Remove(result.ToString().LastIndexOf("\n"), 1);
                     reader.Close();
                     response.Close();
 
-                    downloadFiles = result.ToString().Split('\n');
+                    downloadFiles = result.Length > 0 ? result.ToString().Split('\n') : new string[0];
                 }
             }
             catch (Exception ex)
