@@ -120,6 +120,9 @@ Public Class Utils
                             encodingFormat = lineOne.Substring(lineOne.ToUpper.IndexOf("ENCODING=") + 9).Trim().Split(" "c)(0)
                             encodingFormat = encodingFormat.Replace("""", "").Replace("'", "")
                             encodingFormat = encodingFormat.Replace("?>", "")
+                        Else
+                            ' A declaration without an encoding is UTF-8, as XML has it.
+                            encodingFormat = "UTF-8"
                         End If
 
                     Catch ex As Exception
