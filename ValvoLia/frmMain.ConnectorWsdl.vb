@@ -152,68 +152,74 @@ Partial Public Class frmMain
         Dim StatusText As String
         Dim tb As TagControlClass
         Me.Cursor = Cursors.WaitCursor
-
-        RemoveHttpHeaders()
-        SaveRequestAll(Nothing, True)
-
-        tb = CType(tabControlSend.SelectedTab.Tag, TagControlClass)
-        If tb Is Nothing Then
-
-            UI.MessageBox.Show("Please generate GFM Interface response first.", msgboxLORVATRO.dlg.OK)
-            Exit Sub
-        End If
-
-        Dim request As String
-        Dim szFileName As String = tb.FileName
-
-        If Not szFileName Is Nothing Then
-            request = Var.Utils.LoadStreamWithEncodingDetection(szFileName)
-        Else
-            request = ""
-        End If
-
-
-        'Create new http protocol
-        Dim objHttp As New ZensaLin.HTTP
-        'POST REQUEST AND RECEIVE RESPONSE
-        Dim proxyUser As String
-
-        ' A missing proxy user setting falls back to an empty string.
         Try
-            proxyUser = config.options.returnValue("savetxtproxyUser", Var.SharedVariables.WorkingDirectory)
-        Catch ex As Exception
-            proxyUser = ""
-        End Try
 
-        Dim useFirewall As Boolean
-        ' A missing or non-boolean firewall setting is logged and treated as False.
-        Try
-            useFirewall = Convert.ToBoolean(config.options.returnValue("saveChboxUseFireWall", Var.SharedVariables.WorkingDirectory))
-        Catch
-            AddInfoText(Err.Description, Now(), Now(), "Alert")
-            useFirewall = False
-        End Try
+            RemoveHttpHeaders()
+            SaveRequestAll(Nothing, True)
 
-        Dim proxyPass As String
-        Dim proxyHost As String
+            tb = CType(tabControlSend.SelectedTab.Tag, TagControlClass)
+            If tb Is Nothing Then
 
-        proxyPass = config.options.returnValue("savetxtproxyPass", Var.SharedVariables.WorkingDirectory)
-        proxyHost = config.options.returnValue("savetxtfireHost", Var.SharedVariables.WorkingDirectory)
-
-        Response = objHttp.SendData(txtURL.Text, txtUsername.Text, txtPassword.Text, CInt(numTimeout.Text), aLORVATRO_R, "POST", aLORVATRO_H, request, False, txtCertificate.Caption, True, useFirewall, proxyHost, proxyUser, proxyPass, StatusText, Status)
-
-        ' A SOAP fault or a non-XML response is shown as it is, and no WSDL is built.
-        If Me.IsSoapFault(Response) Then
-            createBlankPage(False, "", Response, False, True, "", False)
-            Exit Sub
-        Else
-            If Not Me.IsXML(Response) Then
-                createBlankPage(False, "", Response, False, True, "", False)
+                UI.MessageBox.Show("Please generate GFM Interface response first.", msgboxLORVATRO.dlg.OK)
                 Exit Sub
             End If
-        End If
-        Me.CreateEPOFMIFWSDL(Response)
-        Me.Cursor = Cursors.Arrow
+
+            Dim request As String
+            Dim szFileName As String = tb.FileName
+
+            If Not szFileName Is Nothing Then
+                request = Var.Utils.LoadStreamWithEncodingDetection(szFileName)
+            Else
+                request = ""
+            End If
+
+
+            'Create new http protocol
+            Dim objHttp As New ZensaLin.HTTP
+            'POST REQUEST AND RECEIVE RESPONSE
+            Dim proxyUser As String
+
+            ' A missing proxy user setting falls back to an empty string.
+            Try
+                proxyUser = config.options.returnValue("savetxtproxyUser", Var.SharedVariables.WorkingDirectory)
+            Catch ex As Exception
+                proxyUser = ""
+            End Try
+
+            Dim useFirewall As Boolean
+            ' A missing or non-boolean firewall setting is logged and treated as False.
+            Try
+                useFirewall = Convert.ToBoolean(config.options.returnValue("saveChboxUseFireWall", Var.SharedVariables.WorkingDirectory))
+            Catch
+                AddInfoText(Err.Description, Now(), Now(), "Alert")
+                useFirewall = False
+            End Try
+
+            Dim proxyPass As String
+            Dim proxyHost As String
+
+            proxyPass = config.options.returnValue("savetxtproxyPass", Var.SharedVariables.WorkingDirectory)
+            proxyHost = config.options.returnValue("savetxtfireHost", Var.SharedVariables.WorkingDirectory)
+
+            Response = objHttp.SendData(txtURL.Text, txtUsername.Text, txtPassword.Text, CInt(numTimeout.Text), aLORVATRO_R, "POST", aLORVATRO_H, request, False, txtCertificate.Caption, True, useFirewall, proxyHost, proxyUser, proxyPass, StatusText, Status)
+
+            ' A SOAP fault or a non-XML response is shown as it is, and no WSDL is built.
+            If Me.IsSoapFault(Response) Then
+                createBlankPage(False, "", Response, False, True, "", False)
+                Exit Sub
+            Else
+                If Not Me.IsXML(Response) Then
+                    createBlankPage(False, "", Response, False, True, "", False)
+                    Exit Sub
+                End If
+            End If
+            Me.CreateEPOFMIFWSDL(Response)
+        Catch ex As Exception
+            AddInfoText(ex.Message, Now, Now, "Alert")
+        Finally
+            ' Every way out, an early exit included, gives the cursor back.
+            Me.Cursor = Cursors.Arrow
+        End Try
 
     End Sub
 
