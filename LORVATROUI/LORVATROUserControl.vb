@@ -21,8 +21,9 @@ Public Class LORVATROUserControl
     End Property
 
     ''' <summary>
-    ''' child is Object, so .color is late-bound. A direct child without a Color member throws
-    ''' MissingMemberException; the listed types keep their own colour.
+    ''' child is Object, so .color is late-bound. A direct child without a Color member (a plain
+    ''' label or button) is left to show this control's BackColor; the listed types keep their own
+    ''' colour.
     ''' </summary>
     Private Sub ChangeWindowBackGround()
         Dim child As Object
@@ -31,7 +32,10 @@ Public Class LORVATROUserControl
             If Not TypeOf child Is EPOtextbox And Not TypeOf child Is LORVATROFind _
                     And Not TypeOf child Is EPOcombobox And Not TypeOf child Is LORVATROMaskedTextBoxSuma _
                     And Not TypeOf child Is LORVATROMaskedTextBoxTel Then
-                child.color = pColor
+                Try
+                    child.color = pColor
+                Catch ex As MissingMemberException
+                End Try
             End If
         Next
     End Sub
