@@ -155,7 +155,8 @@ Public Class StartAndSendTests
     End Sub
 
     ' Post of a saved request tab (btnPost, Actions›Post, Shift+Enter), PUT through the method
-    ' list; the answer opens in a new response tab with its headers, a log row and a full progress bar.
+    ' list; the answer opens in a new response tab with its headers, a log row and a full progress
+    ' bar, and Save All asks where to keep it once edited.
     <Fact>
     Public Sub Post_sends_the_saved_tab_and_opens_the_answer()
         Using srv As New Server
@@ -179,6 +180,15 @@ Public Class StartAndSendTests
             Assert.Contains(CType(M(f, "aLORVATRO_R"), ArrayList).Cast(Of ZensaLin.HTTPheaders)(), Function(h) h.Name = "X-Answer" AndAlso h.Value = "yes")
             Assert.Contains(lstInfo.Items.Cast(Of ListViewItem)(), Function(i) i.SubItems(5).Text = "Completed")
             Assert.Equal(100, CType(M(f, "prBar"), ProgressBar).Value)
+            Editor(rec.SelectedTab).Text = "<edited/>"
+            Editor(rec.SelectedTab).rtx.Scintilla.Focus()   ' the caret stays in the answer
+            WaitFor(Function() rec.SelectedTab.Text.EndsWith("*"), 1600)
+            Dim kept As String = TabsAndConfigTests.NewFile("kept.xml")
+            Using New TabsAndConfigTests.Answer(kept)
+                Click(f, "btnSaveAllResponse_Click")   ' Save All asks where to keep an edited answer
+            End Using
+            Assert.Equal("<edited/>", File.ReadAllText(kept))
+            Assert.Equal("kept.xml", rec.TabPages(tabs).Text.Trim())
 
             CType(M(f, "comMethod"), ComboBox).SelectedIndex = 1 ' PUT
             Click(f, "POSTToolStripMenuItem_Click")

@@ -13,7 +13,7 @@ Public Class TabsAndConfigTests
         Return CType(page.Tag, LORVATRO.UI.TagControlClass).FileName
     End Function
 
-    Private Shared Function NewFile(ByVal name As String) As String
+    Friend Shared Function NewFile(ByVal name As String) As String
         Dim dir As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
         Directory.CreateDirectory(dir)
         Return Path.Combine(dir, name)
@@ -24,7 +24,7 @@ Public Class TabsAndConfigTests
     ''' name box and is confirmed; any other window (message, validation result) is closed. The
     ''' texts of every window seen are kept in Seen.
     ''' </summary>
-    Private Class Answer
+    Friend Class Answer
         Implements IDisposable
         Public ReadOnly Seen As New List(Of String)
         Private WithEvents T As New Timer With {.Interval = 200}
@@ -66,9 +66,10 @@ Public Class TabsAndConfigTests
     End Class
 
     ' File›New makes a request tab with its own file under XML\<date>\; a file dropped on the
-    ' request or the response tabs opens; an edit marks the caption and Save writes it back; a response
-    ' tab is saved and deleted with its file; Close All leaves only the first tab, Close all But Active
-    ' Document only the active one.
+    ' request or the response tabs opens (with its declaration); an edit marks the caption, sets a
+    ' ContentLength header to the request's length, and Save writes it back; a response tab is saved
+    ' and deleted with its file; Close All leaves only the first tab, Close all But Active Document
+    ' only the active one.
     <Fact>
     Public Sub Request_and_response_tabs_open_save_close_and_delete()
         Dim f As frmMain = StartMain()
@@ -86,9 +87,11 @@ Public Class TabsAndConfigTests
         Run(f, "tabControlSend_DragDrop", send, New DragEventArgs(drop, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
         Assert.Equal(3, send.TabPages.Count)
         Assert.Equal("<order><id>7</id></order>", Editor(send.SelectedTab).Text)
+        Run(f, "AddHeader", "ContentLength", "0")
         Editor(send.SelectedTab).Text = "<order><id>8</id></order>"
         WaitFor(Function() False, 1600)
         Assert.EndsWith("*", send.SelectedTab.Text)
+        Assert.Equal("25", CType(M(f, "aLORVATRO_H"), ArrayList).Cast(Of ZensaLin.HTTPheaders)().First(Function(h) h.Name = "ContentLength").Value)
         Click(f, "btnSaveSend_Click_1")
         Assert.Equal("<order><id>8</id></order>", File.ReadAllText(order))
         Assert.False(send.SelectedTab.Text.EndsWith("*"))
@@ -108,6 +111,10 @@ Public Class TabsAndConfigTests
         Click(f, "btnDeleteReceived_Click")
         Assert.Equal(2, rec.TabPages.Count)
         Assert.False(File.Exists(answerFile))
+        Dim declared As String = NewFile("declared.xml")
+        File.WriteAllText(declared, "<?xml version=""1.0""?><order/>")
+        Run(f, "tabControlSend_DragDrop", send, New DragEventArgs(New DataObject(DataFormats.FileDrop, New String() {declared}), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
+        Assert.Equal("<?xml version=""1.0""?><order/>", Editor(send.SelectedTab).Text)
 
         Click(f, "ToolStripMenuItemCloseAll_Click")
         Assert.Equal(1, send.TabPages.Count)
@@ -119,8 +126,9 @@ Public Class TabsAndConfigTests
         f.Close()
     End Sub
 
-    ' Well-formed XML and JSON are indented; a broken document stays as typed, and Validate
-    ' shows the reader's error with its line and position (XML in a request, JSON in a response).
+    ' Well-formed XML and JSON are indented, and the tab keeps its file; a broken document stays as
+    ' typed, and Validate shows the reader's error with its line and position (XML in a request, JSON
+    ' in a response). Neither a failed Format nor Validate takes the edit mark away.
     <Fact>
     Public Sub Format_indents_and_validate_reports_a_broken_document_with_its_place()
         Dim f As frmMain = StartMain()
@@ -138,6 +146,8 @@ Public Class TabsAndConfigTests
         Editor(send.SelectedTab).Text = "<a><b>1</b>"
         Click(f, "btnFormat_Click")
         Assert.Equal("<a><b>1</b>", Editor(send.SelectedTab).Text)
+        WaitFor(Function() send.SelectedTab.Text.EndsWith("*"), 1600)
+        Assert.EndsWith("*", send.SelectedTab.Text)
         Using answer As New Answer()
             Click(f, "ToolStripButton3_Click")
             Assert.Contains(answer.Seen, Function(s) s.Contains("The following elements are not closed: a. Line 1, position 12."))
@@ -145,6 +155,17 @@ Public Class TabsAndConfigTests
             Click(f, "btnValidateXMLResponse_Click")
             Assert.Contains(answer.Seen, Function(s) s.Contains("Unexpected character encountered while parsing value: }. Path 'a', line 1, position 6."))
         End Using
+        Dim doc As String = NewFile("doc.xml")
+        File.WriteAllText(doc, "<c><d/></c>")
+        Run(f, "tabControlSend_DragDrop", send, New DragEventArgs(New DataObject(DataFormats.FileDrop, New String() {doc}), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
+        Click(f, "btnFormat_Click")
+        Assert.Equal(doc, Editor(send.SelectedTab).XMLEPOTabGet().FileNameSend)
+        Editor(send.SelectedTab).Text = "<c/>"
+        Using New Answer()
+            Click(f, "ToolStripButton3_Click")
+        End Using
+        WaitFor(Function() send.SelectedTab.Text.EndsWith("*"), 1600)
+        Assert.EndsWith("*", send.SelectedTab.Text)
         f.Close()
     End Sub
 
