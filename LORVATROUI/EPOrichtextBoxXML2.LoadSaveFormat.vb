@@ -182,17 +182,16 @@ Partial Public Class EPOrichtextBoxXML2
 
     Public Sub ChangeEnabled()
         ' Controls are handled late-bound as Object. Any control without a settable Enabled or
-        ' BackColor throws, and that control is skipped.
-        If Not Me.Enabled Then
-            For Each control As Object In Controls
-                Try
-                    control.Enabled = Enabled
-                    control.BackColor = Color.FromArgb(240, 240, 240)
-                Catch ex As Exception
-                    'do nothing
-                End Try
-            Next
-        End If
+        ' BackColor throws, and that control is skipped. A disabled child turns grey, and an
+        ' enabled one takes this control's BackColor again.
+        For Each control As Object In Controls
+            Try
+                control.Enabled = Enabled
+                control.BackColor = If(Enabled, BackColor, Color.FromArgb(240, 240, 240))
+            Catch ex As Exception
+                'do nothing
+            End Try
+        Next
     End Sub
 
 #Region "EPOtextbox"
@@ -508,6 +507,7 @@ Partial Public Class EPOrichtextBoxXML2
         Dim doc As XmlDocument = New XmlDocument
         ' Empty text is the only case that returns False.
         If rtx.Text.Length = 0 Then Return False
+        Dim docFileName As String = pFileName1, docFileNameOrig As String = pFileName1_orig
         Try
             'dont format html
             If rtx.Text.IndexOf("<!DOCTYPE html") > -1 Or enmXMLType = enmContentType.html Then
@@ -516,7 +516,7 @@ Partial Public Class EPOrichtextBoxXML2
             ' Formatting works by round-tripping through a temp file. XmlDocument.Save writes
             ' indented output, and LoadSTREAM1 puts that indented text back into rtx. If the
             ' text is not well-formed, the empty Catch leaves it unchanged and True is still
-            ' returned.
+            ' returned. Either way the file names the temp file took are put back.
             Dim tmp As String = System.IO.Path.GetTempFileName
             SaveSTREAM1(tmp)
             doc.LoadXml(rtx.Text)
@@ -529,6 +529,8 @@ Partial Public Class EPOrichtextBoxXML2
         Catch
 
         End Try
+        pFileName1 = docFileName
+        pFileName1_orig = docFileNameOrig
         Return True
     End Function
     Public Function RemoveXMLComments() As String
@@ -582,11 +584,14 @@ Partial Public Class EPOrichtextBoxXML2
         Try
             ' A GUID file name keeps parallel formatting runs from overwriting each other. The
             ' file is deleted only after a successful reload, so a failure before the Delete
-            ' leaves it in the XML folder.
+            ' leaves it in the XML folder. The second box keeps its own file names.
             Dim tmp As String = Var.SharedVariables.WorkingDirectory + "\XML\" + System.Guid.NewGuid.ToString + ".xml"
+            Dim docFileName As String = pFileName2, docFileNameOrig As String = pFileName2_orig
             doc.LoadXml(rtx2.Text)
             doc.Save(tmp)
             LoadSTREAM2(tmp)
+            pFileName2 = docFileName
+            pFileName2_orig = docFileNameOrig
             System.IO.File.Delete(tmp)
         Catch
         End Try
