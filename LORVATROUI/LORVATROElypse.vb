@@ -96,10 +96,14 @@ Public Class LORVATROElypse
         ' A zero diameter, for example with Ratio 0, draws nothing.
         If eSize = 0 Then
         Else
-            ' The top corners and band use the gradient's start colour and the bottom ones its
-            ' stop colour, so they meet the ends of the vertical gradient in the centre.
-            Dim brushUp As New SolidBrush(pColorStart)
-            Dim brushBottom As New SolidBrush(pColorStop)
+            ' The outer pass (no depression) fills the whole shape in myColor, which stays as
+            ' the frame. The inset pass is the face: its top corners and band use the gradient's
+            ' start colour and the bottom ones its stop colour, so they meet the ends of the
+            ' vertical gradient in the centre.
+            Dim colorUp As Color = If(depression = 0, myColor, pColorStart)
+            Dim colorBottom As Color = If(depression = 0, myColor, pColorStop)
+            Dim brushUp As New SolidBrush(colorUp)
+            Dim brushBottom As New SolidBrush(colorBottom)
             ' ███ área 1 ███
             ' top left
             Dim a1 As New Rectangle(0 + depress, 0 + depress, eSize, eSize)
@@ -124,7 +128,7 @@ Public Class LORVATROElypse
             ' center
             Dim a5 As New Rectangle(0 + depress, eSize / 2 + depress, areaExit + eSize - (2 * depress), areaDown - 2 * depress)
             ' Draws the rectangle center and the bottons.
-            Dim Lbrush As New LinearGradientBrush(a5, pColorStart, pColorStop, LinearGradientMode.Vertical)
+            Dim Lbrush As New LinearGradientBrush(a5, colorUp, colorBottom, LinearGradientMode.Vertical)
             g.FillRectangle(Lbrush, a5)
             ' ███ área 6 ███
             ' top
