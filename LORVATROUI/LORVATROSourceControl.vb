@@ -299,21 +299,19 @@ Public Class LORVATROSourceControl
         End Set
     End Property
     ''' <summary>
-    ''' Only disabling is handled: children are disabled and greyed, and controls lacking a property
-    ''' are skipped by the Catch. Re-enabling leaves them as they are.
+    ''' Children follow this control's Enabled: a disabled child turns grey, and an enabled one
+    ''' takes this control's BackColor again. Controls lacking a property are skipped by the Catch.
     ''' </summary>
     Public Sub ChangeEnabled()
-        If Me.Enabled = False Then
-            For Each c As Object In Me.Controls()
-                Try
-                    c.Enabled = Me.Enabled
-                    c.BackColor = Color.FromArgb(240, 240, 240)
-                Catch ex As Exception
+        For Each c As Object In Me.Controls()
+            Try
+                c.Enabled = Me.Enabled
+                c.BackColor = If(Me.Enabled, Me.BackColor, Color.FromArgb(240, 240, 240))
+            Catch ex As Exception
 
-                End Try
+            End Try
 
-            Next
-        End If
+        Next
     End Sub
     ''' <summary>
     ''' Acts only when rtxt equals this control's Name. String.Replace swaps every occurrence,
@@ -651,11 +649,12 @@ Public Class LORVATROSourceControl
 
         Try
             xmlDOC.LoadXml(Me.pRtx.Scintilla.Text)
-            Dim ms As System.IO.Stream = Nothing
+            Dim ms As System.IO.Stream = New System.IO.MemoryStream
             xmlDOC.Save(ms)
-            Dim sw As New StreamWriter(ms)
-            sw.Write(TempText)
-            sw.Close()
+            ms.Position = 0
+            Dim sr As New StreamReader(ms)
+            TempText = sr.ReadToEnd()
+            sr.Close()
             Return TempText
 
         Catch
@@ -783,7 +782,8 @@ jump:
     Private Function IsJSONP(ByVal input As String) As Boolean
         input = input.Trim
         If input.EndsWith(")") Then
-            If Not (input.IndexOf("{") = 0 OrElse input.IndexOf("}") = 0) Or Not (input.IndexOf("[") = 0 OrElse input.IndexOf("]") = 0) Then
+            ' The callback name comes first, so the JSON's brace or bracket stands after the start.
+            If (input.IndexOf("{") > 0 OrElse input.IndexOf("}") > 0) Or (input.IndexOf("[") > 0 OrElse input.IndexOf("]") > 0) Then
                 Return True
             End If
         End If
@@ -940,16 +940,15 @@ jump:
         Try
             Dim createdummy As Boolean = False
             txtJSON = txtJSON.Trim
-            ' Same wrapping as FormatJSON so that a top-level array parses. The text is read as a
-            ' JSON schema, so any text JsonSchema.Parse accepts counts as valid; otherwise its
-            ' error message is shown.
+            ' Same wrapping as FormatJSON. Any well-formed JSON counts as valid; otherwise the
+            ' reader's error message is shown.
             If Not txtJSON.StartsWith("[") OrElse Not txtJSON.EndsWith("]") Then
             Else
                 txtJSON = Me.createDummy(txtJSON)
                 createdummy = True
             End If
 
-            Dim schema As Newtonsoft.Json.Schema.JsonSchema = Newtonsoft.Json.Schema.JsonSchema.Parse(txtJSON)
+            Dim json As Newtonsoft.Json.Linq.JToken = Newtonsoft.Json.Linq.JToken.Parse(txtJSON)
             MessageBox.Show("Valid JSON", dlg.information)
             Return True
         Catch ex As Exception
@@ -1198,8 +1197,11 @@ jump:
         ' creates the .xml file.
         FileName1 = FileName1.Replace(".tmp", ".xml")
 
+        ' The generator reloads the temporary copy at its end; the document's own name is put back.
+        Dim docFileName As String = Me.pFileName1
         Me.SaveSTREAM1(FileName1, True)
         result = GenerateXSDfromXML(FileName1, Nothing)
+        Me.pFileName1 = docFileName
         Return result
     End Function
 
@@ -1234,10 +1236,10 @@ jump:
             Dim targetBaseName As String
             targetBaseName = IO.Path.GetFileNameWithoutExtension(file.FileName)
             Dim f As String
-            ' Before generating, deletes every file in the target folder whose base name equals
-            ' the target's or starts with it plus "_app", whatever its extension. For "order.xsd"
-            ' this includes "order.xml" and "order_app1.xsd".
-            For Each f In Directory.GetFiles(IO.Path.GetDirectoryName(file.FileName))
+            ' Before generating, deletes every schema in the target folder whose base name equals
+            ' the target's or starts with it plus "_app". For "order.xsd" this includes
+            ' "order_app1.xsd", but not "order.xml".
+            For Each f In Directory.GetFiles(IO.Path.GetDirectoryName(file.FileName), "*.xsd")
                 If IO.Path.GetFileNameWithoutExtension(f).StartsWith(targetBaseName & "_app") Or targetBaseName = IO.Path.GetFileNameWithoutExtension(f) Then
                     IO.File.Delete(f)
                 End If
