@@ -125,8 +125,8 @@ Partial Public Class EPOrichtextBoxXML2
     Function ValidateJSON(ByVal txtJSON As String) As Boolean
         Try
 
-            Dim Parser As Newtonsoft.Json.Schema.JsonSchema
-            Parser = Newtonsoft.Json.Schema.JsonSchema.Parse(txtJSON)
+            Dim Parser As Newtonsoft.Json.Linq.JToken
+            Parser = Newtonsoft.Json.Linq.JToken.Parse(txtJSON)
             MessageBox.Show("Valid JSON", msgboxLORVATRO.dlg.information)
             Return True
         Catch ex As Exception

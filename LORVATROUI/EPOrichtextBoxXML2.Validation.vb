@@ -484,11 +484,11 @@ Partial Public Class EPOrichtextBoxXML2
             'Deleting files reading from xsd if already exists
 
             Dim StrXSDFileName As String = System.IO.Path.GetFileNameWithoutExtension(fdxsd.FileName)
-            Dim filePaths As String() = Directory.GetFiles(System.IO.Path.GetDirectoryName(fdxsd.FileName))
+            Dim filePaths As String() = Directory.GetFiles(System.IO.Path.GetDirectoryName(fdxsd.FileName), "*.xsd")
             For Each fileN As String In filePaths
                 ' Clears earlier output for the chosen name. For "orders.xsd" it deletes
-                ' orders.xsd, orders.txt and orders_app1.xsd, so the scan below finds only this
-                ' run's files.
+                ' orders.xsd and orders_app1.xsd (not orders.xml), so the scan below finds only
+                ' this run's files.
                 If System.IO.Path.GetFileNameWithoutExtension(fileN).StartsWith(StrXSDFileName & "_app") Or StrXSDFileName = System.IO.Path.GetFileNameWithoutExtension(fileN) Then
                     System.IO.File.Delete(fileN)
                 End If
