@@ -52,10 +52,10 @@ Public Class cFavorities
     End Function
 
     Public Function StoreToXML() As Boolean
-        ' Check throws rather than returning False, and it runs outside the Try, so a missing
-        ' field reaches the caller instead of a message box.
-        If Not Check() Then Return False
         Try
+            ' Check throws rather than returning False; a missing field is shown like any other
+            ' error and False is returned.
+            If Not Check() Then Return False
             Dim ds As DataSet
             Dim dr As DataRow
             Dim dt As DataTable
