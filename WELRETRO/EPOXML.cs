@@ -486,9 +486,9 @@ namespace WELRETRO
 
             foreach (String p in h.Keys)
             {
-                // Plain text replacement, so a key also matches inside attribute values and inside
-                // longer names.
-                s = s.Replace(p, h[p].ToString());
+                // Only start and end tags of that exact name are renamed; attribute names and
+                // values, and longer names, stay as they are.
+                s = System.Text.RegularExpressions.Regex.Replace(s, "(</?)" + System.Text.RegularExpressions.Regex.Escape(p) + "(?=[\\s/>])", "${1}" + h[p].ToString());
             }
 
             // When the prefix is not declared, the schema tag gets an xmlns declaration for the
@@ -562,8 +562,8 @@ namespace WELRETRO
 
         /// <summary>
         /// For each child named ElementLocalName, copies its namespace attribute onto the parent
-        /// and removes the child. Removal shifts later indices, while the loop still runs to the
-        /// original count.
+        /// and removes the child. The index and count step back after a removal, so the next
+        /// sibling is not skipped. A start node with that name is removed from its parent.
         /// </summary>
         public XmlNode REMOVEELEMENT(XmlNode input, String ElementLocalName, XmlDocument xmlDoc)
         {
@@ -571,7 +571,7 @@ namespace WELRETRO
             {
                 if (input.LocalName == ElementLocalName)
                 {
-                    input.RemoveChild(input);
+                    input.ParentNode.RemoveChild(input);
                 }
 
                 int Count1 = input.ChildNodes.Count;
@@ -591,6 +591,7 @@ namespace WELRETRO
                             input.Attributes.SetNamedItem(nsAttribute);
 
                             input.RemoveChild(input.ChildNodes[i]);
+                            i--; Count1--;
                         }
                         else
                         {
