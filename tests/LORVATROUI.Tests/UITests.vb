@@ -124,6 +124,14 @@ Public Class UITests
 
         Dim shown = MessageShown(Sub() sc.ValidateLORVATRO())
         Assert.Equal({"Info", "Valid JSON"}, {shown(0), shown(1).Trim()})
+        sc.Text = "{""type"":""invoice""}"    ' well-formed, though no JSON schema
+        Assert.Equal("Valid JSON", MessageShown(Sub() sc.ValidateLORVATRO())(1).Trim())
+
+        ' Text ending in ")" is JSONP only with a callback around JSON.
+        sc.Text = "cb({""a"":1})"
+        Assert.Equal(enmContentType.json, sc.eXMLType)
+        sc.Text = "Call me (later)"
+        Assert.Equal(enmContentType.txt, sc.eXMLType)
 
         Dim broken As String = "{""name"":""pen"",""sizes"":}"
         sc.Text = broken
